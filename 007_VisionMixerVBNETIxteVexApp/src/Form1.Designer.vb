@@ -1,0 +1,46 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+    Private WithEvents buttonWMVBrowse As System.Windows.Forms.Button
+    Private WithEvents buttonBitmap As System.Windows.Forms.Button
+    Private WithEvents newToolStripMenuNew As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents openToolStripMenuOpen As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents saveToolStripMenuSave As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents exitToolStripMenuExit As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents buttonMakeTrans As System.Windows.Forms.Button
+    Private WithEvents alnoDexWebSiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents videoMixerSDKPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents shorcutsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItemAbout As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents buttonDemo As System.Windows.Forms.Button
+    Private WithEvents timerDemo As System.Windows.Forms.Timer
+    Private WithEvents buttonAddFake As System.Windows.Forms.Button
+    Private WithEvents checkBoxProfile As System.Windows.Forms.CheckBox
+    Private WithEvents buttonBrowseProfile As System.Windows.Forms.Button
+    Private WithEvents checkBoxDV As System.Windows.Forms.CheckBox
+    Private WithEvents buttonDVBrowse As System.Windows.Forms.Button
+    Private WithEvents timerShortcut As System.Windows.Forms.Timer
+    Private WithEvents buttonProps As System.Windows.Forms.Button
+    Private WithEvents comboFCC As System.Windows.Forms.ComboBox
+    Private WithEvents comboRes As System.Windows.Forms.ComboBox
+    Private WithEvents comboBoxKeyInput As System.Windows.Forms.ComboBox
+    Private WithEvents comboBoxKeyType As System.Windows.Forms.ComboBox
+    Private WithEvents comboOutput As System.Windows.Forms.ComboBox
+    Private WithEvents checkOutput As System.Windows.Forms.CheckBox
+    Private WithEvents checkBoxVideo As System.Windows.Forms.CheckBox
+    Private WithEvents buttonFullScreen As System.Windows.Forms.Button
+    Private WithEvents buttonPreview As System.Windows.Forms.Button
+    Private WithEvents labelStreamBuf1 As System.Windows.Forms.Label
+    Private WithEvents labelStreamBuf2 As System.Windows.Forms.Label
+    Private WithEvents labelStreamBuf3 As System.Windows.Forms.Label
+    Private WithEvents labelStreamBuf4 As System.Windows.Forms.Label
+    Private WithEvents checkBoxRTMP As System.Windows.Forms.CheckBox
+    Private WithEvents buttonCGConfig As System.Windows.Forms.Button
+    Private WithEvents buttonCGShowPP As System.Windows.Forms.Button
+    Private WithEvents checkBoxCGDemo As System.Windows.Forms.CheckBox
+    Private WithEvents buttonCGLoad As System.Windows.Forms.Button
+    Private WithEvents buttonCGShowBanner As System.Windows.Forms.Button
+    Private WithEvents buttonCGBrowseNews As System.Windows.Forms.Button
+    Private WithEvents checkBoxCGNews As System.Windows.Forms.CheckBox
+    Private WithEvents buttonCGBrowseStocks As System.Windows.Forms.Button
+    Private WithEvents buttonCGBrowseWeather As System.Windows.Forms.Button
+End Class
