@@ -1,0 +1,370 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Text.RegularExpressions;
+using System.Windows.Forms;
+using MGCORELib;
+using MPEGCAPTURELib;
+using Xunit;
+
+namespace MGPreview.Tests
+{
+	/// <summary>The jobs of the preview and MPEG-2 capture program, driven through Form1 as Main creates it.</summary>
+	public class Form1Tests : IDisposable
+	{
+		readonly string m_dir = Path.Combine(Path.GetTempPath(), "mgpreview-tests-" + Guid.NewGuid().ToString("N"));
+
+		public Form1Tests()
+		{
+			Directory.CreateDirectory(m_dir);
+			Environment.SetEnvironmentVariable("MG_OBJECTS", "Studio A;Studio B|Video 1080i");
+			Environment.SetEnvironmentVariable("MG_VIDEO_OUTPUTS", "Screen 1;Screen 2");
+			Environment.SetEnvironmentVariable("MG_AUDIO_OUTPUTS", "Speakers;Headphones");
+		}
+
+		public void Dispose()
+		{
+			Directory.Delete(m_dir, true);
+		}
+
+		static T C<T>(Form1 form, string name) { return Ui.Field<T>(form, name); }
+		static CoMGPreviewClass Preview(Form1 form) { return C<CoMGPreviewClass>(form, "m_objMGPreview"); }
+		static CoMPEGCaptureClass Capture(Form1 form) { return C<CoMPEGCaptureClass>(form, "m_objMPEGCapturing"); }
+
+		static MGCORELib.eMGState State(CoMGPreviewClass preview)
+		{
+			MGCORELib.MGO_INFO info;
+			preview.GetInfo(out info);
+			return info.eState;
+		}
+
+		static MPEGCAPTURELib.eMGState State(CoMPEGCaptureClass capture)
+		{
+			MPEGCAPTURELib.MGO_INFO info;
+			capture.GetInfo(out info);
+			return info.eState;
+		}
+
+		static void Connect(Form1 form, int sink)
+		{
+			C<ListView>(form, "listSinks").Items[sink].Selected = true;
+			C<Button>(form, "buttonConnect").PerformClick();
+		}
+
+		/// <summary>Clicks Start and answers the save dialog with the name and file type.</summary>
+		void StartCapture(Form1 form, string name, int filterIndex)
+		{
+			Ui.OnNextDialog(d => Ui.SaveAs(d, Path.Combine(m_dir, name), filterIndex));
+			C<Button>(form, "buttonStart").PerformClick();
+		}
+
+		// --- the jobs ---
+
+		[Fact]
+		public void OpenListsTheSinksAndTheOutputDevices()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				ListView sinks = C<ListView>(form, "listSinks");
+				Assert.Equal(new[] { "Studio A|Video + Audio|Remote|Running", "Studio B|Video 1080i|Remote|Running" },
+					sinks.Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(s => s.Text))));
+				Assert.Equal(new object[] { "Screen 1", "Screen 2" }, C<ComboBox>(form, "comboVidDevice").Items.Cast<object>());
+				Assert.Equal("Screen 1", C<ComboBox>(form, "comboVidDevice").SelectedItem);
+				Assert.Equal(new object[] { "Speakers", "Headphones" }, C<ComboBox>(form, "comboAudDevice").Items.Cast<object>());
+				Assert.Equal("Speakers", C<ComboBox>(form, "comboAudDevice").SelectedItem);
+				Assert.False(C<Button>(form, "buttonConnect").Enabled);
+			});
+		}
+
+		[Fact]
+		public void RefreshListShowsTheSinksOfNow()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Environment.SetEnvironmentVariable("MG_OBJECTS", "Studio C");
+				C<Button>(form, "buttonRefresh").PerformClick();
+				Assert.Equal(new[] { "Studio C" }, C<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Select(i => i.Text));
+			});
+		}
+
+		[Fact]
+		public void ConnectStartsThePreviewOnTheSinkAndDevicesAndInitsTheCapture()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				C<ComboBox>(form, "comboVidDevice").SelectedIndex = 1;
+				C<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
+				Connect(form, 1);
+
+				CoMGPreviewClass preview = Preview(form);
+				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(preview));
+				Assert.Equal("Studio B", preview.SourceName);
+				Assert.Equal("Screen 2", preview.VideoDevice);
+				Assert.Equal("Headphones", preview.AudioDevice);
+				Assert.Equal(1, preview.StartMode);
+				Assert.Equal(C<Panel>(form, "panelPreview").Handle.ToInt32(), preview.OutputWindow);
+				Assert.Same(preview.Source, Capture(form).Source);
+				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_INIT, State(Capture(form)));
+				Assert.True(C<Button>(form, "buttonDisconnect").Enabled);
+				Assert.True(C<Panel>(form, "panelMPEG").Enabled);
+			});
+		}
+
+		[Fact]
+		public void DisconnectClosesThePreviewAndTheCapture()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<Button>(form, "buttonDisconnect").PerformClick();
+
+				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
+				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_NULL, State(Capture(form)));
+				Assert.False(C<Button>(form, "buttonDisconnect").Enabled);
+				Assert.False(C<Panel>(form, "panelMPEG").Enabled);
+			});
+		}
+
+		[Fact]
+		public void KeepAspectAudioAndVideoBoxesSetThePreview()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				CoMGPreviewClass preview = Preview(form);
+				C<CheckBox>(form, "checkKeepAspect").Checked = true;
+				Assert.True(preview.KeepAspectOn);
+				C<CheckBox>(form, "checkBoxAudio").Checked = false;
+				Assert.False(preview.AudioEnabled);
+				C<CheckBox>(form, "checkBoxVideo").Checked = false;
+				Assert.False(preview.VideoEnabled);
+			});
+		}
+
+		[Fact]
+		public void FullScreenIsLeftByAClickOnThePreview()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<Button>(form, "buttonFullScreen").PerformClick();
+				Assert.True(Preview(form).FullScreenOn);
+				Ui.Raise(C<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
+				Assert.False(Preview(form).FullScreenOn);
+			});
+		}
+
+		[Fact]
+		public void DeviceChangeClosesThePreview()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
+				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
+				Assert.False(C<Button>(form, "buttonDisconnect").Enabled);
+			});
+		}
+
+		[Fact]
+		public void CaptureStartWritesTheFileChosenInTheSaveDialog()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<CheckBox>(form, "checkBoxAddTime").Checked = true;
+				C<CheckBox>(form, "checkBoxDirect").Checked = true;
+				StartCapture(form, "take.ts", 2);
+
+				CoMPEGCaptureClass capture = Capture(form);
+				Assert.True(capture.Capturing);
+				Assert.Equal(eMPEG_StreamType.MLMUX_TRANSP_STREAM, capture.StreamType);
+				Assert.True(capture.DirectConnect);
+				Assert.Equal(m_dir, Path.GetDirectoryName(capture.CurrentFile));
+				Assert.Matches(@"^take_\d{8}_\d{6}\.ts$", Path.GetFileName(capture.CurrentFile));
+				Assert.True(File.Exists(capture.CurrentFile));
+				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
+				Assert.True(C<Label>(form, "labelMPEG").Visible);
+				Assert.False(C<Button>(form, "buttonStart").Enabled);
+				Assert.False(C<Button>(form, "buttonProps").Enabled);
+				Assert.True(C<Button>(form, "buttonStop").Enabled);
+				Assert.True(C<Button>(form, "buttonSwitch").Enabled);
+				Assert.False(C<CheckBox>(form, "checkBoxDirect").Enabled);
+			});
+		}
+
+		[Fact]
+		public void CaptureShowsItsDurationAndBuffers()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				StartCapture(form, "take.mpg", 1);
+				Ui.Wait(1300);
+				Assert.Matches(@"^MPEG-2 Capturing: 00:00:0[1-9]:\d\d$", C<Label>(form, "labelMPEG").Text);
+				Assert.Equal("V: 3/16/3\r\nA: 3/16/3\r\n", C<Label>(form, "labelOutBuffers").Text);
+			});
+		}
+
+		[Fact]
+		public void SwitchGoesOnInTheNextFile()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				StartCapture(form, "take.mpg", 1);
+				C<Button>(form, "buttonSwitch").PerformClick();
+
+				CoMPEGCaptureClass capture = Capture(form);
+				Assert.Equal(new[] { "take.mpg", "take_2.mpg" }, capture.Files.Select(Path.GetFileName));
+				Assert.True(File.Exists(capture.CurrentFile));
+				Assert.True(capture.Capturing);
+			});
+		}
+
+		[Fact]
+		public void StopEndsTheCaptureAndReconnectsThePreview()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				StartCapture(form, "take.mpg", 1);
+				C<Button>(form, "buttonStop").PerformClick();
+
+				Assert.False(Capture(form).Capturing);
+				Assert.False(C<Label>(form, "labelMPEG").Visible);
+				Assert.True(C<Button>(form, "buttonStart").Enabled);
+				Assert.True(C<Button>(form, "buttonProps").Enabled);
+				Assert.False(C<Button>(form, "buttonStop").Enabled);
+				Assert.False(C<Button>(form, "buttonSwitch").Enabled);
+				Assert.True(C<CheckBox>(form, "checkBoxDirect").Enabled);
+				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
+				Assert.Equal("Studio A", Preview(form).SourceName);
+			});
+		}
+
+		[Fact]
+		public void PropsShowsTheCaptureSettings()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 1);
+				string shown = null;
+				Ui.OnNextDialog(d => { shown = d.Controls.OfType<TextBox>().Single().Text; Ui.Accept(d); });
+				C<Button>(form, "buttonProps").PerformClick();
+				Assert.Contains("MPEG-2 program stream", shown);
+				Assert.Contains("Source: Studio B", shown);
+			});
+		}
+
+		// --- the rules the jobs rest on ---
+
+		[Fact]
+		public void LiveInputRestartsThePreviewAsMasterAndBack()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 1);
+				C<CheckBox>(form, "checkBoxLive").Checked = true;
+				Assert.Equal(-1, Preview(form).StartMode);
+				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
+				Assert.Equal("Studio B", Preview(form).SourceName);
+				C<CheckBox>(form, "checkBoxLive").Checked = false;
+				Assert.Equal(1, Preview(form).StartMode);
+			});
+		}
+
+		[Fact]
+		public void VolumeSliderMapsOntoHalfToFullOnBothChannels()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				TrackBar slider = C<TrackBar>(form, "trackBarAudio");
+				slider.Value = 40;
+				Ui.Raise(slider, "OnScroll", EventArgs.Empty);
+				Assert.Equal("40%", C<Label>(form, "labelAudioVolume").Text);
+				Assert.Equal(0.7, Preview(form).GetVolume(0), 6);
+				Assert.Equal(0.7, Preview(form).GetVolume(1), 6);
+
+				// The other settings send the same volume again.
+				Preview(form).SetAudioVolume(0, 0, 1.0);
+				C<CheckBox>(form, "checkKeepAspect").Checked = true;
+				Assert.Equal(0.7, Preview(form).GetVolume(0), 6);
+			});
+		}
+
+		[Fact]
+		public void ConnectOnARunningPreviewOnlyConnects()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<CheckBox>(form, "checkBoxVideo").Checked = false;
+				Connect(form, 1);
+
+				Assert.Equal("Studio B", Preview(form).SourceName);
+				Assert.Same(Preview(form).Source, Capture(form).Source);
+				// Init would have switched the video on again.
+				Assert.False(Preview(form).VideoEnabled);
+			});
+		}
+
+		[Fact]
+		public void ProgramStreamFilterGivesAProgramStream()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				StartCapture(form, "take.mpg", 1);
+				Assert.Equal(eMPEG_StreamType.MLMUX_PROG_STREAM, Capture(form).StreamType);
+				Assert.Equal("take.mpg", Path.GetFileName(Capture(form).CurrentFile));
+			});
+		}
+
+		[Fact]
+		public void CaptureWithPreviewKeepsThePreviewRunning()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				C<CheckBox>(form, "checkBoxCapture_w_Preview").Checked = true;
+				StartCapture(form, "take.mpg", 1);
+				Assert.True(Capture(form).Capturing);
+				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
+			});
+		}
+
+		[Fact]
+		public void CancelledSaveDialogStartsNoCapture()
+		{
+			Ui.Run(() =>
+			{
+				Form1 form = Ui.Show(new Form1());
+				Connect(form, 0);
+				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
+				C<Button>(form, "buttonStart").PerformClick();
+				Assert.False(Capture(form).Capturing);
+				Assert.True(C<Button>(form, "buttonStart").Enabled);
+				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
+			});
+		}
+	}
+}
