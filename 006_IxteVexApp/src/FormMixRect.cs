@@ -123,6 +123,9 @@ namespace IxteVexApp
 
 				checkBoxFlipVert.Checked   = ( pRect.eProcess & eVM_Process.ePROCESS_FLIP_VERT ) != 0 ;
 				checkBoxFlipHorz.Checked   = ( pRect.eProcess & eVM_Process.ePROCESS_FLIP_HORZ ) != 0 ;
+
+				numericHorzOffset.Value = ( decimal ) pRect.dblHorzOffset ;
+				numericVertOffset.Value = ( decimal ) pRect.dblVertOffset ;
 			}
 			catch( System.Exception /*exc*/ )
 			{

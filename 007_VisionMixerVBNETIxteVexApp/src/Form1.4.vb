@@ -175,6 +175,51 @@ SaveDone:
   End Sub
 
 
+  ''' <summary>
+  ''' Creates the mixer, the child forms and the character generator, and fills the selectors,
+  ''' before timerStart opens the start dialog. The lists of resolutions, colour formats and
+  ''' transitions are filled before anything reads comboRes, comboFCC or comboTrans.
+  ''' </summary>
+  Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    m_objVideoMixer = New VelneLor.CoIxteVexClass()
+    ' The interface fields are the same mixer object seen through other interfaces.
+    m_pMLVideoMixer = m_objVideoMixer
+    m_pMLVideoMixerScene = m_objVideoMixer
+    AddHandler CType(m_objVideoMixer, VelneLor.IMGEvents_Event).OnEvent, AddressOf VideoMixer_OnEvent
+
+    ' Preview 0 draws the mixed output into panelPreview, with this form as the notify window.
+    ' Streams 0 to 3 draw into panelStream1 to panelStream4.
+    m_objVideoMixer.SetOutputWindow(0, panelPreview.Handle.ToInt32(), Me.Handle.ToInt32())
+    m_objVideoMixer.SetStreamPreviewWindow(0, panelStream1.Handle.ToInt32())
+    m_objVideoMixer.SetStreamPreviewWindow(1, panelStream2.Handle.ToInt32())
+    m_objVideoMixer.SetStreamPreviewWindow(2, panelStream3.Handle.ToInt32())
+    m_objVideoMixer.SetStreamPreviewWindow(3, panelStream4.Handle.ToInt32())
+
+    ' The child forms are created once and reused with Hide and Show(Me).
+    m_formChroma = New FormChromaKey()
+    m_formAudMixer = New FormAudMixer()
+    m_formMixRect = New FormMixRect()
+    m_formMixRect.m_pForm1 = Me
+    m_formAddFile = New FormChangeStream()
+
+    m_objMLCharGen = New MLCHARGENLib.CoMLCharGenClass()
+    m_formCG = New FormCG()
+
+    FillResolution()
+    FillTransitionsList()
+
+    UpdateVidDeviceSelector(0, False)
+    UpdateAudDeviceSelector(0, False)
+    UpdateSinkSelector()
+    UpdateDeviceList()
+
+    ' The CG controls stay disabled until a template with their compositions is loaded.
+    UpdateDemoMode()
+    UpdateCompositions()
+    UpdateCheckState()
+  End Sub
+
+
   Private Function InitVidMixer() As Boolean
     Try
       Dim _Info As VelneLor.MGO_INFO

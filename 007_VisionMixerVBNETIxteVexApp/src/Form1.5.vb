@@ -43,7 +43,7 @@ Partial Public Class Form1
                     ' repeated or programmatic check leaves the stream untouched.
                     If ((nEnable = 0) <> (nWasEnabled = 0)) Then
                         m_pMLVideoMixer.EnableStream(nStream, nEnable)
-                        m_objVideoMixer.MuteAudio(nStream, nEnable)
+                        m_objVideoMixer.MuteAudio(nStream, IIf(nEnable = 0, 1, 0))
                     End If
                 End If
             Else

@@ -160,8 +160,8 @@ Partial Public Class Form1
         Me.comboRes.Items.Add(New CResInfo(1280, 720, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_PROGRESSIVE, 60.0, "1280x720@60 HD720 60p"))
         Me.comboRes.Items.Add(New CResInfo(1440, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_FIELDS, 25.0, "1440x1080@25.0 HD1080 (HDV PAL)"))
         Me.comboRes.Items.Add(New CResInfo(1440, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_FIELDS, 29.970, "1440x1080@29.97 HD1080 (HDV NTSC)"))
-        Me.comboRes.Items.Add(New CResInfo(1920, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_PROGRESSIVE, 23.976, "1920x1080@25.0 HD1080 23.98p"))
-        Me.comboRes.Items.Add(New CResInfo(1920, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_PROGRESSIVE, 24.0, "1920x1080@25.0 HD1080 24p"))
+        Me.comboRes.Items.Add(New CResInfo(1920, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_PROGRESSIVE, 23.976, "1920x1080@23.98 HD1080 23.98p"))
+        Me.comboRes.Items.Add(New CResInfo(1920, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_PROGRESSIVE, 24.0, "1920x1080@24.0 HD1080 24p"))
         ' For interlaced entries the rate is in frames per second: "50i" is stored as 25.0 frames,
         ' each made of two fields.
         Me.comboRes.Items.Add(New CResInfo(1920, 1080, 16, 9, VelneLor.eVM_Interlace.eVM_INTERLACE_FIELDS, 25.0, "1920x1080@25.0 HD1080 50i"))
@@ -273,7 +273,7 @@ Partial Public Class Form1
             Dim sMuxInfo As MGDECKLINKLib.MG_MLMUX_BUFFERS
             Dim sSourceInfo As MGDECKLINKLib.MG_MLSOURCE_BUFFERS
             m_objDLCapture.GetBufferingInfo(sMuxInfo, sSourceInfo)
-            Me.labelOutBuffers.Text = "V: " & sSourceInfo.nVideoBuffered & "/" & sSourceInfo.nVideoBuffers & "/" & sSourceInfo.nVideoBuffersUsed & vbCrLf & "A: " & sSourceInfo.nVideoBuffered & "/" & sSourceInfo.nVideoBuffers & "/" & sSourceInfo.nAudioBuffersUsed & vbCrLf
+            Me.labelOutBuffers.Text = "V: " & sSourceInfo.nVideoBuffered & "/" & sSourceInfo.nVideoBuffers & "/" & sSourceInfo.nVideoBuffersUsed & vbCrLf & "A: " & sSourceInfo.nAudioBuffered & "/" & sSourceInfo.nAudioBuffers & "/" & sSourceInfo.nAudioBuffersUsed & vbCrLf
         Catch
             Me.labelOutBuffers.Text = "V: --/--/--" & vbCrLf & "A: --/--/--"
         End Try

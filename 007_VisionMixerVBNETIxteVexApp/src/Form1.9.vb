@@ -392,8 +392,139 @@ Partial Public Class Form1
             End If
             m_objMLCharGen.CompositionsDisplay("logo", "", _val, 0, CDbl(numericEnterTime.Value))
         Catch ex As Exception
+            checkBoxCGLogo.Enabled = False
+        End Try
+    End Sub
+
+    Private Sub checkBoxCGTitle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGTitle.CheckedChanged
+        Try
+            Dim _val As Double = CDbl(numericEnterTime.Value)
+            If checkBoxCGTitle.Checked = False Then
+                _val *= -1
+            End If
+            ' An empty title sends no text override. Otherwise the text goes as title::text='...'.
+            ' The text is sent on every call, so calling this again updates it without changing
+            ' visibility.
+            Dim sCGText As String = textBoxTitle.Text
+            If sCGText <> "" Then
+                sCGText = "title::text='" & sCGText & "'"
+            End If
+            m_objMLCharGen.CompositionsDisplay("title", sCGText, _val, 0, CDbl(numericEnterTime.Value))
+        Catch ex As Exception
             checkBoxCGTitle.Enabled = False
         End Try
+    End Sub
+
+    Private Sub checkBoxCGStocks_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGStocks.CheckedChanged
+        Try
+            Dim _val As Double = CDbl(numericEnterTime.Value)
+            If checkBoxCGStocks.Checked = False Then
+                _val *= -1
+            End If
+            m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "", _val, 0, CDbl(numericEnterTime.Value))
+        Catch ex As Exception
+            checkBoxCGStocks.Enabled = False
+        End Try
+    End Sub
+
+    Private Sub checkBoxCGNews_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGNews.CheckedChanged
+        Try
+            Dim _val As Double = CDbl(numericEnterTime.Value)
+            If checkBoxCGNews.Checked = False Then
+                _val *= -1
+            End If
+            m_objMLCharGen.CompositionsDisplay("news", "", _val, 0, CDbl(numericEnterTime.Value))
+        Catch ex As Exception
+            checkBoxCGNews.Enabled = False
+        End Try
+    End Sub
+
+    Private Sub buttonCGShowBanner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGShowBanner.Click
+        Try
+            ' Newlines become <br/> before carriage returns are dropped, so a CR-LF pair gives a
+            ' single <br/>. Tabs become <tab/>.
+            Dim sContent As String = textBoxBannerContent.Text
+            sContent = sContent.Replace(vbLf, "<br/>")
+            sContent = sContent.Replace(vbCr, "")
+            sContent = sContent.Replace(vbTab, "<tab/>")
+            Dim sCGText As String = "banner-title::text='" & textBoxBannerTitle.Text & "' banner-content::text='" & sContent & "'"
+            ' The banner is always shown (a positive enter time) and leaves after the show time.
+            m_objMLCharGen.CompositionsDisplay("banner", sCGText, CDbl(numericEnterTime.Value), CDbl(numericShowTime.Value), CDbl(numericEnterTime.Value))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub buttonCGChangeTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGChangeTitle.Click
+        ' Re-running the title handler sends the new text and keeps the current checked state.
+        checkBoxCGTitle_CheckedChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Sends a text file to a composition as its content. The sign of the enter time follows the
+    ''' composition's checkbox, as in the checkbox handlers.
+    ''' </summary>
+    Private Sub buttonCGBrowseWeather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseWeather.Click
+        Dim _dlgOpen As New OpenFileDialog
+        _dlgOpen.InitialDirectory = m_sDemoPath
+        _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
+        If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
+            Try
+                Dim _val As Double = CDbl(numericEnterTime.Value)
+                If checkBoxCGStocks.Checked = False Then
+                    _val *= -1
+                End If
+                ' Weather and stocks both go to the "stocks-n-weather" composition.
+                m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "weather::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
+            Catch ex As Exception
+                checkBoxCGStocks.Enabled = False
+            End Try
+        End If
+    End Sub
+
+    Private Sub buttonCGBrowseStocks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseStocks.Click
+        Dim _dlgOpen As New OpenFileDialog
+        _dlgOpen.InitialDirectory = m_sDemoPath
+        _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
+        If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
+            Try
+                Dim _val As Double = CDbl(numericEnterTime.Value)
+                If checkBoxCGStocks.Checked = False Then
+                    _val *= -1
+                End If
+                m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "stocks::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
+            Catch ex As Exception
+                checkBoxCGStocks.Enabled = False
+            End Try
+        End If
+    End Sub
+
+    Private Sub buttonCGBrowseNews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseNews.Click
+        Dim _dlgOpen As New OpenFileDialog
+        _dlgOpen.InitialDirectory = m_sDemoPath
+        _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
+        If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
+            Try
+                Dim _val As Double = CDbl(numericEnterTime.Value)
+                If checkBoxCGNews.Checked = False Then
+                    _val *= -1
+                End If
+                m_objMLCharGen.CompositionsDisplay("news", "news::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
+            Catch ex As Exception
+                checkBoxCGNews.Enabled = False
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Opens the CG window on the one character generator of this form, then refreshes its lists.
+    ''' </summary>
+    Private Sub buttonCGConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGConfig.Click
+        m_formCG.m_pMLCharGen = m_objMLCharGen
+        ' Hiding first lets the window be shown again with this form as owner.
+        m_formCG.Hide()
+        m_formCG.Show(Me)
+        m_formCG.UpdateList()
+        m_formCG.UpdateCompositionsList()
     End Sub
 #End Region
 

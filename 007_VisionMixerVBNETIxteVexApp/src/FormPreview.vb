@@ -54,11 +54,11 @@ Public Partial Class FormPreview
         Dim lCount As Integer = 0
         comboVidDevice.Items.Clear()
         Try
-            m_objMGPreview.GetAvailableDeviceCount(lCount, eMGDeviceType.eDeviceVideoOutput)
+            m_objMGPreview.GetAvailableDeviceCount(lCount, MGCORELib.eMGDeviceType.eDeviceVideoOutput)
 
             For i = 0 To lCount - 1
                 Dim str As String
-                m_objMGPreview.GetDeviceName(i, str, eMGDeviceType.eDeviceVideoOutput)
+                m_objMGPreview.GetDeviceName(i, str, MGCORELib.eMGDeviceType.eDeviceVideoOutput)
                 comboVidDevice.Items.Add(str)
             Next
         Catch ex As System.Exception
@@ -68,11 +68,11 @@ Public Partial Class FormPreview
         comboAudDevice.Items.Clear()
         lCount = 0
         Try
-            m_objMGPreview.GetAvailableDeviceCount(lCount, eMGDeviceType.eDeviceAudioOutput)
+            m_objMGPreview.GetAvailableDeviceCount(lCount, MGCORELib.eMGDeviceType.eDeviceAudioOutput)
 
             For i = 0 To lCount - 1
                 Dim str As String
-                m_objMGPreview.GetDeviceName(i, str, eMGDeviceType.eDeviceAudioOutput)
+                m_objMGPreview.GetDeviceName(i, str, MGCORELib.eMGDeviceType.eDeviceAudioOutput)
                 comboAudDevice.Items.Add(str)
             Next
         Catch ex As System.Exception
@@ -103,6 +103,28 @@ Public Partial Class FormPreview
                 labelPosOrg.Text = "Original Pos: " & DBL2String(dblTime)
             End If
         End If
+    End Sub
+
+    Private Sub FormPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The preview object must exist before FillDeviceList, which queries it.
+        Try
+            m_objMGPreview = New MGCORELib.CoMGPreviewClass()
+        Catch ex As System.Exception
+            MessageBox.Show("Error create MG Preview Object:" & vbLf & vbLf & ex.ToString(), "MGPreview Demo")
+            Me.Close()
+            Return
+        End Try
+        AddHandler m_objMGPreview.OnEvent, AddressOf m_objMGPreview_OnEvent
+
+        FillDeviceList()
+
+        ' comboBoxDI_SelectedIndexChanged casts the selected item back to the enum.
+        comboBoxDI.Items.Clear()
+        For Each eDI As MGCORELib.eMGPreviewDeinterlace In [Enum].GetValues(GetType(MGCORELib.eMGPreviewDeinterlace))
+            comboBoxDI.Items.Add(eDI)
+        Next
+
+        InitPreview()
     End Sub
 
     Private Delegate Sub m_objMGPreview_OnEvent_Callback(ByVal _lEventCode As Integer, ByVal _lParam1 As Integer, ByVal _lParam2 As Integer, ByVal _lExtParam As Integer)
@@ -172,7 +194,8 @@ Public Partial Class FormPreview
             ' Changing the master mode needs a full Close, Init and Start.
             m_objMGPreview.Close()
             m_objMGPreview.Init(CType(m_pMGSrcObject, Object), "MG Preview")
-            m_objMGPreview.Start(Bool2Int(checkBoxMaster.Checked))
+            ' Master starts with -1, as in InitPreview.
+            m_objMGPreview.Start(-Bool2Int(checkBoxMaster.Checked))
         Catch ex As System.Exception
         End Try
     End Sub
