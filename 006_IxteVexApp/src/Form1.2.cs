@@ -42,6 +42,73 @@ namespace IxteVexApp
 		}
 
 		/// <summary>
+		/// Creates the mixer, its interface views, the helper forms and the character generators,
+		/// and fills the selectors before timerStart opens the start dialog.
+		/// </summary>
+		private void Form1_Load(object sender, System.EventArgs e)
+		{
+			// The interface views are casts of the one mixer object.
+			m_objVideoMixer = new VelneLor.CoIxteVexClass();
+			m_pMLVideoMixer = (VelneLor.IMLVideoMixer)m_objVideoMixer;
+			m_pMLVideoMixerScene = (VelneLor.IMLVideoMixerScene)m_objVideoMixer;
+			((VelneLor.IMGEvents_Event)m_objVideoMixer).OnEvent += new VelneLor.IMGEvents_OnEventEventHandler(VideoMixer_OnEvent);
+
+			try
+			{
+				// The mixed output shows in panelPreview and stream n in panelStream(n+1).
+				m_objVideoMixer.SetOutputWindow(0, panelPreview.Handle.ToInt32(), 0);
+				m_objVideoMixer.SetStreamPreviewWindow(0, panelStream1.Handle.ToInt32());
+				m_objVideoMixer.SetStreamPreviewWindow(1, panelStream2.Handle.ToInt32());
+				m_objVideoMixer.SetStreamPreviewWindow(2, panelStream3.Handle.ToInt32());
+				m_objVideoMixer.SetStreamPreviewWindow(3, panelStream4.Handle.ToInt32());
+			}
+			catch(Exception exp)
+			{
+			}
+
+			m_formChroma = new FormChromaKey();
+			m_formAudMixer = new FormAudMixer();
+			m_formMixRect = new FormMixRect();
+			m_formMixRect.m_pForm1 = this;
+			m_formAddFile = new FormChangeStream();
+			m_formCG = new FormCG();
+
+			// Entry 0 of comboBoxCG_Channel ("Output Channel") is m_objMLCharGen; entries 1..4 are
+			// the per-stream generators that InitVidMixer attaches.
+			m_objMLCharGen = new MLCHARGENLib.CoMLCharGenClass();
+			m_arrMLCharGenChannels = new MLCHARGENLib.CoMLCharGenClass[4];
+			for(int i=0; i<4; i++)
+				m_arrMLCharGenChannels[i] = new MLCHARGENLib.CoMLCharGenClass();
+			try
+			{
+				// Stream -1 is the mixed output.
+				m_objVideoMixer.SetTargetStream(-1);
+				m_objVideoMixer.AddFilter(VelneLor.eMGFilterType.eMGFILTER_OUTPUT, (object)m_objMLCharGen, "CG Filter");
+			}
+			catch(Exception exp)
+			{
+			}
+			comboBoxCG_Channel.SelectedIndex = 0;
+
+			comboBoxKeyInput.Items.Clear();
+			foreach(object objInput in Enum.GetValues(typeof(MGDECKLINKLib.eMGDeckLinkVidInput)))
+				comboBoxKeyInput.Items.Add(objInput);
+			if(comboBoxKeyInput.Items.Count > 0)
+				comboBoxKeyInput.SelectedIndex = 0;
+			comboBoxKeyType.SelectedIndex = 0;
+
+			FillResolution();
+			FillTransitionsList();
+			UpdateSinkSelector();
+			UpdateVidDeviceSelector(0, false);
+			UpdateAudDeviceSelector(0, false);
+			UpdateDeviceList();
+			UpdateAudio();
+			UpdateDemoMode();
+			UpdateCheckState();
+		}
+
+		/// <summary>
 		/// Runs once after start-up: the timer is disabled first so that the modal dialog cannot
 		/// trigger it again.
 		/// </summary>
@@ -834,8 +901,8 @@ namespace IxteVexApp
 						if( (nNewState != 0) != (nState != 0))
 						{
 							m_pMLVideoMixer.EnableStream(nStream, nNewState);
-							// Audio mute follows the video enable flag with the same value.
-							m_objVideoMixer.MuteAudio(nStream, nNewState);
+							// The stream's audio is muted while its video is disabled.
+							m_objVideoMixer.MuteAudio(nStream, nNewState != 0 ? 0 : 1);
 						}
 					}
 				}

@@ -628,9 +628,9 @@ namespace IxteVexApp
                     // create list view item
                     System.Windows.Forms.ListViewItem item =
                         listScene.Items.Add(strSceneName, 2);
-                    // Only scenes below Z get an Alt+letter label: A for the first scene, B for
-                    // the second, and so on. From the 25th scene on the column is blank.
-                    if ((ushort)(VK_A + i) < VK_Z)
+                    // Scenes up to Z get an Alt+letter label: A for the first scene, B for the
+                    // second, and so on. From the 27th scene on the column is blank.
+                    if ((ushort)(VK_A + i) <= VK_Z)
                     {
                         item.SubItems.Add("Alt+" + (char)(VK_A + i));
                     }

@@ -360,9 +360,9 @@ namespace IxteVexApp
 			comboRes.Items.Add(new CResInfo(1440, 1080, 16, 9, 
 				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 29.97, "1440x1080@29.97 HD1080 (HDV NTSC)"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9,
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 23.976, "1920x1080@25.0 HD1080 23.98p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 23.976, "1920x1080@23.98 HD1080 23.98p"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9,
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 24, "1920x1080@25.0 HD1080 24p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 24, "1920x1080@24.0 HD1080 24p"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9, 
 				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 25, "1920x1080@25.0 HD1080 50i"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9, 
@@ -485,7 +485,7 @@ namespace IxteVexApp
 				MGDECKLINKLib.MG_MLSOURCE_BUFFERS objInBuffers;
 				m_objDLCapture.GetBufferingInfo(out objMuxBuffers, out objInBuffers);
 				labelOutBuffers.Text = "V: " + objInBuffers.nVideoBuffered + "/" + objInBuffers.nVideoBuffers + "/" + objInBuffers.nVideoBuffersUsed + 
-					"\r\nA: " + objInBuffers.nVideoBuffered + "/" + objInBuffers.nVideoBuffers + "/" + objInBuffers.nAudioBuffersUsed + "\r\n";
+					"\r\nA: " + objInBuffers.nAudioBuffered + "/" + objInBuffers.nAudioBuffers + "/" + objInBuffers.nAudioBuffersUsed + "\r\n";
 			}
 			catch (System.Exception)
 			{

@@ -82,7 +82,7 @@ namespace IxteVexApp
                 }
                 catch (Exception ex)
                 {
-                    checkBoxCGStocks.Enabled = false;
+                    checkBoxCGNews.Enabled = false;
                 }
             }
 

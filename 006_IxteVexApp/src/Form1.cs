@@ -325,6 +325,13 @@ namespace IxteVexApp
         private FormCG m_formCG;
         private string m_sDemoPath;
         private bool m_bOwnUpdateRect = false;
+        /// <summary>
+        /// Virtual-key codes of the letters A and Z (the scene hot keys Alt+A ... Alt+Z), and the
+        /// reference-time units (100 ns) per second that IMediaSeeking positions are counted in.
+        /// </summary>
+        private const int VK_A = 0x41;
+        private const int VK_Z = 0x5A;
+        private const long REFTIME = 10000000;
         #endregion
 
 
