@@ -32,21 +32,6 @@ namespace MGCORELib
 		public event VelneLor.IMGEvents_OnEventEventHandler OnEvent;
 #pragma warning restore 67
 
-		// What the preview holds, read back by the tests.
-		public object Source { get { return m_objSource; } }
-		public string SourceName { get { return CoMGObjectInfoClass.NameOf(m_objSource); } }
-		public string ObjectName { get { return m_strName; } }
-		/// <summary>The value passed to Start: -1 live (master clock), otherwise 0 or 1.</summary>
-		public int StartMode { get { return m_nStartMode; } }
-		public bool VideoEnabled { get { return m_bVideo; } }
-		public bool AudioEnabled { get { return m_bAudio; } }
-		public bool KeepAspectOn { get { return m_bKeepAspect; } }
-		public bool FullScreenOn { get { return m_bFullScreen; } }
-		public int OutputWindow { get { return m_hwndOutput; } }
-		public string VideoDevice { get { return m_strVideoDevice; } }
-		public string AudioDevice { get { return m_strAudioDevice; } }
-		public double GetVolume(int nChannel) { return m_arrVolume[nChannel]; }
-
 		static string[] Devices(eMGDeviceType eType)
 		{
 			return eType == eMGDeviceType.DEVTYPE_AUDIO

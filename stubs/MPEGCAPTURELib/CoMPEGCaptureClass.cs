@@ -29,16 +29,6 @@ namespace MPEGCAPTURELib
 		readonly Stopwatch m_watchCapture = new Stopwatch();
 		TimeSpan m_tsFileStart;
 
-		// What the capture holds, read back by the tests.
-		public object Source { get { return m_objSource; } }
-		public bool Capturing { get { return m_eState == eMGState.STATE_RUNNING; } }
-		public bool DirectConnect { get { return m_bDirectConnect; } }
-		public eMPEG_StreamType StreamType { get { return m_props.eStreamType; } }
-		/// <summary>The file being written while capturing, else the last one written.</summary>
-		public string CurrentFile { get { return m_strCurrentFile; } }
-		/// <summary>Every file created since the object was made.</summary>
-		public List<string> Files { get { return new List<string>(m_listFiles); } }
-
 		public void GetInfo(out MGO_INFO pInfo)
 		{
 			pInfo = new MGO_INFO();

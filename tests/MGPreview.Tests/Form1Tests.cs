@@ -27,7 +27,14 @@ namespace MGPreview.Tests
 			Directory.Delete(m_dir, true);
 		}
 
-		static T C<T>(Form1 form, string name) { return Ui.Field<T>(form, name); }
+		static T C<T>(object obj, string name) { return Ui.Field<T>(obj, name); }
+
+		/// <summary>The name under which the sink list shows the object that the preview is connected to.</summary>
+		static string SourceName(Form1 form, CoMGPreviewClass preview)
+		{
+			object source = C<object>(preview, "m_objSource");
+			return C<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Single(item => ReferenceEquals(item.Tag, source)).Text;
+		}
 		static CoMGPreviewClass Preview(Form1 form) { return C<CoMGPreviewClass>(form, "m_objMGPreview"); }
 		static CoMPEGCaptureClass Capture(Form1 form) { return C<CoMPEGCaptureClass>(form, "m_objMPEGCapturing"); }
 
@@ -101,12 +108,12 @@ namespace MGPreview.Tests
 
 				CoMGPreviewClass preview = Preview(form);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(preview));
-				Assert.Equal("Studio B", preview.SourceName);
-				Assert.Equal("Screen 2", preview.VideoDevice);
-				Assert.Equal("Headphones", preview.AudioDevice);
-				Assert.Equal(1, preview.StartMode);
-				Assert.Equal(C<Panel>(form, "panelPreview").Handle.ToInt32(), preview.OutputWindow);
-				Assert.Same(preview.Source, Capture(form).Source);
+				Assert.Equal("Studio B", SourceName(form, preview));
+				Assert.Equal("Screen 2", C<string>(preview, "m_strVideoDevice"));
+				Assert.Equal("Headphones", C<string>(preview, "m_strAudioDevice"));
+				Assert.Equal(1, C<int>(preview, "m_nStartMode"));
+				Assert.Equal(C<Panel>(form, "panelPreview").Handle.ToInt32(), C<int>(preview, "m_hwndOutput"));
+				Assert.Same(C<object>(preview, "m_objSource"), C<object>(Capture(form), "m_objSource"));
 				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_INIT, State(Capture(form)));
 				Assert.True(C<Button>(form, "buttonDisconnect").Enabled);
 				Assert.True(C<Panel>(form, "panelMPEG").Enabled);
@@ -138,11 +145,11 @@ namespace MGPreview.Tests
 				Connect(form, 0);
 				CoMGPreviewClass preview = Preview(form);
 				C<CheckBox>(form, "checkKeepAspect").Checked = true;
-				Assert.True(preview.KeepAspectOn);
+				Assert.True(C<bool>(preview, "m_bKeepAspect"));
 				C<CheckBox>(form, "checkBoxAudio").Checked = false;
-				Assert.False(preview.AudioEnabled);
+				Assert.False(C<bool>(preview, "m_bAudio"));
 				C<CheckBox>(form, "checkBoxVideo").Checked = false;
-				Assert.False(preview.VideoEnabled);
+				Assert.False(C<bool>(preview, "m_bVideo"));
 			});
 		}
 
@@ -154,9 +161,9 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				C<Button>(form, "buttonFullScreen").PerformClick();
-				Assert.True(Preview(form).FullScreenOn);
+				Assert.True(C<bool>(Preview(form), "m_bFullScreen"));
 				Ui.Raise(C<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
-				Assert.False(Preview(form).FullScreenOn);
+				Assert.False(C<bool>(Preview(form), "m_bFullScreen"));
 			});
 		}
 
@@ -185,12 +192,12 @@ namespace MGPreview.Tests
 				StartCapture(form, "take.ts", 2);
 
 				CoMPEGCaptureClass capture = Capture(form);
-				Assert.True(capture.Capturing);
-				Assert.Equal(eMPEG_StreamType.MLMUX_TRANSP_STREAM, capture.StreamType);
-				Assert.True(capture.DirectConnect);
-				Assert.Equal(m_dir, Path.GetDirectoryName(capture.CurrentFile));
-				Assert.Matches(@"^take_\d{8}_\d{6}\.ts$", Path.GetFileName(capture.CurrentFile));
-				Assert.True(File.Exists(capture.CurrentFile));
+				Assert.True((State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
+				Assert.Equal(eMPEG_StreamType.MLMUX_TRANSP_STREAM, C<MG_MPEG2_PROPS>(capture, "m_props").eStreamType);
+				Assert.True(C<bool>(capture, "m_bDirectConnect"));
+				Assert.Equal(m_dir, Path.GetDirectoryName(C<string>(capture, "m_strCurrentFile")));
+				Assert.Matches(@"^take_\d{8}_\d{6}\.ts$", Path.GetFileName(C<string>(capture, "m_strCurrentFile")));
+				Assert.True(File.Exists(C<string>(capture, "m_strCurrentFile")));
 				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
 				Assert.True(C<Label>(form, "labelMPEG").Visible);
 				Assert.False(C<Button>(form, "buttonStart").Enabled);
@@ -226,9 +233,9 @@ namespace MGPreview.Tests
 				C<Button>(form, "buttonSwitch").PerformClick();
 
 				CoMPEGCaptureClass capture = Capture(form);
-				Assert.Equal(new[] { "take.mpg", "take_2.mpg" }, capture.Files.Select(Path.GetFileName));
-				Assert.True(File.Exists(capture.CurrentFile));
-				Assert.True(capture.Capturing);
+				Assert.Equal(new[] { "take.mpg", "take_2.mpg" }, C<System.Collections.Generic.List<string>>(capture, "m_listFiles").Select(Path.GetFileName));
+				Assert.True(File.Exists(C<string>(capture, "m_strCurrentFile")));
+				Assert.True((State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
 			});
 		}
 
@@ -242,7 +249,7 @@ namespace MGPreview.Tests
 				StartCapture(form, "take.mpg", 1);
 				C<Button>(form, "buttonStop").PerformClick();
 
-				Assert.False(Capture(form).Capturing);
+				Assert.False((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
 				Assert.False(C<Label>(form, "labelMPEG").Visible);
 				Assert.True(C<Button>(form, "buttonStart").Enabled);
 				Assert.True(C<Button>(form, "buttonProps").Enabled);
@@ -250,7 +257,7 @@ namespace MGPreview.Tests
 				Assert.False(C<Button>(form, "buttonSwitch").Enabled);
 				Assert.True(C<CheckBox>(form, "checkBoxDirect").Enabled);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
-				Assert.Equal("Studio A", Preview(form).SourceName);
+				Assert.Equal("Studio A", SourceName(form, Preview(form)));
 			});
 		}
 
@@ -279,11 +286,11 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 1);
 				C<CheckBox>(form, "checkBoxLive").Checked = true;
-				Assert.Equal(-1, Preview(form).StartMode);
+				Assert.Equal(-1, C<int>(Preview(form), "m_nStartMode"));
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
-				Assert.Equal("Studio B", Preview(form).SourceName);
+				Assert.Equal("Studio B", SourceName(form, Preview(form)));
 				C<CheckBox>(form, "checkBoxLive").Checked = false;
-				Assert.Equal(1, Preview(form).StartMode);
+				Assert.Equal(1, C<int>(Preview(form), "m_nStartMode"));
 			});
 		}
 
@@ -298,13 +305,13 @@ namespace MGPreview.Tests
 				slider.Value = 40;
 				Ui.Raise(slider, "OnScroll", EventArgs.Empty);
 				Assert.Equal("40%", C<Label>(form, "labelAudioVolume").Text);
-				Assert.Equal(0.7, Preview(form).GetVolume(0), 6);
-				Assert.Equal(0.7, Preview(form).GetVolume(1), 6);
+				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[0], 6);
+				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[1], 6);
 
 				// The other settings send the same volume again.
 				Preview(form).SetAudioVolume(0, 0, 1.0);
 				C<CheckBox>(form, "checkKeepAspect").Checked = true;
-				Assert.Equal(0.7, Preview(form).GetVolume(0), 6);
+				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[0], 6);
 			});
 		}
 
@@ -318,10 +325,10 @@ namespace MGPreview.Tests
 				C<CheckBox>(form, "checkBoxVideo").Checked = false;
 				Connect(form, 1);
 
-				Assert.Equal("Studio B", Preview(form).SourceName);
-				Assert.Same(Preview(form).Source, Capture(form).Source);
+				Assert.Equal("Studio B", SourceName(form, Preview(form)));
+				Assert.Same(C<object>(Preview(form), "m_objSource"), C<object>(Capture(form), "m_objSource"));
 				// Init would have switched the video on again.
-				Assert.False(Preview(form).VideoEnabled);
+				Assert.False(C<bool>(Preview(form), "m_bVideo"));
 			});
 		}
 
@@ -333,8 +340,8 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
-				Assert.Equal(eMPEG_StreamType.MLMUX_PROG_STREAM, Capture(form).StreamType);
-				Assert.Equal("take.mpg", Path.GetFileName(Capture(form).CurrentFile));
+				Assert.Equal(eMPEG_StreamType.MLMUX_PROG_STREAM, C<MG_MPEG2_PROPS>(Capture(form), "m_props").eStreamType);
+				Assert.Equal("take.mpg", Path.GetFileName(C<string>(Capture(form), "m_strCurrentFile")));
 			});
 		}
 
@@ -347,7 +354,7 @@ namespace MGPreview.Tests
 				Connect(form, 0);
 				C<CheckBox>(form, "checkBoxCapture_w_Preview").Checked = true;
 				StartCapture(form, "take.mpg", 1);
-				Assert.True(Capture(form).Capturing);
+				Assert.True((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 			});
 		}
@@ -361,7 +368,7 @@ namespace MGPreview.Tests
 				Connect(form, 0);
 				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
 				C<Button>(form, "buttonStart").PerformClick();
-				Assert.False(Capture(form).Capturing);
+				Assert.False((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
 				Assert.True(C<Button>(form, "buttonStart").Enabled);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 			});
