@@ -53,18 +53,12 @@ namespace IxteVexApp
 			m_pMLVideoMixerScene = (VelneLor.IMLVideoMixerScene)m_objVideoMixer;
 			((VelneLor.IMGEvents_Event)m_objVideoMixer).OnEvent += new VelneLor.IMGEvents_OnEventEventHandler(VideoMixer_OnEvent);
 
-			try
-			{
-				// The mixed output shows in panelPreview and stream n in panelStream(n+1).
-				m_objVideoMixer.SetOutputWindow(0, panelPreview.Handle.ToInt32(), 0);
-				m_objVideoMixer.SetStreamPreviewWindow(0, panelStream1.Handle.ToInt32());
-				m_objVideoMixer.SetStreamPreviewWindow(1, panelStream2.Handle.ToInt32());
-				m_objVideoMixer.SetStreamPreviewWindow(2, panelStream3.Handle.ToInt32());
-				m_objVideoMixer.SetStreamPreviewWindow(3, panelStream4.Handle.ToInt32());
-			}
-			catch(Exception exp)
-			{
-			}
+			// The mixed output shows in panelPreview and stream n in panelStream(n+1).
+			m_objVideoMixer.SetOutputWindow(0, panelPreview.Handle.ToInt32(), 0);
+			m_objVideoMixer.SetStreamPreviewWindow(0, panelStream1.Handle.ToInt32());
+			m_objVideoMixer.SetStreamPreviewWindow(1, panelStream2.Handle.ToInt32());
+			m_objVideoMixer.SetStreamPreviewWindow(2, panelStream3.Handle.ToInt32());
+			m_objVideoMixer.SetStreamPreviewWindow(3, panelStream4.Handle.ToInt32());
 
 			m_formChroma = new FormChromaKey();
 			m_formAudMixer = new FormAudMixer();
@@ -79,15 +73,6 @@ namespace IxteVexApp
 			m_arrMLCharGenChannels = new MLCHARGENLib.CoMLCharGenClass[4];
 			for(int i=0; i<4; i++)
 				m_arrMLCharGenChannels[i] = new MLCHARGENLib.CoMLCharGenClass();
-			try
-			{
-				// Stream -1 is the mixed output.
-				m_objVideoMixer.SetTargetStream(-1);
-				m_objVideoMixer.AddFilter(VelneLor.eMGFilterType.eMGFILTER_OUTPUT, (object)m_objMLCharGen, "CG Filter");
-			}
-			catch(Exception exp)
-			{
-			}
 			comboBoxCG_Channel.SelectedIndex = 0;
 
 			comboBoxKeyInput.Items.Clear();
