@@ -7,15 +7,15 @@ using Stubs;
 
 namespace AVICAPTURELib
 {
-	public class CoAVICaptureClass
+	public class CoAVICaptureClass : StubCapture
 	{
 		string m_strFileName;
 		int m_nFileMode;
 		string m_strVideoCodec;
-		object m_objSource;
-		string m_strName;
-		bool m_bRunning;
-		DateTime m_dtStart;
+
+		public CoAVICaptureClass() : base("AVI capture")
+		{
+		}
 
 		public void SetFileName(string bsFileName, int nMode)
 		{
@@ -28,37 +28,11 @@ namespace AVICAPTURELib
 			m_strVideoCodec = bsCodec;
 		}
 
-		public void Init(object pSource, string bsName)
+		protected override void Starting()
 		{
-			if (pSource == null)
-				throw new ArgumentNullException("pSource");
-			m_objSource = pSource;
-			m_strName = bsName;
-		}
-
-		public void Start(int nMode)
-		{
-			if (m_objSource == null)
-				throw new InvalidOperationException("The AVI capture is not initialised");
 			if (string.IsNullOrEmpty(m_strFileName))
 				throw new InvalidOperationException("No file name is set");
 			File.Create(m_strFileName).Close();
-			m_bRunning = true;
-			m_dtStart = DateTime.UtcNow;
-			StubObjects.SetRunning(this, m_strName, true);
-		}
-
-		public void Stop()
-		{
-			m_bRunning = false;
-			StubObjects.SetRunning(this, m_strName, false);
-		}
-
-		public void Close()
-		{
-			Stop();
-			m_objSource = null;
-			m_strName = null;
 		}
 	}
 }

@@ -6,15 +6,14 @@ using Stubs;
 
 namespace DVCAPTURELib
 {
-	public class CoDVFileCaptureClass
+	public class CoDVFileCaptureClass : StubCapture
 	{
 		string m_strFileName;
 		int m_nFileMode;
-		object m_objSource;
-		string m_strName;
-		bool m_bRunning;
-		DateTime m_dtStart;
-		TimeSpan m_tsDuration;
+
+		public CoDVFileCaptureClass() : base("DV file capture")
+		{
+		}
 
 		public void SetFileName(string bsFileName, int nMode)
 		{
@@ -22,52 +21,18 @@ namespace DVCAPTURELib
 			m_nFileMode = nMode;
 		}
 
-		public void Init(object pSource, string bsName)
+		protected override void Starting()
 		{
-			if (pSource == null)
-				throw new ArgumentNullException("pSource");
-			m_objSource = pSource;
-			m_strName = bsName;
-		}
-
-		public void Start(int nMode)
-		{
-			if (m_objSource == null)
-				throw new InvalidOperationException("The DV file capture is not initialised");
 			if (string.IsNullOrEmpty(m_strFileName))
 				throw new InvalidOperationException("No file name is set");
 			File.Create(m_strFileName).Close();
-			m_bRunning = true;
-			m_dtStart = DateTime.UtcNow;
-			m_tsDuration = TimeSpan.Zero;
-			StubObjects.SetRunning(this, m_strName, true);
-		}
-
-		public void Stop()
-		{
-			if (m_bRunning)
-				m_tsDuration = DateTime.UtcNow - m_dtStart;
-			m_bRunning = false;
-			StubObjects.SetRunning(this, m_strName, false);
-		}
-
-		public void Close()
-		{
-			Stop();
-			m_objSource = null;
-			m_strName = null;
-			m_tsDuration = TimeSpan.Zero;
 		}
 
 		/// <summary>The duration is the time since Start (kept at Stop), in frames of 25 a second.</summary>
 		public void GetStatistics(out MG_CAPTURE_STAT pStat)
 		{
-			TimeSpan tsDuration = m_bRunning ? DateTime.UtcNow - m_dtStart : m_tsDuration;
 			pStat = new MG_CAPTURE_STAT();
-			pStat.currentDuration.nHours = (int)tsDuration.TotalHours;
-			pStat.currentDuration.nMinutes = tsDuration.Minutes;
-			pStat.currentDuration.nSeconds = tsDuration.Seconds;
-			pStat.currentDuration.nFrames = tsDuration.Milliseconds * 25 / 1000;
+			TimeCode(Duration, out pStat.currentDuration.nHours, out pStat.currentDuration.nMinutes, out pStat.currentDuration.nSeconds, out pStat.currentDuration.nFrames);
 		}
 	}
 }

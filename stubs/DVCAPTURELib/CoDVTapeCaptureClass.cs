@@ -6,13 +6,13 @@ using Stubs;
 
 namespace DVCAPTURELib
 {
-	public class CoDVTapeCaptureClass
+	public class CoDVTapeCaptureClass : StubCapture
 	{
 		string m_strDevice;
-		object m_objSource;
-		string m_strName;
-		bool m_bRunning;
-		DateTime m_dtStart;
+
+		public CoDVTapeCaptureClass() : base("DV capture")
+		{
+		}
 
 		static string[] Devices()
 		{
@@ -39,36 +39,10 @@ namespace DVCAPTURELib
 			m_strDevice = bsName;
 		}
 
-		public void Init(object pSource, string bsName)
+		protected override void Starting()
 		{
-			if (pSource == null)
-				throw new ArgumentNullException("pSource");
-			m_objSource = pSource;
-			m_strName = bsName;
-		}
-
-		public void Start(int nMode)
-		{
-			if (m_objSource == null)
-				throw new InvalidOperationException("The DV capture is not initialised");
 			if (m_strDevice == null)
 				throw new InvalidOperationException("No DV device is selected");
-			m_bRunning = true;
-			m_dtStart = DateTime.UtcNow;
-			StubObjects.SetRunning(this, m_strName, true);
-		}
-
-		public void Stop()
-		{
-			m_bRunning = false;
-			StubObjects.SetRunning(this, m_strName, false);
-		}
-
-		public void Close()
-		{
-			Stop();
-			m_objSource = null;
-			m_strName = null;
 		}
 	}
 }

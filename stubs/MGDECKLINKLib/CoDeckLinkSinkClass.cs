@@ -7,18 +7,19 @@ using Stubs;
 
 namespace MGDECKLINKLib
 {
-	public class CoDeckLinkSinkClass
+	public class CoDeckLinkSinkClass : StubCapture
 	{
 		string m_strDevice;
 		int m_nLine;
-		object m_objSource;
-		string m_strName;
-		bool m_bRunning;
 
 		bool m_bAlphaBlend;
 		int m_nAlphaBlendMode;
 		int m_nAlphaLevel = 255;
 		eMGDeckLinkVidInput m_eVideoInput = eMGDeckLinkVidInput.SDI;
+
+		public CoDeckLinkSinkClass() : base("DeckLink sink")
+		{
+		}
 
 		static string[] Devices()
 		{
@@ -77,35 +78,10 @@ namespace MGDECKLINKLib
 			m_nLine = nIndex;
 		}
 
-		public void Init(object pSource, string bsName)
+		protected override void Starting()
 		{
-			if (pSource == null)
-				throw new ArgumentNullException("pSource");
-			m_objSource = pSource;
-			m_strName = bsName;
-		}
-
-		public void Start(int nMode)
-		{
-			if (m_objSource == null)
-				throw new InvalidOperationException("The DeckLink sink is not initialised");
 			if (m_strDevice == null)
 				throw new InvalidOperationException("No DeckLink device is selected");
-			m_bRunning = true;
-			StubObjects.SetRunning(this, m_strName, true);
-		}
-
-		public void Stop()
-		{
-			m_bRunning = false;
-			StubObjects.SetRunning(this, m_strName, false);
-		}
-
-		public void Close()
-		{
-			Stop();
-			m_objSource = null;
-			m_strName = null;
 		}
 
 		/// <summary>Turns keying off (a method: the library has no AlphaBlendModeOff property).</summary>

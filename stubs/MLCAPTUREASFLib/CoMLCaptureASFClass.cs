@@ -8,17 +8,12 @@ using Stubs;
 
 namespace MLCAPTUREASFLib
 {
-	public class CoMLCaptureASFClass
+	public class CoMLCaptureASFClass : StubCapture
 	{
 		PUBLISH_PROPS m_publishProps;
 		ASF_PROPS m_asfProps;
-		object m_objSource;
-		string m_strName;
-		bool m_bRunning;
-		DateTime m_dtStart;
-		TimeSpan m_tsDuration;
 
-		public CoMLCaptureASFClass()
+		public CoMLCaptureASFClass() : base("Windows Media capture")
 		{
 			m_publishProps.bsFileName = "";
 			m_publishProps.bsServerURL = "";
@@ -41,51 +36,17 @@ namespace MLCAPTUREASFLib
 			m_asfProps = pProps;
 		}
 
-		public void Init(object pSource, string bsName)
+		protected override void Starting()
 		{
-			if (pSource == null)
-				throw new ArgumentNullException("pSource");
-			m_objSource = pSource;
-			m_strName = bsName;
-		}
-
-		public void Start(int nMode)
-		{
-			if (m_objSource == null)
-				throw new InvalidOperationException("The Windows Media capture is not initialised");
 			if (m_publishProps.bFileCapture != 0 && !string.IsNullOrEmpty(m_publishProps.bsFileName))
 				File.Create(m_publishProps.bsFileName).Close();
-			m_bRunning = true;
-			m_dtStart = DateTime.UtcNow;
-			m_tsDuration = TimeSpan.Zero;
-			StubObjects.SetRunning(this, m_strName, true);
-		}
-
-		public void Stop()
-		{
-			if (m_bRunning)
-				m_tsDuration = DateTime.UtcNow - m_dtStart;
-			m_bRunning = false;
-			StubObjects.SetRunning(this, m_strName, false);
-		}
-
-		public void Close()
-		{
-			Stop();
-			m_objSource = null;
-			m_strName = null;
-			m_tsDuration = TimeSpan.Zero;
 		}
 
 		/// <summary>The duration is the time since Start (kept at Stop), in frames of 25 a second.</summary>
 		public void GetStatistics(out MG_CAPTURE_STAT pStat)
 		{
-			TimeSpan tsDuration = m_bRunning ? DateTime.UtcNow - m_dtStart : m_tsDuration;
 			pStat = new MG_CAPTURE_STAT();
-			pStat.currentDuration.nHours = (int)tsDuration.TotalHours;
-			pStat.currentDuration.nMinutes = tsDuration.Minutes;
-			pStat.currentDuration.nSeconds = tsDuration.Seconds;
-			pStat.currentDuration.nFrames = tsDuration.Milliseconds * 25 / 1000;
+			TimeCode(Duration, out pStat.currentDuration.nHours, out pStat.currentDuration.nMinutes, out pStat.currentDuration.nSeconds, out pStat.currentDuration.nFrames);
 		}
 	}
 }

@@ -12,8 +12,6 @@ namespace MPEGCAPTURELib
 {
 	public class CoMPEGCaptureClass
 	{
-		const double FramesPerSecond = 25.0;
-
 		eMGState m_eState = eMGState.STATE_NULL;
 		object m_objSource;
 		string m_strName;
@@ -184,10 +182,7 @@ namespace MPEGCAPTURELib
 		static MG_TIMECODE TimeCode(TimeSpan ts)
 		{
 			MG_TIMECODE tc = new MG_TIMECODE();
-			tc.nHours = (int)ts.TotalHours;
-			tc.nMinutes = ts.Minutes;
-			tc.nSeconds = ts.Seconds;
-			tc.nFrames = (int)(ts.Milliseconds * FramesPerSecond / 1000);
+			StubCapture.TimeCode(ts, out tc.nHours, out tc.nMinutes, out tc.nSeconds, out tc.nFrames);
 			return tc;
 		}
 	}
