@@ -5,6 +5,7 @@ using System.Text.RegularExpressions;
 using System.Windows.Forms;
 using MGCORELib;
 using MPEGCAPTURELib;
+using TestUi;
 using Xunit;
 
 namespace MGPreview.Tests

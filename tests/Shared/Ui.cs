@@ -5,7 +5,7 @@ using System.Runtime.ExceptionServices;
 using System.Threading;
 using System.Windows.Forms;
 
-namespace MGPreview.Tests
+namespace TestUi
 {
 	/// <summary>
 	/// Drives the program's forms as a user would: each test body runs on a UI thread of its own, forms are shown
@@ -14,7 +14,7 @@ namespace MGPreview.Tests
 	/// </summary>
 	static class Ui
 	{
-		/// <summary>Runs the body on a new STA thread; forms left open are disposed; exceptions come back here.</summary>
+		/// <summary>Runs the body on a new STA thread; its forms left open are disposed; exceptions come back here.</summary>
 		public static void Run(Action body)
 		{
 			Exception error = null;
@@ -24,7 +24,7 @@ namespace MGPreview.Tests
 				catch (Exception ex) { error = ex; }
 				finally
 				{
-					foreach (Form form in Application.OpenForms.Cast<Form>().ToList())
+					foreach (Form form in Application.OpenForms.Cast<Form>().Where(f => !f.InvokeRequired).ToList())
 						form.Dispose();
 				}
 			});
@@ -32,7 +32,8 @@ namespace MGPreview.Tests
 			thread.IsBackground = true;
 			thread.Start();
 			if (!thread.Join(TimeSpan.FromSeconds(60)))
-				throw new TimeoutException("The UI thread did not finish (a dialog left open?)");
+				throw new TimeoutException("The UI thread did not finish (a dialog left open?): "
+					+ string.Join(", ", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + " '" + f.Text + "'")));
 			if (error != null)
 				ExceptionDispatchInfo.Capture(error).Throw();
 		}
@@ -57,8 +58,8 @@ namespace MGPreview.Tests
 		}
 
 		/// <summary>
-		/// Handles the next modal dialog that the code opens: once it shows, handle gets it and must close it (see
-		/// Accept). If handle throws, the dialog is closed and the test fails with that exception.
+		/// Handles the next modal dialog that the code opens on this thread (the last one opened, when dialogs are
+		/// nested): once it shows, handle gets it and must close it (see Accept). If handle throws, the dialog is closed and the test fails with that exception.
 		/// </summary>
 		public static void OnNextDialog(Action<Form> handle)
 		{
@@ -66,7 +67,7 @@ namespace MGPreview.Tests
 			timer.Interval = 50;
 			timer.Tick += (s, e) =>
 			{
-				Form dialog = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Modal && f.Visible);
+				Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(f => f.Modal && f.Visible && !f.InvokeRequired);
 				if (dialog == null)
 					return;
 				timer.Dispose();
@@ -86,9 +87,19 @@ namespace MGPreview.Tests
 			((IButtonControl)dialog.AcceptButton).PerformClick();
 		}
 
-		/// <summary>Types the file name into a file dialog (Mono's own), picks the file type (1-based) and accepts.</summary>
+		/// <summary>
+		/// Types the file name into a file dialog (Mono's own), picks the file type (1-based) and accepts. The dialog
+		/// opens in the folder it used last (kept in ~/.mono/mwf_config, shared by every program and test run) and
+		/// refuses to accept while that folder is gone, so it is moved first to a folder that stays and holds no
+		/// pictures (it makes thumbnails of pictures on a thread that can outlive it and bring the process down); the
+		/// full path is typed.
+		/// </summary>
 		public static void SaveAs(Form fileDialog, string path, int filterIndex)
 		{
+			string folder = System.IO.Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "file-dialog-tests")).FullName;
+			Control view = fileDialog.Controls.Cast<Control>().First(c => c.GetType().Name == "MWFFileView");
+			view.GetType().GetMethod("ChangeDirectory", new Type[] { typeof(object), typeof(string) })
+				.Invoke(view, new object[] { null, folder });
 			ComboBox[] combos = fileDialog.Controls.OfType<ComboBox>().ToArray();
 			combos.First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text = path;
 			combos.First(c => c.GetType() == typeof(ComboBox) && c.DropDownStyle == ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1;
