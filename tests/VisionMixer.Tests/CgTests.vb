@@ -1,0 +1,155 @@
+Imports Microsoft.Win32
+Imports VisionMixerVBNET.IxteVexApp
+
+''' <summary>
+''' Job 11, the character generator: the template folder and demo mode come from the registry (Form1.9.vb), which the
+''' tests set for the test's folder and restore afterwards.
+''' </summary>
+Public Class CgTests
+    Inherits DeskTests
+
+    Const FullTemplate As String = "cg-template 1" & vbLf & "logo|logo-1|Logo" & vbLf & "title|title-1" & vbLf & "news|news-1" & vbLf &
+        "stocks-n-weather|sw-1" & vbLf & "banner|banner-1" & vbLf
+
+    Public Sub New()
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(CgKey)
+            key.SetValue("DemoPath", m_dir)
+        End Using
+    End Sub
+
+    Private Shared Function Generator(ByVal form As Form1) As MLCHARGENLib.CoMLCharGenClass
+        Return C(Of MLCHARGENLib.CoMLCharGenClass)(form, "m_objMLCharGen")
+    End Function
+
+    ''' <summary>The stand-in's record of one composition: shown, and the properties text it was last given.</summary>
+    Private Shared Function Shown(ByVal form As Form1, ByVal name As String) As Tuple(Of Boolean, String)
+        Dim comp As Object = Ui.Field(Of IList)(Generator(form), "m_listCompositions").Cast(Of Object)().Single(Function(c) Ui.Field(Of String)(c, "m_strName") = name)
+        Return Tuple.Create(Ui.Field(Of Boolean)(comp, "m_bShown"), Ui.Field(Of String)(comp, "m_strProps"))
+    End Function
+
+    Private Shared Sub LoadTemplate(ByVal form As Form1, ByVal name As String)
+        Dim combo As ComboBox = C(Of ComboBox)(form, "comboBoxCGDemoFile")
+        combo.SelectedIndex = combo.Items.IndexOf(name)
+        Click(form, "buttonCGLoad")
+    End Sub
+
+    <Fact>
+    Public Sub TemplateFromTheFolderEnablesAndDrivesItsCompositions()
+        NewFile("show.ml-cgc", FullTemplate)
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     Assert.Equal({"show.ml-cgc", "<Browse>"}, C(Of ComboBox)(form, "comboBoxCGDemoFile").Items.Cast(Of String)())
+                     Assert.True(C(Of Panel)(form, "panelTemplate").Enabled)
+                     Assert.False(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                     LoadTemplate(form, "show.ml-cgc")
+                     For Each box As String In {"checkBoxCGLogo", "checkBoxCGTitle", "checkBoxCGNews", "checkBoxCGStocks"}
+                         Assert.True(C(Of CheckBox)(form, box).Enabled, box)
+                     Next
+                     Assert.True(C(Of Button)(form, "buttonCGShowBanner").Enabled)
+
+                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
+                     Assert.Equal(Tuple.Create(True, ""), Shown(form, "logo"))
+                     C(Of TextBox)(form, "textBoxTitle").Text = "Hello"
+                     C(Of CheckBox)(form, "checkBoxCGTitle").Checked = True
+                     Assert.Equal(Tuple.Create(True, "title::text='Hello'"), Shown(form, "title"))
+                     C(Of TextBox)(form, "textBoxTitle").Text = "Bye"
+                     Click(form, "buttonCGChangeTitle")
+                     Assert.Equal(Tuple.Create(True, "title::text='Bye'"), Shown(form, "title"))
+                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = False
+                     Assert.False(Shown(form, "logo").Item1)
+
+                     C(Of TextBox)(form, "textBoxBannerTitle").Text = "Flash"
+                     C(Of TextBox)(form, "textBoxBannerContent").Text = "one" & vbCrLf & "two" & vbTab & "three"
+                     Click(form, "buttonCGShowBanner")
+                     Assert.Equal(Tuple.Create(True, "banner-title::text='Flash' banner-content::text='one<br/>two<tab/>three'"), Shown(form, "banner"))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseSendsTheNewsStocksAndWeatherFiles()
+        NewFile("show.ml-cgc", FullTemplate)
+        Dim news As String = NewFile("news.txt", "Headline")
+        Dim stocks As String = NewFile("stocks.txt", "ABC 1.0")
+        Dim weather As String = NewFile("weather.txt", "Sunny")
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     LoadTemplate(form, "show.ml-cgc")
+                     C(Of CheckBox)(form, "checkBoxCGNews").Checked = True
+                     Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseNews"), Sub(d) Ui.ChooseFile(d, news))
+                     Assert.Equal(Tuple.Create(True, "news::content='" & news & "'"), Shown(form, "news"))
+                     Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseStocks"), Sub(d) Ui.ChooseFile(d, stocks))
+                     Assert.Equal(Tuple.Create(False, "stocks::content='" & stocks & "'"), Shown(form, "stocks-n-weather"))
+                     C(Of CheckBox)(form, "checkBoxCGStocks").Checked = True
+                     Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseWeather"), Sub(d) Ui.ChooseFile(d, weather))
+                     Assert.Equal(Tuple.Create(True, "weather::content='" & weather & "'"), Shown(form, "stocks-n-weather"))
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CgWindowAndPropertyPageShowTheLoadedCompositions()
+        NewFile("show.ml-cgc", FullTemplate)
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     LoadTemplate(form, "show.ml-cgc")
+                     Click(form, "buttonCGConfig")
+                     Dim window As FormCG = C(Of FormCG)(form, "m_formCG")
+                     Assert.True(window.Visible)
+                     Assert.Equal({"logo|logo-1", "title|title-1", "news|news-1", "stocks-n-weather|sw-1", "banner|banner-1"},
+                                  Rows(C(Of ListView)(window, "listViewCompositions")))
+                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
+                     Dim page As String = Ui.WhileDialog(Sub() Click(form, "buttonCGShowPP"), Sub(d) Ui.Accept(d))
+                     Assert.Contains("Template: " & m_dir, page)
+                     Assert.Contains("logo [logo-1] - Logo", page)
+                     Assert.Contains("shown, enter 0.5 s", page)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DemoModeFromTheRegistryLocksTheTemplatePanel()
+        NewFile("show.ml-cgc", FullTemplate)
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(CgKey)
+            key.SetValue("DemoMode", 1)
+        End Using
+        RunMixer(Sub(form)
+                     Assert.True(C(Of CheckBox)(form, "checkBoxCGDemo").Checked)
+                     Assert.False(C(Of Panel)(form, "panelTemplate").Enabled)
+                     Assert.False(C(Of Button)(form, "buttonCGConfig").Enabled)
+                     Assert.False(C(Of Button)(form, "buttonCGShowPP").Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ABadTemplateShowsTheLoadErrorAndKeepsTheCompositionsLoaded()
+        NewFile("show.ml-cgc", FullTemplate)
+        NewFile("bad.ml-cgc", "logo|logo-1" & vbLf)
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     LoadTemplate(form, "show.ml-cgc")
+                     Dim shown As String = AnswerTo(Sub() LoadTemplate(form, "bad.ml-cgc"), "OK")
+                     Assert.StartsWith("Error load configuration file:", shown)
+                     Dim count As Integer
+                     Generator(form).CompositionsGetCount(count)
+                     Assert.Equal(5, count)
+                     Assert.True(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACgBoxWhoseCompositionIsGoneDisablesItself()
+        NewFile("show.ml-cgc", FullTemplate)
+        Dim titleOnly As String = NewFile("title.ml-cgs", "cg-template 1" & vbLf & "title" & vbLf)
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     LoadTemplate(form, "show.ml-cgc")
+                     ' A template loaded in the CG window does not update the main window's boxes.
+                     Click(form, "buttonCGConfig")
+                     Dim window As FormCG = C(Of FormCG)(form, "m_formCG")
+                     Ui.WhileDialog(Sub() Click(window, "buttonBrowse"), Sub(d) Ui.ChooseFile(d, titleOnly))
+                     Assert.Single(C(Of ListView)(window, "listViewCompositions").Items)
+                     Dim logo As CheckBox = C(Of CheckBox)(form, "checkBoxCGLogo")
+                     Assert.True(logo.Enabled)
+                     logo.Checked = True
+                     Assert.False(logo.Enabled)
+                 End Sub)
+    End Sub
+End Class
