@@ -34,6 +34,10 @@ namespace TestUi
 			if (!thread.Join(TimeSpan.FromSeconds(60)))
 				throw new TimeoutException("The UI thread did not finish (a dialog left open?): "
 					+ string.Join(", ", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + " '" + f.Text + "'")));
+			// The fonts and images the forms leave behind are freed now, while no UI thread runs: libgdiplus aborts the
+			// process when it frees them at exit, after it has shut down.
+			GC.Collect();
+			GC.WaitForPendingFinalizers();
 			if (error != null)
 				ExceptionDispatchInfo.Capture(error).Throw();
 		}

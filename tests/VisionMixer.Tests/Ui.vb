@@ -39,6 +39,10 @@ Friend Module Ui
         If Not thread.Join(TimeSpan.FromSeconds(60)) Then
             Throw New TimeoutException("The UI thread did not finish (a dialog left open?)")
         End If
+        ' The fonts and images the forms leave behind are freed now, while no UI thread runs: libgdiplus aborts the
+        ' process when it frees them at exit, after it has shut down.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         If s_error IsNot Nothing Then err = s_error
         If err IsNot Nothing Then ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
@@ -133,13 +137,15 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Types the path into a file dialog (Mono's own) and accepts it. The dialog is first taken to the file's folder,
-    ''' since Mono starts in the last folder any program used, and that folder may be gone.
+    ''' Types the full path into a file dialog (Mono's own) and accepts it. The dialog is first taken to a folder that
+    ''' stays and holds no pictures, since Mono starts in the last folder any program used, which may be gone, and makes
+    ''' thumbnails of pictures on a thread that can outlive the dialog and bring the process down.
     ''' </summary>
     Public Sub ChooseFile(ByVal fileDialog As Form, ByVal path As String)
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "file-dialog-tests")).FullName
         Dim view As Object = Field(Of Object)(Field(Of Object)(fileDialog, "owner"), "mwfFileView")
-        view.GetType().GetMethod("ChangeDirectory", Flags, Nothing, {GetType(Object), GetType(String)}, Nothing).Invoke(view, {Nothing, IO.Path.GetDirectoryName(path)})
-        fileDialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = IO.Path.GetFileName(path)
+        view.GetType().GetMethod("ChangeDirectory", Flags, Nothing, {GetType(Object), GetType(String)}, Nothing).Invoke(view, {Nothing, folder})
+        fileDialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
         Accept(fileDialog)
     End Sub
 
