@@ -189,12 +189,12 @@ Partial Public Class Form1
                 Dim bstrName, bstrDescription As String
                 m_pMLVideoMixerScene.GetSceneInfo(nIndex, bstrName, bstrDescription)
 
-                ' ChrW(65 + nIndex) < "Z"c gives scenes 0 to 24 the hotkeys Alt+A to Alt+Y. Scene
-                ' 25 onwards gets an empty hotkey column.
+                ' ChrW(65 + nIndex) <= "Z"c gives scenes 0 to 25 the hotkeys Alt+A to Alt+Z. Scene
+                ' 26 onwards gets an empty hotkey column.
                 Dim lvi As System.Windows.Forms.ListViewItem = listScene.Items.Add(bstrName, 2)
 
                 'assign hotkeys
-                If ChrW(65 + nIndex) < "Z"c Then
+                If ChrW(65 + nIndex) <= "Z"c Then
                     lvi.SubItems.Add("Alt+" & ChrW(65 + nIndex))
                 Else
                     lvi.SubItems.Add("")

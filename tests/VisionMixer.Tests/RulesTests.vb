@@ -69,18 +69,18 @@ Public Class RulesTests
     End Sub
 
     <Fact>
-    Public Sub SceneHotkeysRunFromAltAToAltYAndSelectOnlyListedScenes()
+    Public Sub SceneHotkeysRunFromAltAToAltZAndSelectOnlyListedScenes()
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     For i As Integer = 1 To 25
+                     For i As Integer = 1 To 26
                          Mixer(form).AddCurrentScene("S" & i, "")
                      Next
-                     AddScene(form, "S26", "last")
+                     AddScene(form, "S27", "last")
                      Dim scenes As String() = Rows(C(Of ListView)(form, "listScene"))
-                     Assert.Equal(26, scenes.Length)
+                     Assert.Equal(27, scenes.Length)
                      Assert.Equal("S1|Alt+A|", scenes(0))
-                     Assert.Equal("S25|Alt+Y|", scenes(24))
-                     Assert.Equal("S26||last", scenes(25))
+                     Assert.Equal("S26|Alt+Z|", scenes(25))
+                     Assert.Equal("S27||last", scenes(26))
                  End Sub)
         RunMixer(Sub(form)
                      Mix(form, 2)
