@@ -459,58 +459,36 @@ Partial Public Class Form1
         checkBoxCGTitle_CheckedChanged(sender, e)
     End Sub
 
-    ''' <summary>
-    ''' Sends a text file to a composition as its content. The sign of the enter time follows the
-    ''' composition's checkbox, as in the checkbox handlers.
-    ''' </summary>
     Private Sub buttonCGBrowseWeather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseWeather.Click
-        Dim _dlgOpen As New OpenFileDialog
-        _dlgOpen.InitialDirectory = m_sDemoPath
-        _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
-        If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
-            Try
-                Dim _val As Double = CDbl(numericEnterTime.Value)
-                If checkBoxCGStocks.Checked = False Then
-                    _val *= -1
-                End If
-                ' Weather and stocks both go to the "stocks-n-weather" composition.
-                m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "weather::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
-            Catch ex As Exception
-                checkBoxCGStocks.Enabled = False
-            End Try
-        End If
+        ' Weather and stocks both go to the "stocks-n-weather" composition.
+        BrowseCGContent("stocks-n-weather", "weather", checkBoxCGStocks)
     End Sub
 
     Private Sub buttonCGBrowseStocks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseStocks.Click
-        Dim _dlgOpen As New OpenFileDialog
-        _dlgOpen.InitialDirectory = m_sDemoPath
-        _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
-        If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
-            Try
-                Dim _val As Double = CDbl(numericEnterTime.Value)
-                If checkBoxCGStocks.Checked = False Then
-                    _val *= -1
-                End If
-                m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "stocks::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
-            Catch ex As Exception
-                checkBoxCGStocks.Enabled = False
-            End Try
-        End If
+        BrowseCGContent("stocks-n-weather", "stocks", checkBoxCGStocks)
     End Sub
 
     Private Sub buttonCGBrowseNews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonCGBrowseNews.Click
+        BrowseCGContent("news", "news", checkBoxCGNews)
+    End Sub
+
+    ''' <summary>
+    ''' Sends a text file to a composition as the content of its part. The sign of the enter time
+    ''' follows the composition's checkbox, as in the checkbox handlers; a failure disables it.
+    ''' </summary>
+    Private Sub BrowseCGContent(ByVal sComposition As String, ByVal sPart As String, ByVal checkBoxComp As CheckBox)
         Dim _dlgOpen As New OpenFileDialog
         _dlgOpen.InitialDirectory = m_sDemoPath
         _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
         If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
             Try
                 Dim _val As Double = CDbl(numericEnterTime.Value)
-                If checkBoxCGNews.Checked = False Then
+                If checkBoxComp.Checked = False Then
                     _val *= -1
                 End If
-                m_objMLCharGen.CompositionsDisplay("news", "news::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
+                m_objMLCharGen.CompositionsDisplay(sComposition, sPart & "::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
             Catch ex As Exception
-                checkBoxCGNews.Enabled = False
+                checkBoxComp.Enabled = False
             End Try
         End If
     End Sub
