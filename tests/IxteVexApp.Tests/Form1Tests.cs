@@ -836,6 +836,25 @@ namespace IxteVexApp.Tests
 		}
 
 		[Fact]
+		public void CGWindowListsTheTemplateFolderAndTheLoadedCompositions()
+		{
+			File.Delete(Path.Combine(m_cgDir, "bad.ml-cgc"));
+			File.WriteAllText(Path.Combine(m_cgDir, "lower.ml-cgc"), "cg-template 1\ntitle|title-1\nbanner|banner-1\n");
+			Run(form =>
+			{
+				Select(Combo(form, "comboBoxCGDemoFile"), "lower.ml-cgc");
+				Click(form, "buttonCGLoad");
+				Click(form, "buttonCGConfig");
+				FormCG window = C<FormCG>(form, "m_formCG");
+				Assert.Equal(new[] { "full.ml-cgc", "lower.ml-cgc" }, C<ListBox>(window, "listBoxFiles").Items.Cast<string>().OrderBy(s => s));
+				ListView compositions = C<ListView>(window, "listViewCompositions");
+				Assert.Equal(2, compositions.Items.Count);
+				Assert.Equal(new[] { "title", "title-1" }, Row(compositions, 0));
+				Assert.Equal(new[] { "banner", "banner-1" }, Row(compositions, 1));
+			});
+		}
+
+		[Fact]
 		public void CGButtonWidensTheWindowForTheGeneratorAndNarrowsItAgain()
 		{
 			Run(form =>

@@ -349,7 +349,7 @@ namespace IxteVexApp.Tests
 				Assert.True(C<CheckBox>(form, "checkBoxCGLogo").Enabled);
 				Assert.True(C<CheckBox>(form, "checkBoxCGStocks").Enabled);
 
-				// The CG window loads another template into the same generator; the main window's boxes stay.
+				// Another template is loaded into the same generator behind the main window; its boxes stay until used.
 				C<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen").CompositionsLoadAll(Path.Combine(m_cgDir, "lower.ml-cgc"), 0);
 				C<CheckBox>(form, "checkBoxCGLogo").Checked = true;
 				Assert.False(C<CheckBox>(form, "checkBoxCGLogo").Enabled);

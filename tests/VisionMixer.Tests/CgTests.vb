@@ -86,14 +86,16 @@ Public Class CgTests
     End Sub
 
     <Fact>
-    Public Sub CgWindowAndPropertyPageShowTheLoadedCompositions()
+    Public Sub CgWindowAndPropertyPageShowTheTemplateFolderAndTheLoadedCompositions()
         NewFile("show.ml-cgc", FullTemplate)
+        NewFile("other.ml-cgc", FullTemplate)
         RunMixer(Sub(form)
                      Mix(form, 1)
                      LoadTemplate(form, "show.ml-cgc")
                      Click(form, "buttonCGConfig")
                      Dim window As FormCG = C(Of FormCG)(form, "m_formCG")
                      Assert.True(window.Visible)
+                     Assert.Equal({"other.ml-cgc", "show.ml-cgc"}, C(Of ListBox)(window, "listBoxFiles").Items.Cast(Of String)().OrderBy(Function(n) n))
                      Assert.Equal({"logo|logo-1", "title|title-1", "news|news-1", "stocks-n-weather|sw-1", "banner|banner-1"},
                                   Rows(C(Of ListView)(window, "listViewCompositions")))
                      C(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
@@ -131,25 +133,6 @@ Public Class CgTests
                      Generator(form).CompositionsGetCount(count)
                      Assert.Equal(5, count)
                      Assert.True(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
-                 End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ACgBoxWhoseCompositionIsGoneDisablesItself()
-        NewFile("show.ml-cgc", FullTemplate)
-        Dim titleOnly As String = NewFile("title.ml-cgs", "cg-template 1" & vbLf & "title" & vbLf)
-        RunMixer(Sub(form)
-                     Mix(form, 1)
-                     LoadTemplate(form, "show.ml-cgc")
-                     ' A template loaded in the CG window does not update the main window's boxes.
-                     Click(form, "buttonCGConfig")
-                     Dim window As FormCG = C(Of FormCG)(form, "m_formCG")
-                     Ui.WhileDialog(Sub() Click(window, "buttonBrowse"), Sub(d) Ui.ChooseFile(d, titleOnly))
-                     Assert.Single(C(Of ListView)(window, "listViewCompositions").Items)
-                     Dim logo As CheckBox = C(Of CheckBox)(form, "checkBoxCGLogo")
-                     Assert.True(logo.Enabled)
-                     logo.Checked = True
-                     Assert.False(logo.Enabled)
                  End Sub)
     End Sub
 End Class
