@@ -23,7 +23,6 @@ namespace VelneLor {
     public enum eMGState {
         eMGSTATE_NULL = 0,
         eStop = 0,
-        eMGPaused = 1,
         eMGSTATE_INIT = 2,
         eMGRunning = 2,
     }
@@ -63,8 +62,6 @@ namespace VelneLor {
 
     public enum eMGCaptureFields {
         MGCAPTURE_FIELDS_AUTO = 0,
-        MGCAPTURE_FIELDS_TOP = 1,
-        MGCAPTURE_FIELDS_BOTTOM = 2,
     }
 
     public enum eMGStreamType {
@@ -77,7 +74,6 @@ namespace VelneLor {
     }
 
     public enum eMGFilterType {
-        eMGFILTER_INPUT = 0,
         eMGFILTER_OUTPUT = 1,
     }
 
@@ -122,8 +118,6 @@ namespace VelneLor {
     }
 
     public enum eVM_LostShow {
-        eVM_LOST_BLACK = 0,
-        eVM_LOST_LAST_FRAME = 1,
     }
 
     /// <summary>
@@ -143,16 +137,13 @@ namespace VelneLor {
 
     [System.Flags]
     public enum eVM_Process {
-        ePROCESS_NONE = 0,
         ePROCESS_FLIP_VERT = 1,
         ePROCESS_FLIP_HORZ = 2,
     }
 
     public enum AM_SEEKING_SeekingFlags {
         AM_SEEKING_NoPositioning = 0,
-        AM_SEEKING_AbsolutePositioning = 1,
         AM_SEEKING_RelativePositioning = 2,
-        AM_SEEKING_IncrementalPositioning = 3,
     }
 
     [StructLayout(LayoutKind.Sequential, Pack=4)]

@@ -205,6 +205,15 @@ SaveDone:
     m_objMLCharGen = New MLCHARGENLib.CoMLCharGenClass()
     m_formCG = New FormCG()
 
+    ' The DeckLink key inputs are the values of eMGDeckLinkVidInput; UpdateOutputDevice casts the
+    ' selected item back to that type.
+    For Each _eInput As Object In [Enum].GetValues(GetType(MGDECKLINKLib.eMGDeckLinkVidInput))
+      comboBoxKeyInput.Items.Add(_eInput)
+    Next
+    If comboBoxKeyInput.Items.Count > 0 Then
+      comboBoxKeyInput.SelectedIndex = 0
+    End If
+
     FillResolution()
     FillTransitionsList()
 

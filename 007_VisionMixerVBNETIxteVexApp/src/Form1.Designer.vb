@@ -1506,14 +1506,6 @@ Partial Public Class Form1
         Me.comboBoxKeyInput.Name = "comboBoxKeyInput"
         Me.comboBoxKeyInput.Size = New System.Drawing.Size(88, 21)
         Me.comboBoxKeyInput.TabIndex = 120
-        ' The DeckLink key inputs are the values of eMGDeckLinkVidInput; UpdateOutputDevice casts the
-        ' selected item back to that type.
-        For Each _eInput As Object In [Enum].GetValues(GetType(MGDECKLINKLib.eMGDeckLinkVidInput))
-            Me.comboBoxKeyInput.Items.Add(_eInput)
-        Next
-        If Me.comboBoxKeyInput.Items.Count > 0 Then
-            Me.comboBoxKeyInput.SelectedIndex = 0
-        End If
         '
         'labelOutBuffers
         '

@@ -100,10 +100,11 @@ namespace MPEGCAPTURELib
 			m_eState = eMGState.STATE_RUNNING;
 		}
 
+		/// <summary>Does nothing when the capture is not running.</summary>
 		public void Stop()
 		{
 			if (m_eState != eMGState.STATE_RUNNING)
-				throw new InvalidOperationException("The capture is not running");
+				return;
 			m_watchCapture.Stop();
 			m_eState = eMGState.STATE_INIT;
 		}

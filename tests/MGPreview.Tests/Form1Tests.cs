@@ -122,18 +122,24 @@ namespace MGPreview.Tests
 		}
 
 		[Fact]
-		public void DisconnectClosesThePreviewAndTheCapture()
+		public void DisconnectDuringACaptureClosesThePreviewAndTheCaptureAndStopGivesStartBack()
 		{
 			Ui.Run(() =>
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
+				StartCapture(form, "take.mpg", 1);
 				C<Button>(form, "buttonDisconnect").PerformClick();
 
 				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
 				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_NULL, State(Capture(form)));
 				Assert.False(C<Button>(form, "buttonDisconnect").Enabled);
 				Assert.False(C<Panel>(form, "panelMPEG").Enabled);
+
+				Connect(form, 0);
+				C<Button>(form, "buttonStop").PerformClick();
+				Assert.True(C<Button>(form, "buttonStart").Enabled);
+				Assert.False(C<Button>(form, "buttonStop").Enabled);
 			});
 		}
 

@@ -693,19 +693,29 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub SnapshotReportsNoSuccessWhenTheBitmapCannotBeCaptured()
-        ' Under 64-bit Mono the bitmap handle does not fit in the Integer the capture returns, so the capture fails.
+    Public Sub SnapshotSavesTheOutputOrOpensNoSaveDialogWhenTheCaptureFails()
+        Dim bitmap As String = Path.Combine(m_dir, "snap.bmp")
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     Dim opened As Form = Nothing
+                     Dim captures As Boolean
+                     Try
+                         Dim handle As Integer
+                         Mixer(form).CaptureBitmap(handle, 0)
+                         captures = True
+                     Catch ex As Exception
+                         ' 64-bit: the bitmap handle does not fit in the Integer.
+                         captures = False
+                     End Try
+                     Dim asked As Boolean = False
                      Ui.OnNextDialog(Sub(d)
-                                         opened = d
-                                         d.Close()
+                                         asked = True
+                                         Ui.ChooseFile(d, bitmap)
                                      End Sub)
                      Click(form, "buttonBitmap")
                      Ui.Wait(300)
-                     Assert.Null(opened)
-                     Assert.Empty(Directory.GetFiles(m_dir))
+                     Assert.Equal(captures, asked)
+                     Assert.Equal(captures, File.Exists(bitmap))
+                     Assert.False(form.IsDisposed)
                  End Sub)
     End Sub
 End Class
