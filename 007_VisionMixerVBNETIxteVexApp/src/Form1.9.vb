@@ -397,45 +397,38 @@ Partial Public Class Form1
     End Sub
 
     Private Sub checkBoxCGTitle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGTitle.CheckedChanged
-        Try
-            Dim _val As Double = CDbl(numericEnterTime.Value)
-            If checkBoxCGTitle.Checked = False Then
-                _val *= -1
-            End If
-            ' An empty title sends no text override. Otherwise the text goes as title::text='...'.
-            ' The text is sent on every call, so calling this again updates it without changing
-            ' visibility.
-            Dim sCGText As String = textBoxTitle.Text
-            If sCGText <> "" Then
-                sCGText = "title::text='" & sCGText & "'"
-            End If
-            m_objMLCharGen.CompositionsDisplay("title", sCGText, _val, 0, CDbl(numericEnterTime.Value))
-        Catch ex As Exception
-            checkBoxCGTitle.Enabled = False
-        End Try
+        ' An empty title sends no text override. Otherwise the text goes as title::text='...'.
+        ' The text is sent on every call, so calling this again updates it without changing
+        ' visibility.
+        Dim sCGText As String = textBoxTitle.Text
+        If sCGText <> "" Then
+            sCGText = "title::text='" & sCGText & "'"
+        End If
+        DisplayCGComposition("title", sCGText, checkBoxCGTitle)
     End Sub
 
     Private Sub checkBoxCGStocks_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGStocks.CheckedChanged
-        Try
-            Dim _val As Double = CDbl(numericEnterTime.Value)
-            If checkBoxCGStocks.Checked = False Then
-                _val *= -1
-            End If
-            m_objMLCharGen.CompositionsDisplay("stocks-n-weather", "", _val, 0, CDbl(numericEnterTime.Value))
-        Catch ex As Exception
-            checkBoxCGStocks.Enabled = False
-        End Try
+        DisplayCGComposition("stocks-n-weather", "", checkBoxCGStocks)
     End Sub
 
     Private Sub checkBoxCGNews_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkBoxCGNews.CheckedChanged
+        DisplayCGComposition("news", "", checkBoxCGNews)
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides a composition with the given properties text as its checkbox says: the sign
+    ''' of the enter time carries show or hide, as in checkBoxCGLogo_CheckedChanged. A failure
+    ''' disables the checkbox.
+    ''' </summary>
+    Private Sub DisplayCGComposition(ByVal sComposition As String, ByVal sProps As String, ByVal checkBoxComp As CheckBox)
         Try
             Dim _val As Double = CDbl(numericEnterTime.Value)
-            If checkBoxCGNews.Checked = False Then
+            If checkBoxComp.Checked = False Then
                 _val *= -1
             End If
-            m_objMLCharGen.CompositionsDisplay("news", "", _val, 0, CDbl(numericEnterTime.Value))
+            m_objMLCharGen.CompositionsDisplay(sComposition, sProps, _val, 0, CDbl(numericEnterTime.Value))
         Catch ex As Exception
-            checkBoxCGNews.Enabled = False
+            checkBoxComp.Enabled = False
         End Try
     End Sub
 
@@ -473,23 +466,15 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Sends a text file to a composition as the content of its part. The sign of the enter time
-    ''' follows the composition's checkbox, as in the checkbox handlers; a failure disables it.
+    ''' Sends a text file to a composition as the content of its part, shown or hidden as the
+    ''' composition's checkbox says.
     ''' </summary>
     Private Sub BrowseCGContent(ByVal sComposition As String, ByVal sPart As String, ByVal checkBoxComp As CheckBox)
         Dim _dlgOpen As New OpenFileDialog
         _dlgOpen.InitialDirectory = m_sDemoPath
         _dlgOpen.Filter = "Text Files (*.txt)|*.txt"
         If _dlgOpen.ShowDialog(Me) = DialogResult.OK Then
-            Try
-                Dim _val As Double = CDbl(numericEnterTime.Value)
-                If checkBoxComp.Checked = False Then
-                    _val *= -1
-                End If
-                m_objMLCharGen.CompositionsDisplay(sComposition, sPart & "::content='" & _dlgOpen.FileName & "'", _val, 0, CDbl(numericEnterTime.Value))
-            Catch ex As Exception
-                checkBoxComp.Enabled = False
-            End Try
+            DisplayCGComposition(sComposition, sPart & "::content='" & _dlgOpen.FileName & "'", checkBoxComp)
         End If
     End Sub
 
