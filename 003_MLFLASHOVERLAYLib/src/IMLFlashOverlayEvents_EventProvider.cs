@@ -323,7 +323,25 @@ namespace MLFLASHOVERLAYLib
 
 		public void Dispose()
 		{
-			Finalize();
+			// Unadvises every sink and releases the connection point, as removing the last handler does.
+			Monitor.Enter(this);
+			try
+			{
+				if (this.m_ConnectionPoint != null)
+				{
+					foreach (IMLFlashOverlayEvents_SinkHelper eventSink_Helper in this.m_aEventSinkHelpers)
+					{
+						this.m_ConnectionPoint.Unadvise(eventSink_Helper.m_dwCookie);
+					}
+					Marshal.ReleaseComObject(this.m_ConnectionPoint);
+					this.m_ConnectionPoint = null;
+					this.m_aEventSinkHelpers = null;
+				}
+			}
+			finally
+			{
+				Monitor.Exit(this);
+			}
 			GC.SuppressFinalize(this);
 		}
 	}

@@ -81,7 +81,18 @@ namespace DSUTILS2Lib
     }
     public void Dispose()
     {
-      Finalize();
+      // Unadvises every sink and releases the connection point, as removing the last handler does.
+      lock(this)
+      {
+        if(null != m_ConnectionPoint)
+        {
+          foreach(IDSGraphEvents_SinkHelper tmpSinkHelper in m_aEventSinkHelpers)
+            m_ConnectionPoint.Unadvise(tmpSinkHelper.m_dwCookie);
+          Marshal.ReleaseComObject(m_ConnectionPoint);
+          m_ConnectionPoint = null;
+          m_aEventSinkHelpers = null;
+        }
+      }
       GC.SuppressFinalize(this);
     }
   }
