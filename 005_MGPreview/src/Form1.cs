@@ -446,7 +446,7 @@ namespace MGPreview
             // saveFileMPEG
             // 
             this.saveFileMPEG.DefaultExt = "ml-tse";
-            this.saveFileMPEG.Filter = "MPEG-2 Program Stream files (*.mpg)|*.mpeg|MPEG-2 Transport Stream files (*.ts)|*" +
+            this.saveFileMPEG.Filter = "MPEG-2 Program Stream files (*.mpg)|*.mpg|MPEG-2 Transport Stream files (*.ts)|*" +
                 ".ts|All Files|*.*";
             // 
             // timerCapture
@@ -561,10 +561,8 @@ namespace MGPreview
 			catch(System.Exception ex)
 			{
 				MessageBox.Show("Error create MG MPEG Capture Object:\n\n" + ex.ToString(), "MGPreview Demo");
-				// Unlike the other two failures, the form stays open. Returning here also skips
-				// creating the preview object and filling the lists, so later calls land in their
-				// empty catches.
-				return;
+				// Capturing is optional: unlike the other two failures, the form stays open and the
+				// preview is still created and the lists filled.
 			}
 
 			try
@@ -779,8 +777,9 @@ namespace MGPreview
 			// Close and delete MG Preview object
 			try
 			{
-				// Only the preview object is closed here; the capture object is not.
 				m_objMGPreview.Close();
+				// A running MPEG-2 capture is stopped and closed with it.
+				m_objMPEGCapturing.Close();
 			}
 			catch(System.Exception) {}
 		}
@@ -937,9 +936,10 @@ namespace MGPreview
 					checkBoxDirect.Enabled = false;
 				}
 			}
-			catch(System.Exception)
+			catch(System.Exception ex)
 			{
 				labelMPEG.Visible = false;
+				MessageBox.Show("Error start MPEG Capture:\n\n" + ex.ToString(), "MGPreview Demo");
 			}
 		}
 

@@ -265,6 +265,12 @@ namespace MGPreview.Tests
 				Assert.True(C<CheckBox>(form, "checkBoxDirect").Enabled);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 				Assert.Equal("Studio A", SourceName(form, Preview(form)));
+
+				// Closing the window during a capture stops it too.
+				StartCapture(form, "take2.mpg", 1);
+				CoMPEGCaptureClass capture = Capture(form);
+				form.Close();
+				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_NULL, State(capture));
 			});
 		}
 
