@@ -210,7 +210,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Routes the selected entry to the DV or DeckLink sink by m_nType. Any exception, including an
-    ''' empty selection, is swallowed by the outer Try, leaving the label as it was.
+    ''' empty selection, unchecks the output, which closes both sinks and hides the label, and is
+    ''' shown.
     ''' </summary>
     Private Sub UpdateOutputDevice()
         Try
@@ -260,7 +261,9 @@ Partial Public Class Form1
             Me.labelOutput.Visible = True
             Me.labelOutput.SendToBack()
             Me.labelOutput.BringToFront()
-        Catch
+        Catch exp As Exception
+            Me.checkOutput.Checked = False
+            MessageBox.Show(Me, "Error start output to '" & Me.comboOutput.Text & "'" & Chr(10) & Chr(10) & exp.ToString(), "MediaLooks Vision Mixer")
         End Try
     End Sub
 
@@ -299,17 +302,20 @@ Partial Public Class Form1
     End Sub
 
     Private Sub comboOutput_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboOutput.SelectedIndexChanged
+        ' Unchecking closes the sink of the previous device, and checking again starts the
+        ' selected one.
         If Me.checkOutput.Checked Then
-            UpdateOutputDevice()
+            Me.checkOutput.Checked = False
+            Me.checkOutput.Checked = True
         End If
     End Sub
 
     Private Sub comboBoxKeyType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBoxKeyType.SelectedIndexChanged
-        UpdateOutputDevice()
+        If Me.checkOutput.Checked Then UpdateOutputDevice()
     End Sub
 
     Private Sub comboBoxKeyInput_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBoxKeyInput.SelectedIndexChanged
-        UpdateOutputDevice()
+        If Me.checkOutput.Checked Then UpdateOutputDevice()
     End Sub
 
     ''' <summary>
@@ -359,13 +365,12 @@ Partial Public Class Form1
                 sPublishProps.bFileCapture = CShort(Fix(IIf(Me.checkBoxWMVFile.Checked, 1, 0)))
                 ' With file output checked but no file name, the user is asked for one. Cancelling
                 ' unchecks the box, which re-enters UpdateWMVCapture through
-                ' checkBoxWMVFile_CheckedChanged before this call goes on.
+                ' checkBoxWMVFile_CheckedChanged; that call restarts the capture with the other
+                ' outputs, so this one ends.
                 If ((Me.checkBoxWMVFile.Checked) AndAlso (Me.textBoxWMVFile.Text = "")) Then
                     If (Me.saveFileWMV.ShowDialog(Me) <> (System.Windows.Forms.DialogResult.OK)) Then
                         Me.checkBoxWMVFile.Checked = False
-                        If (Not Me.checkBoxHTTP.Checked AndAlso Not Me.checkBoxMMS.Checked) Then
-                            Exit Sub
-                        End If
+                        Exit Sub
                     End If
                     Me.textBoxWMVFile.Text = Me.saveFileWMV.FileName
                 End If

@@ -587,6 +587,8 @@ Public Class Form1Tests
                      Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
 
                      C(Of ComboBox)(form, "comboBoxKeyInput").SelectedIndex = 1
+                     Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
+                     Assert.False(C(Of Label)(form, "labelOutput").Visible)
                      combo.SelectedIndex = 2
                      C(Of CheckBox)(form, "checkOutput").Checked = True
                      C(Of ComboBox)(form, "comboBoxKeyType").SelectedIndex = 2
@@ -604,8 +606,13 @@ Public Class Form1Tests
                      Ui.Wait(700)
                      Assert.StartsWith("V: 2/8/2", C(Of Label)(form, "labelOutBuffers").Text)
 
-                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     combo.SelectedIndex = 0
                      Assert.False(Ui.Field(Of Boolean)(sink, "m_bRunning"))
+                     Assert.True(Ui.Field(Of Boolean)(dv, "m_bRunning"))
+                     Assert.Equal("Out: DV 1", C(Of Label)(form, "labelOutput").Text)
+
+                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
                      Assert.False(C(Of Label)(form, "labelOutput").Visible)
                  End Sub)
     End Sub

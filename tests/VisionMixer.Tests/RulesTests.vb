@@ -161,6 +161,16 @@ Public Class RulesTests
                      Assert.False(C(Of Label)(form, "labelOutputDV").Visible)
                      Assert.False(C(Of Label)(form, "labelOutputMJPEG").Visible)
                      Assert.Empty(Directory.GetFiles(m_dir))
+
+                     ' With HTTP streaming on, the capture goes on streaming alone.
+                     C(Of CheckBox)(form, "checkBoxHTTP").Checked = True
+                     Ui.WhileDialog(Sub() C(Of CheckBox)(form, "checkBoxWMVFile").Checked = True, Sub(d) d.Close())
+                     Dim asf As MLCAPTUREASFLib.CoMLCaptureASFClass = C(Of MLCAPTUREASFLib.CoMLCaptureASFClass)(form, "m_objASFCapture")
+                     Dim publish As MLCAPTUREASFLib.PUBLISH_PROPS = Ui.Field(Of MLCAPTUREASFLib.PUBLISH_PROPS)(asf, "m_publishProps")
+                     Assert.Equal(0S, publish.bFileCapture)
+                     Assert.Equal(1S, publish.bHTTPStreaming)
+                     Assert.True(Ui.Field(Of Boolean)(asf, "m_bRunning"))
+                     Assert.True(C(Of Label)(form, "labelOutputWMV").Visible)
                  End Sub)
     End Sub
 
