@@ -38,7 +38,9 @@ Public Partial Class FormPreview
             dblFramesDuration = 1 / m_vidProps.dblRate
         End If
 
-        Dim lSeconds As Long = CType(Fix(dblValue), Long)
+        ' The whole seconds are taken at the nearest frame, so a fraction within half a frame of
+        ' the next second carries into it: at 25 fps, 5.99 s gives 00:00:06:00 and not frame 25.
+        Dim lSeconds As Long = CType(Fix(dblValue + dblFramesDuration / 2), Long)
         Dim lHours As Long = lSeconds \ CType(3600, Long)
         Dim lMinutes As Long = CType((lSeconds Mod 3600) \ 60, Long)
         Dim lSeconds2 As Long = lSeconds Mod 60
@@ -63,7 +65,7 @@ Public Partial Class FormPreview
             Next
         Catch ex As System.Exception
         End Try
-        comboVidDevice.SelectedIndex = 0
+        If comboVidDevice.Items.Count > 0 Then comboVidDevice.SelectedIndex = 0
 
         comboAudDevice.Items.Clear()
         lCount = 0
@@ -77,7 +79,7 @@ Public Partial Class FormPreview
             Next
         Catch ex As System.Exception
         End Try
-        comboAudDevice.SelectedIndex = 0
+        If comboAudDevice.Items.Count > 0 Then comboAudDevice.SelectedIndex = 0
 
 
     End Sub

@@ -264,6 +264,21 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PreviewWindowWithoutOutputDevicesOpensAndShowsTheError()
+        Environment.SetEnvironmentVariable("MG_VIDEO_OUTPUTS", ";")
+        Environment.SetEnvironmentVariable("MG_AUDIO_OUTPUTS", ";")
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     Dim shown As String = AnswerTo(Sub() Click(form, "buttonPreview"), "OK")
+                     Assert.StartsWith("Error init or connect MG Preview object:", shown)
+                     Dim preview As FormPreview = Application.OpenForms.OfType(Of FormPreview)().Single()
+                     Assert.True(preview.Visible)
+                     Assert.Empty(C(Of ComboBox)(preview, "comboVidDevice").Items)
+                     preview.Close()
+                 End Sub)
+    End Sub
+
     ' --- 4. Mixing rectangles ---
 
     ''' <summary>Add, then the source drawn on stream 1's panel and the target on the mixed preview.</summary>
