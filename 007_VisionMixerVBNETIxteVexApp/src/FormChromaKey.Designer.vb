@@ -232,6 +232,7 @@ Partial Class FormChromaKey
         'numericDeltaG
         '
         Me.numericDeltaG.Location = New System.Drawing.Point(239, 58)
+        Me.numericDeltaG.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.numericDeltaG.Name = "numericDeltaG"
         Me.numericDeltaG.Size = New System.Drawing.Size(39, 20)
         Me.numericDeltaG.TabIndex = 15
@@ -240,6 +241,7 @@ Partial Class FormChromaKey
         'numericDeltaB
         '
         Me.numericDeltaB.Location = New System.Drawing.Point(239, 85)
+        Me.numericDeltaB.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.numericDeltaB.Name = "numericDeltaB"
         Me.numericDeltaB.Size = New System.Drawing.Size(39, 20)
         Me.numericDeltaB.TabIndex = 17
@@ -282,6 +284,7 @@ Partial Class FormChromaKey
         'numericR
         '
         Me.numericR.Location = New System.Drawing.Point(195, 31)
+        Me.numericR.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.numericR.Name = "numericR"
         Me.numericR.Size = New System.Drawing.Size(39, 20)
         Me.numericR.TabIndex = 23
@@ -289,6 +292,7 @@ Partial Class FormChromaKey
         'numericG
         '
         Me.numericG.Location = New System.Drawing.Point(195, 58)
+        Me.numericG.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.numericG.Name = "numericG"
         Me.numericG.Size = New System.Drawing.Size(39, 20)
         Me.numericG.TabIndex = 24
@@ -296,6 +300,7 @@ Partial Class FormChromaKey
         'numericB
         '
         Me.numericB.Location = New System.Drawing.Point(195, 85)
+        Me.numericB.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.numericB.Name = "numericB"
         Me.numericB.Size = New System.Drawing.Size(39, 20)
         Me.numericB.TabIndex = 25
