@@ -236,8 +236,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub UpdateDemoMode()
-        ' A missing DemoMode value reads as 0, which means demo mode is off.
-        Dim lDemoMode As Integer = CInt(Fix(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen", "DemoMode", 0)))
+        ' A missing DemoMode value reads as 0, which means demo mode is off. A missing key reads as
+        ' Nothing, which also becomes 0.
+        Dim lDemoMode As Integer = CInt(Fix(If(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen", "DemoMode", 0), 0)))
         ' Any positive stored value counts as on.
         checkBoxCGDemo.Checked = CBool(IIf(Fix(lDemoMode) > 0, True, False))
         Dim sDemoPath As String = CStr(Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen", "DemoPath", ""))

@@ -66,6 +66,17 @@ Public Class CgTests
     End Sub
 
     <Fact>
+    Public Sub ATemplateWithoutALogoLocksOnlyTheLogoBox()
+        NewFile("nologo.ml-cgc", "cg-template 1" & vbLf & "title|title-1" & vbLf)
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     LoadTemplate(form, "nologo.ml-cgc")
+                     Assert.False(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                     Assert.True(C(Of CheckBox)(form, "checkBoxCGTitle").Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BrowseSendsTheNewsStocksAndWeatherFiles()
         NewFile("show.ml-cgc", FullTemplate)
         Dim news As String = NewFile("news.txt", "Headline")
