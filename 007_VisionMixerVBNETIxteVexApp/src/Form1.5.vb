@@ -52,7 +52,8 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
-
+            e.NewValue = e.CurrentValue
+            MessageBox.Show(Me, "Enable or disable stream FAILED:" & ControlChars.Lf & ex.ToString, "AlnoDex Vision Mixer")
         End Try
     End Sub
 
@@ -288,13 +289,14 @@ Partial Public Class Form1
             If (dlg.ShowDialog(Me) = DialogResult.OK) Then
                 b.Save(dlg.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
+            b.Dispose()
 
             ptr = New IntPtr(hBitmap)
             ' The handle is released after the managed copy has been saved or discarded.
             Form1.DeleteObject(ptr)
 
         Catch ex As Exception
-
+            MessageBox.Show(Me, "Snapshot FAILED:" & ControlChars.Lf & ex.ToString, "AlnoDex Vision Mixer")
         End Try
 
 

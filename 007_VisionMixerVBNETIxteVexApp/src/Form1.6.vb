@@ -67,8 +67,8 @@ Partial Public Class Form1
             'add mixing rect
             If -1 <> m_nStream Then
 
-                ' A failure anywhere in this block is swallowed. The stream is not enabled, the
-                ' lists are not refreshed and m_bDirty stays unchanged.
+                ' A failure anywhere in this block is shown. The stream is not enabled, the lists
+                ' are not refreshed and m_bDirty stays unchanged.
                 Try
                     Dim pProps As VM_VIDEO_PROPS
                     m_pMLVideoMixer.GetInputProps(m_nStream, pProps)
@@ -111,6 +111,7 @@ Partial Public Class Form1
                     UpdateRectList()
                     m_bDirty = True
                 Catch ex As Exception
+                    MessageBox.Show(Me, "Add mixing rectangle FAILED:" & vbLf & ex.ToString, "AlnoDex Vision Mixer")
                 End Try
             End If
 
@@ -256,6 +257,7 @@ Partial Public Class Form1
                 m_bDirty = True
                 m_formAudMixer.UpdateAudioProperties()
             Catch ex As Exception
+                MessageBox.Show(Me, "Select scene FAILED:" & vbLf & ex.ToString, "AlnoDex Vision Mixer")
             End Try
 
             UpdateDeviceListState()

@@ -715,7 +715,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub SnapshotSavesTheOutputOrOpensNoSaveDialogWhenTheCaptureFails()
+    Public Sub SnapshotSavesTheOutputOrShowsTheErrorWhenTheCaptureFails()
         Dim bitmap As String = Path.Combine(m_dir, "snap.bmp")
         RunMixer(Sub(form)
                      Mix(form, 1)
@@ -728,14 +728,15 @@ Public Class Form1Tests
                          ' 64-bit: the bitmap handle does not fit in the Integer.
                          captures = False
                      End Try
-                     Dim asked As Boolean = False
+                     Dim shown As String = Nothing
                      Ui.OnNextDialog(Sub(d)
-                                         asked = True
-                                         Ui.ChooseFile(d, bitmap)
+                                         shown = Ui.Text(d)
+                                         If captures Then Ui.ChooseFile(d, bitmap) Else Ui.Answer(d, "OK")
                                      End Sub)
                      Click(form, "buttonBitmap")
                      Ui.Wait(300)
-                     Assert.Equal(captures, asked)
+                     If Not captures Then Assert.StartsWith("Snapshot FAILED:", shown)
+                     Assert.NotNull(shown)
                      Assert.Equal(captures, File.Exists(bitmap))
                      Assert.False(form.IsDisposed)
                  End Sub)
