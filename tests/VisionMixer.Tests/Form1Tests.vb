@@ -264,6 +264,21 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PreviewWindowWithoutOutputDevicesOpensAndShowsTheError()
+        Environment.SetEnvironmentVariable("MG_VIDEO_OUTPUTS", ";")
+        Environment.SetEnvironmentVariable("MG_AUDIO_OUTPUTS", ";")
+        RunMixer(Sub(form)
+                     Mix(form, 1)
+                     Dim shown As String = AnswerTo(Sub() Click(form, "buttonPreview"), "OK")
+                     Assert.StartsWith("Error init or connect MG Preview object:", shown)
+                     Dim preview As FormPreview = Application.OpenForms.OfType(Of FormPreview)().Single()
+                     Assert.True(preview.Visible)
+                     Assert.Empty(C(Of ComboBox)(preview, "comboVidDevice").Items)
+                     preview.Close()
+                 End Sub)
+    End Sub
+
     ' --- 4. Mixing rectangles ---
 
     ''' <summary>Add, then the source drawn on stream 1's panel and the target on the mixed preview.</summary>
@@ -587,6 +602,8 @@ Public Class Form1Tests
                      Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
 
                      C(Of ComboBox)(form, "comboBoxKeyInput").SelectedIndex = 1
+                     Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
+                     Assert.False(C(Of Label)(form, "labelOutput").Visible)
                      combo.SelectedIndex = 2
                      C(Of CheckBox)(form, "checkOutput").Checked = True
                      C(Of ComboBox)(form, "comboBoxKeyType").SelectedIndex = 2
@@ -604,8 +621,13 @@ Public Class Form1Tests
                      Ui.Wait(700)
                      Assert.StartsWith("V: 2/8/2", C(Of Label)(form, "labelOutBuffers").Text)
 
-                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     combo.SelectedIndex = 0
                      Assert.False(Ui.Field(Of Boolean)(sink, "m_bRunning"))
+                     Assert.True(Ui.Field(Of Boolean)(dv, "m_bRunning"))
+                     Assert.Equal("Out: DV 1", C(Of Label)(form, "labelOutput").Text)
+
+                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
                      Assert.False(C(Of Label)(form, "labelOutput").Visible)
                  End Sub)
     End Sub
@@ -693,7 +715,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub SnapshotSavesTheOutputOrOpensNoSaveDialogWhenTheCaptureFails()
+    Public Sub SnapshotSavesTheOutputOrShowsTheErrorWhenTheCaptureFails()
         Dim bitmap As String = Path.Combine(m_dir, "snap.bmp")
         RunMixer(Sub(form)
                      Mix(form, 1)
@@ -706,14 +728,15 @@ Public Class Form1Tests
                          ' 64-bit: the bitmap handle does not fit in the Integer.
                          captures = False
                      End Try
-                     Dim asked As Boolean = False
+                     Dim shown As String = Nothing
                      Ui.OnNextDialog(Sub(d)
-                                         asked = True
-                                         Ui.ChooseFile(d, bitmap)
+                                         shown = Ui.Text(d)
+                                         If captures Then Ui.ChooseFile(d, bitmap) Else Ui.Answer(d, "OK")
                                      End Sub)
                      Click(form, "buttonBitmap")
                      Ui.Wait(300)
-                     Assert.Equal(captures, asked)
+                     If Not captures Then Assert.StartsWith("Snapshot FAILED:", shown)
+                     Assert.NotNull(shown)
                      Assert.Equal(captures, File.Exists(bitmap))
                      Assert.False(form.IsDisposed)
                  End Sub)
