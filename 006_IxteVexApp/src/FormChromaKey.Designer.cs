@@ -240,6 +240,11 @@ namespace IxteVexApp
             // numericDeltaG
             // 
             this.numericDeltaG.Location = new System.Drawing.Point(239, 58);
+            this.numericDeltaG.Maximum = new decimal(new int[] {
+            255,
+            0,
+            0,
+            0});
             this.numericDeltaG.Name = "numericDeltaG";
             this.numericDeltaG.Size = new System.Drawing.Size(39, 20);
             this.numericDeltaG.TabIndex = 15;
@@ -253,6 +258,11 @@ namespace IxteVexApp
             // numericDeltaB
             // 
             this.numericDeltaB.Location = new System.Drawing.Point(239, 85);
+            this.numericDeltaB.Maximum = new decimal(new int[] {
+            255,
+            0,
+            0,
+            0});
             this.numericDeltaB.Name = "numericDeltaB";
             this.numericDeltaB.Size = new System.Drawing.Size(39, 20);
             this.numericDeltaB.TabIndex = 17;
@@ -310,6 +320,11 @@ namespace IxteVexApp
             // numericR
             // 
             this.numericR.Location = new System.Drawing.Point(195, 31);
+            this.numericR.Maximum = new decimal(new int[] {
+            255,
+            0,
+            0,
+            0});
             this.numericR.Name = "numericR";
             this.numericR.Size = new System.Drawing.Size(39, 20);
             this.numericR.TabIndex = 23;
@@ -318,6 +333,11 @@ namespace IxteVexApp
             // numericG
             // 
             this.numericG.Location = new System.Drawing.Point(195, 58);
+            this.numericG.Maximum = new decimal(new int[] {
+            255,
+            0,
+            0,
+            0});
             this.numericG.Name = "numericG";
             this.numericG.Size = new System.Drawing.Size(39, 20);
             this.numericG.TabIndex = 24;
@@ -326,6 +346,11 @@ namespace IxteVexApp
             // numericB
             // 
             this.numericB.Location = new System.Drawing.Point(195, 85);
+            this.numericB.Maximum = new decimal(new int[] {
+            255,
+            0,
+            0,
+            0});
             this.numericB.Name = "numericB";
             this.numericB.Size = new System.Drawing.Size(39, 20);
             this.numericB.TabIndex = 25;

@@ -172,7 +172,7 @@ namespace IxteVexApp
                     // The value is 0 when off, 1 when on, and 2 when on with cancel areas
                     // highlighted. The read path decodes the same values.
                     vmKey.bColorCancel = (checkAntiSpill.Checked) ? (checkBoxDebugSpill.Checked ? 2 : 1) : 0;
-                    panelCancel.Enabled = checkAntiSpill.Checked;
+                    panelCancel.Enabled = panelKey.Enabled && checkAntiSpill.Checked;
 
                     vmKey.nInverseKey = checkBoxInverse.Checked ? 1 : 0;
                     vmKey.nEdgesSmooth = (int)numericSmooth.Value;
@@ -233,7 +233,9 @@ namespace IxteVexApp
 
                     checkAntiSpill.Checked = (vmKey.bColorCancel != 0);
                     checkBoxDebugSpill.Checked = (vmKey.bColorCancel == 2);
-                    panelCancel.Enabled = checkAntiSpill.Checked;
+                    // UpdateKeyType has disabled panelKey, which holds the anti-spill box, for
+                    // None and Alpha; the cancel panel stays disabled with it.
+                    panelCancel.Enabled = panelKey.Enabled && checkAntiSpill.Checked;
 
                     trackBarCCPower.Value = vmKey.arrKeys[nKey].nCancelPower;
                     numericCCPower.Value = trackBarCCPower.Value;
@@ -249,6 +251,8 @@ namespace IxteVexApp
 
                     trackBarCCLuma.Value = vmKey.arrKeys[nKey].nCancelLuma;
                     numericCCLuma.Value = trackBarCCLuma.Value;
+
+                    checkBoxInverse.Checked = (vmKey.nInverseKey != 0);
                 }
             }
             catch (Exception ex)
@@ -465,18 +469,19 @@ namespace IxteVexApp
                 int nKey = comboKeys.SelectedIndex;
                 VM_CHROMA_KEY3 vmKey;
                 m_pKeyAdjust.GetChromaKey(out vmKey);
-                m_vmKey.eType = vmKey.eType;
-                // A zero delta leaves this key disabled after the refresh.
+                // A zero delta leaves this key disabled after the refresh; the cached delta is
+                // cleared too, so the refresh shows zeros.
                 m_vmKey.arrKeys[nKey].nDelta = 0;
-                m_vmKey.arrKeys[nKey].nValue = 0;
-                m_vmKey.arrKeys[nKey].nCancelPower = 0;
-                m_vmKey.arrKeys[nKey].nCancelAlpha = 0;
-                m_vmKey.arrKeys[nKey].nCancelChroma = 0;
-                m_vmKey.arrKeys[nKey].nCancelLuma = 0;
-                m_vmKey.arrKeys[nKey].nCancelRange = 0;
-                m_vmKey.nKeysUsed = 3;
+                vmKey.arrKeys[nKey].nDelta = 0;
+                vmKey.arrKeys[nKey].nValue = 0;
+                vmKey.arrKeys[nKey].nCancelPower = 0;
+                vmKey.arrKeys[nKey].nCancelAlpha = 0;
+                vmKey.arrKeys[nKey].nCancelChroma = 0;
+                vmKey.arrKeys[nKey].nCancelLuma = 0;
+                vmKey.arrKeys[nKey].nCancelRange = 0;
+                vmKey.nKeysUsed = 3;
 
-                m_pKeyAdjust.SetChromaKey(ref m_vmKey);
+                m_pKeyAdjust.SetChromaKey(ref vmKey);
                 UpdateValues(false);
             }
             catch (Exception ex)

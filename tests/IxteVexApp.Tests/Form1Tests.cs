@@ -512,6 +512,75 @@ namespace IxteVexApp.Tests
 			});
 		}
 
+		/// <summary>Gives the stream's key the type, anti-spill, inverse and the first two keys enabled in red.</summary>
+		static void SetKey(Form1 form, int nStream, eVM_ChromaKey eType)
+		{
+			IKeyAdjust adjust;
+			VM_CHROMA_KEY3 key;
+			Mixer(form).SetStreamForChromaKey(nStream);
+			((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
+			adjust.GetChromaKey(out key);
+			key.eType = eType;
+			key.bColorCancel = 1;
+			key.nInverseKey = 1;
+			key.nKeysUsed = 3;
+			for (int i = 0; i < 2; i++)
+			{
+				key.arrKeys[i].nValue = 0x0000FF;
+				key.arrKeys[i].nDelta = 0x101010;
+			}
+			adjust.SetChromaKey(ref key);
+			((IMLChromaKey)Mixer(form)).ApplyKey(adjust);
+		}
+
+		[Fact]
+		public void ChromaKeyEditorShowsTheInverseAndCancelOfTheKeyAndResetClearsOnlyTheSelectedKey()
+		{
+			Run(form =>
+			{
+				AddBars(form, 2);
+				SetKey(form, 0, eVM_ChromaKey.vm_Chroma_Alpha);
+				SetKey(form, 1, eVM_ChromaKey.vm_Chroma_RGB);
+
+				// An alpha key leaves the colour-cancel panel off; OK keeps the inverse.
+				SelectStream(form, 0);
+				Click(form, "buttonChroma");
+				FormChromaKey editor = C<FormChromaKey>(form, "m_formChroma");
+				Assert.True(C<CheckBox>(editor, "checkAntiSpill").Checked);
+				Assert.False(C<Panel>(editor, "panelCancel").Enabled);
+				Assert.True(C<CheckBox>(editor, "checkBoxInverse").Checked);
+				Click(editor, "buttonOK");
+				IKeyAdjust adjust;
+				VM_CHROMA_KEY3 key;
+				Mixer(form).SetStreamForChromaKey(0);
+				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
+				adjust.GetChromaKey(out key);
+				Assert.Equal(1, key.nInverseKey);
+
+				// Key 2 sampled (the stand-in reads key green) and the inverse turned off after opening; then Reset Key on key 1.
+				SelectStream(form, 1);
+				Click(form, "buttonChroma");
+				Assert.True(C<Panel>(editor, "panelCancel").Enabled);
+				ComboBox keys = C<ComboBox>(editor, "comboKeys");
+				keys.SelectedIndex = 1;
+				Ui.Raise(C<Panel>(editor, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
+				CheckBox inverse = C<CheckBox>(editor, "checkBoxInverse");
+				inverse.Focus();
+				inverse.Checked = false;
+				keys.SelectedIndex = 0;
+				Click(editor, "buttonReset");
+				editor.m_pKeyAdjust.GetChromaKey(out key);
+				Assert.Equal(0, key.arrKeys[0].nDelta);
+				Assert.Equal(0, key.arrKeys[0].nValue);
+				Assert.Equal(0x101010, key.arrKeys[1].nDelta);
+				Assert.Equal(0x00FF00, key.arrKeys[1].nValue);
+				Assert.Equal(0, key.nInverseKey);
+				Assert.Equal(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
+				Assert.False(C<CheckBox>(editor, "checkEnabled").Checked);
+				Click(editor, "buttonCancel");
+			});
+		}
+
 		// --- 8. Audio ---
 
 		[Fact]
