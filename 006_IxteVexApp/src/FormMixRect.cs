@@ -87,7 +87,8 @@ namespace IxteVexApp
 			{ 
 				VM_MIXING_RECT  pRect ;
 				// If GetInputRect throws, the catch below skips every remaining assignment and the
-				// controls keep their earlier values; the mask is still read back afterwards.
+				// controls keep their earlier values; the error is shown and the mask is still read
+				// back afterwards.
 				m_pMLVideoMixer.GetInputRect( m_nStreamNumber, m_nRectNumber, out pRect );
 
 				// Each assignment raises ValueChanged, which calls UpdateRect and sends the whole
@@ -112,10 +113,11 @@ namespace IxteVexApp
 				colorBorders.Color		 = Form1.RGB2Color(pRect.nBorderColor) ;
 				labelBorderColor.BackColor = colorBorders.Color;
 
-				// Angles are truncated to whole degrees here, so 12.7 shows as 12.
-				numericViewAngle.Value  = ( Int32 ) pRect.dblViewAngle ;
-				numericHorzAngle.Value  = ( Int32 ) pRect.dblHorzAngle ;
-				numericVertAngle.Value  = ( Int32 ) pRect.dblVertAngle ;
+				// The boxes keep the angle as it is (12.7 shows as 12.7); only the bars are
+				// truncated to whole degrees.
+				numericViewAngle.Value  = ( decimal ) pRect.dblViewAngle ;
+				numericHorzAngle.Value  = ( decimal ) pRect.dblHorzAngle ;
+				numericVertAngle.Value  = ( decimal ) pRect.dblVertAngle ;
 
 				trackBarViewAngle.Value = ( Int32 ) pRect.dblViewAngle ;
 				trackBarHorzAngle.Value = ( Int32 ) pRect.dblHorzAngle ;
@@ -127,8 +129,9 @@ namespace IxteVexApp
 				numericHorzOffset.Value = ( decimal ) pRect.dblHorzOffset ;
 				numericVertOffset.Value = ( decimal ) pRect.dblVertOffset ;
 			}
-			catch( System.Exception /*exc*/ )
+			catch( System.Exception exc )
 			{
+				MessageBox.Show( "Error load rectangle properties:\n" + exc.Message, this.Text );
 			}
 
 			UpdateMask( false );
@@ -255,8 +258,8 @@ namespace IxteVexApp
 		{
 			try
 			{ 
-				// The boxes accept -90 to 90 for tilt while the bars span -180 to 180; a bar value
-				// past that throws and the offset lines below are skipped.
+				// The boxes and the bars span the same angles, -180 to 180 for tilt and 0 to 180
+				// for the view angle.
 				numericViewAngle.Value = ( int )trackBarViewAngle.Value;
 				numericHorzAngle.Value = ( int )trackBarHorzAngle.Value;
 				numericVertAngle.Value = ( int )trackBarVertAngle.Value;
@@ -321,12 +324,12 @@ namespace IxteVexApp
 				}
 				catch( System.Exception /*exc*/ )
 				{
-					UpdateMask( false );
-
 					if( radioMaskCustom.Checked  )
 					{
 						MessageBox.Show( "Error load '" + openFileMask.FileName + "' image file.\nCheck file format.\n\n\nNote: Only 32 or 24 bit BMP images or JPEG images supported.", "AlnoDex Video Mixer" );
 					}
+
+					UpdateMask( false );
 				}
 			}
 			else
@@ -356,11 +359,12 @@ namespace IxteVexApp
 				}
 				else if( strMask != null && strMask != "" )
 				{
-					radioMaskCustom.Checked = true ;
-
 					textBoxMask.Text = strMask ;
-					// Keeping the path here stops the Custom branch from prompting again.
+					// Keeping the path here, before Custom is checked, stops the Custom branch
+					// from prompting or from sending another file.
 					openFileMask.FileName = strMask ;
+
+					radioMaskCustom.Checked = true ;
 				}
 				else
 					radioMaskNone.Checked = true;
@@ -969,12 +973,12 @@ namespace IxteVexApp
 																		65536});
 			this.numericVertAngle.Location = new System.Drawing.Point(216, 106);
 			this.numericVertAngle.Maximum = new decimal(new int[] {
-																	  90,
+																	  180,
 																	  0,
 																	  0,
 																	  0});
 			this.numericVertAngle.Minimum = new decimal(new int[] {
-																	  90,
+																	  180,
 																	  0,
 																	  0,
 																	  -2147483648});
@@ -1013,12 +1017,12 @@ namespace IxteVexApp
 																		65536});
 			this.numericHorzAngle.Location = new System.Drawing.Point(216, 70);
 			this.numericHorzAngle.Maximum = new decimal(new int[] {
-																	  90,
+																	  180,
 																	  0,
 																	  0,
 																	  0});
 			this.numericHorzAngle.Minimum = new decimal(new int[] {
-																	  90,
+																	  180,
 																	  0,
 																	  0,
 																	  -2147483648});

@@ -360,6 +360,66 @@ namespace IxteVexApp.Tests
 			});
 		}
 
+		[Fact]
+		public void RectangleEditorShowsTiltsOffsetsAndMaskOfEachRectangleAndItsBarsSetThem()
+		{
+			Run(form =>
+			{
+				string sMaskA = Path.Combine(m_dir, "a.bmp"), sMaskB = Path.Combine(m_dir, "b.bmp");
+				File.WriteAllText(sMaskA, "");
+				File.WriteAllText(sMaskB, "");
+				AddBars(form, 1);
+				SelectStream(form, 0);
+				// Rectangle 0: tilted past 90 degrees and offset; rectangle 1: a mask from a file.
+				VM_MIXING_RECT rect;
+				Video(form).GetInputRect(0, 0, out rect);
+				rect.dblHorzAngle = 120;
+				rect.dblVertAngle = -150;
+				rect.dblHorzOffset = 1.5;
+				rect.dblVertOffset = -2.25;
+				int nRect = 0;
+				Video(form).SetInputRect(0, ref nRect, ref rect);
+				nRect = -1;
+				Video(form).SetInputRect(0, ref nRect, ref rect);
+				Video(form).SetRectMask(0, 1, sMaskB);
+				Call(form, "UpdateRectList");
+
+				ListView rects = List(form, "listRects");
+				rects.Items[0].Selected = true;
+				Click(form, "buttonChangeRect");
+				FormMixRect editor = C<FormMixRect>(form, "m_formMixRect");
+				Assert.Equal(120, C<NumericUpDown>(editor, "numericHorzAngle").Value);
+				Assert.Equal(-150, C<NumericUpDown>(editor, "numericVertAngle").Value);
+				Assert.Equal(1.5m, C<NumericUpDown>(editor, "numericHorzOffset").Value);
+				Assert.Equal(-2.25m, C<NumericUpDown>(editor, "numericVertOffset").Value);
+
+				// Dragging a tilt bar past 90 degrees sends what the bars show.
+				TrackBar bar = C<TrackBar>(editor, "trackBarVertAngle");
+				bar.Value = 100;
+				Ui.Raise(bar, "OnScroll", EventArgs.Empty);
+				Assert.Equal(100, C<NumericUpDown>(editor, "numericVertAngle").Value);
+				Video(form).GetInputRect(0, 0, out rect);
+				Assert.Equal(100, rect.dblVertAngle);
+				Assert.Equal(120, rect.dblHorzAngle);
+				Assert.Equal(1.5, rect.dblHorzOffset);
+				Assert.Equal(-2.25, rect.dblVertOffset);
+
+				// A file chosen with the browse button for rectangle 0 (no mask) is not sent to rectangle 1.
+				OnNextFileDialog(sMaskA);
+				Click(editor, "buttonBrowse");
+				string sMask;
+				Video(form).GetRectMask(0, 0, out sMask);
+				Assert.Equal("", sMask);
+				rects.Items[0].Selected = false;
+				rects.Items[1].Selected = true;
+				Click(form, "buttonChangeRect");
+				Video(form).GetRectMask(0, 1, out sMask);
+				Assert.Equal(sMaskB, sMask);
+				Assert.True(C<RadioButton>(editor, "radioMaskCustom").Checked);
+				Assert.Equal(sMaskB, C<TextBox>(editor, "textBoxMask").Text);
+			});
+		}
+
 		// --- 5. Scenes ---
 
 		[Fact]

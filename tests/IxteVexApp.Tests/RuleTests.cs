@@ -305,6 +305,28 @@ namespace IxteVexApp.Tests
 		}
 
 		[Fact]
+		public void RectangleEditorShowsTheErrorOfARectangleItCannotLoad()
+		{
+			Run(form =>
+			{
+				AddBars(form, 1);
+				SelectStream(form, 0);
+				// A source 2048 wide, as an input in the widest custom format has; the boxes go to 1920.
+				VM_MIXING_RECT rect;
+				Video(form).GetInputRect(0, 0, out rect);
+				rect.rcSource.right = 2048;
+				int nRect = 0;
+				Video(form).SetInputRect(0, ref nRect, ref rect);
+				Call(form, "UpdateRectList");
+				List(form, "listRects").Items[0].Selected = true;
+				string sText = null;
+				OnNextMessage("OK", t => sText = t);
+				Click(form, "buttonChangeRect");
+				Assert.StartsWith("Error load rectangle properties:", sText);
+			});
+		}
+
+		[Fact]
 		public void FormatChangeWhileMixingRestartsInTheNewFormat()
 		{
 			Run(form =>
