@@ -744,14 +744,14 @@ namespace IxteVexApp
 					m_pMixerConfig.SetTargetStream(m_nStream);
 					
 					IMGDeviceConfig	pDevConfig = (IMGDeviceConfig)m_pMixerConfig;
-					if(sAudDev != comboAudDevice.SelectedItem.ToString())
+					if(comboAudDevice.SelectedIndex >= 0 && sAudDev != comboAudDevice.SelectedItem.ToString())
 					{
 						try{
 							pDevConfig.SetDevice(comboAudDevice.SelectedItem.ToString(), eMGDeviceType.eMGDeviceAudioIn);
 						}catch(Exception){
+							MessageBox.Show("Error select '" + comboAudDevice.SelectedItem.ToString() + "' audio device", this.Text);
 							int nSel = comboAudDevice.FindStringExact(sAudDev);
 							if(nSel >= 0) comboAudDevice.SelectedIndex = nSel;
-							MessageBox.Show("Error select '" + comboAudDevice.SelectedItem.ToString() + "' audio device", this.Text);
 							// Early returns here and below keep the dialog open with the combo
 							// reset to the driver's current value.
 							return;
@@ -1068,12 +1068,12 @@ namespace IxteVexApp
 					pDevConfig.SetDevice(comboAudDevice.SelectedItem.ToString(), eMGDeviceType.eMGDeviceAudioIn);
 				}
 			}catch(Exception){
+				MessageBox.Show("Error select '" + comboAudDevice.SelectedItem.ToString() + "' audio device", this.Text);
 				// Re-sync the combo with the driver's current audio device; if that name is not
 				// listed the selection stays unchanged.
 				pDevConfig.GetDevice(out sDev, eMGDeviceType.eMGDeviceAudioIn);
 				nSel = comboAudDevice.FindStringExact(sDev);
 				if(nSel >= 0) comboAudDevice.SelectedIndex = nSel;
-				MessageBox.Show("Error select '" + comboAudDevice.SelectedItem.ToString() + "' audio device", this.Text);
 			}
 		}
 

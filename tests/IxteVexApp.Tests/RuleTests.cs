@@ -327,6 +327,30 @@ namespace IxteVexApp.Tests
 		}
 
 		[Fact]
+		public void ChangeStreamDialogChangesTheVideoDeviceWhereThereIsNoAudioInput()
+		{
+			// No audio input device (an empty value would unset the variable).
+			Environment.SetEnvironmentVariable("MG_AUDIO_DEVICES", ";");
+			Run(form =>
+			{
+				Select(Combo(form, "comboVidInputs"), "Cam A");
+				Click(form, "buttonAdd");
+				SelectStream(form, 0);
+				Click(form, "buttonChangeName");
+				FormChangeStream dialog = C<FormChangeStream>(form, "m_formAddFile");
+				Assert.Empty(C<ComboBox>(dialog, "comboAudDevice").Items);
+				Select(C<ComboBox>(dialog, "comboVidDevice"), "Cam B");
+				Click(dialog, "bottonOk");
+				Assert.False(dialog.Visible);
+				Assert.Equal("Cam B", StreamName(form, 0));
+				// The scene kept while the devices change is gone again.
+				int nScenes;
+				Scenes(form).GetSceneCount(out nScenes);
+				Assert.Equal(0, nScenes);
+			});
+		}
+
+		[Fact]
 		public void FormatChangeWhileMixingRestartsInTheNewFormat()
 		{
 			Run(form =>
