@@ -360,6 +360,66 @@ namespace IxteVexApp.Tests
 			});
 		}
 
+		[Fact]
+		public void RectangleEditorShowsTiltsOffsetsAndMaskOfEachRectangleAndItsBarsSetThem()
+		{
+			Run(form =>
+			{
+				string sMaskA = Path.Combine(m_dir, "a.bmp"), sMaskB = Path.Combine(m_dir, "b.bmp");
+				File.WriteAllText(sMaskA, "");
+				File.WriteAllText(sMaskB, "");
+				AddBars(form, 1);
+				SelectStream(form, 0);
+				// Rectangle 0: tilted past 90 degrees and offset; rectangle 1: a mask from a file.
+				VM_MIXING_RECT rect;
+				Video(form).GetInputRect(0, 0, out rect);
+				rect.dblHorzAngle = 120;
+				rect.dblVertAngle = -150;
+				rect.dblHorzOffset = 1.5;
+				rect.dblVertOffset = -2.25;
+				int nRect = 0;
+				Video(form).SetInputRect(0, ref nRect, ref rect);
+				nRect = -1;
+				Video(form).SetInputRect(0, ref nRect, ref rect);
+				Video(form).SetRectMask(0, 1, sMaskB);
+				Call(form, "UpdateRectList");
+
+				ListView rects = List(form, "listRects");
+				rects.Items[0].Selected = true;
+				Click(form, "buttonChangeRect");
+				FormMixRect editor = C<FormMixRect>(form, "m_formMixRect");
+				Assert.Equal(120, C<NumericUpDown>(editor, "numericHorzAngle").Value);
+				Assert.Equal(-150, C<NumericUpDown>(editor, "numericVertAngle").Value);
+				Assert.Equal(1.5m, C<NumericUpDown>(editor, "numericHorzOffset").Value);
+				Assert.Equal(-2.25m, C<NumericUpDown>(editor, "numericVertOffset").Value);
+
+				// Dragging a tilt bar past 90 degrees sends what the bars show.
+				TrackBar bar = C<TrackBar>(editor, "trackBarVertAngle");
+				bar.Value = 100;
+				Ui.Raise(bar, "OnScroll", EventArgs.Empty);
+				Assert.Equal(100, C<NumericUpDown>(editor, "numericVertAngle").Value);
+				Video(form).GetInputRect(0, 0, out rect);
+				Assert.Equal(100, rect.dblVertAngle);
+				Assert.Equal(120, rect.dblHorzAngle);
+				Assert.Equal(1.5, rect.dblHorzOffset);
+				Assert.Equal(-2.25, rect.dblVertOffset);
+
+				// A file chosen with the browse button for rectangle 0 (no mask) is not sent to rectangle 1.
+				OnNextFileDialog(sMaskA);
+				Click(editor, "buttonBrowse");
+				string sMask;
+				Video(form).GetRectMask(0, 0, out sMask);
+				Assert.Equal("", sMask);
+				rects.Items[0].Selected = false;
+				rects.Items[1].Selected = true;
+				Click(form, "buttonChangeRect");
+				Video(form).GetRectMask(0, 1, out sMask);
+				Assert.Equal(sMaskB, sMask);
+				Assert.True(C<RadioButton>(editor, "radioMaskCustom").Checked);
+				Assert.Equal(sMaskB, C<TextBox>(editor, "textBoxMask").Text);
+			});
+		}
+
 		// --- 5. Scenes ---
 
 		[Fact]
@@ -509,6 +569,75 @@ namespace IxteVexApp.Tests
 				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
 				adjust.GetChromaKey(out key);
 				Assert.NotEqual(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
+			});
+		}
+
+		/// <summary>Gives the stream's key the type, anti-spill, inverse and the first two keys enabled in red.</summary>
+		static void SetKey(Form1 form, int nStream, eVM_ChromaKey eType)
+		{
+			IKeyAdjust adjust;
+			VM_CHROMA_KEY3 key;
+			Mixer(form).SetStreamForChromaKey(nStream);
+			((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
+			adjust.GetChromaKey(out key);
+			key.eType = eType;
+			key.bColorCancel = 1;
+			key.nInverseKey = 1;
+			key.nKeysUsed = 3;
+			for (int i = 0; i < 2; i++)
+			{
+				key.arrKeys[i].nValue = 0x0000FF;
+				key.arrKeys[i].nDelta = 0x101010;
+			}
+			adjust.SetChromaKey(ref key);
+			((IMLChromaKey)Mixer(form)).ApplyKey(adjust);
+		}
+
+		[Fact]
+		public void ChromaKeyEditorShowsTheInverseAndCancelOfTheKeyAndResetClearsOnlyTheSelectedKey()
+		{
+			Run(form =>
+			{
+				AddBars(form, 2);
+				SetKey(form, 0, eVM_ChromaKey.vm_Chroma_Alpha);
+				SetKey(form, 1, eVM_ChromaKey.vm_Chroma_RGB);
+
+				// An alpha key leaves the colour-cancel panel off; OK keeps the inverse.
+				SelectStream(form, 0);
+				Click(form, "buttonChroma");
+				FormChromaKey editor = C<FormChromaKey>(form, "m_formChroma");
+				Assert.True(C<CheckBox>(editor, "checkAntiSpill").Checked);
+				Assert.False(C<Panel>(editor, "panelCancel").Enabled);
+				Assert.True(C<CheckBox>(editor, "checkBoxInverse").Checked);
+				Click(editor, "buttonOK");
+				IKeyAdjust adjust;
+				VM_CHROMA_KEY3 key;
+				Mixer(form).SetStreamForChromaKey(0);
+				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
+				adjust.GetChromaKey(out key);
+				Assert.Equal(1, key.nInverseKey);
+
+				// Key 2 sampled (the stand-in reads key green) and the inverse turned off after opening; then Reset Key on key 1.
+				SelectStream(form, 1);
+				Click(form, "buttonChroma");
+				Assert.True(C<Panel>(editor, "panelCancel").Enabled);
+				ComboBox keys = C<ComboBox>(editor, "comboKeys");
+				keys.SelectedIndex = 1;
+				Ui.Raise(C<Panel>(editor, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
+				CheckBox inverse = C<CheckBox>(editor, "checkBoxInverse");
+				inverse.Focus();
+				inverse.Checked = false;
+				keys.SelectedIndex = 0;
+				Click(editor, "buttonReset");
+				editor.m_pKeyAdjust.GetChromaKey(out key);
+				Assert.Equal(0, key.arrKeys[0].nDelta);
+				Assert.Equal(0, key.arrKeys[0].nValue);
+				Assert.Equal(0x101010, key.arrKeys[1].nDelta);
+				Assert.Equal(0x00FF00, key.arrKeys[1].nValue);
+				Assert.Equal(0, key.nInverseKey);
+				Assert.Equal(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
+				Assert.False(C<CheckBox>(editor, "checkEnabled").Checked);
+				Click(editor, "buttonCancel");
 			});
 		}
 
