@@ -263,7 +263,7 @@ Partial Public Class Form1
             Me.labelOutput.BringToFront()
         Catch exp As Exception
             Me.checkOutput.Checked = False
-            MessageBox.Show(Me, "Error start output to '" & Me.comboOutput.Text & "'" & Chr(10) & Chr(10) & exp.ToString(), "MediaLooks Vision Mixer")
+            MessageBox.Show(Me, "Error start output to '" & Me.comboOutput.Text & "'" & Chr(10) & Chr(10) & exp.ToString(), "AlnoDex Vision Mixer")
         End Try
     End Sub
 
