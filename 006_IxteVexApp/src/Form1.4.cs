@@ -472,8 +472,10 @@ namespace IxteVexApp
 				labelOutput.SendToBack();
 				labelOutput.BringToFront();
 			}
-			catch (System.Exception)
+			catch (System.Exception err)
 			{
+				checkOutput.Checked = false;
+				MessageBox.Show(this, "Error start output device '" + comboOutput.Text + "'.\n\n" + err.ToString(), "AlnoDex Vision Mixer");
 			}
 		}
 
@@ -536,17 +538,19 @@ namespace IxteVexApp
 		}
 
 		/// <summary>
-		/// Key type and key input changes restart the output without checking whether output is
-		/// enabled.
+		/// Key type and key input changes restart the output only while output is on, as a new
+		/// device selection does.
 		/// </summary>
 		private void comboBoxKeyType_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
-			UpdateOutputDevice();
+			if (checkOutput.Checked)
+				UpdateOutputDevice();
 		}
 
 		private void comboBoxKeyInput_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
-			UpdateOutputDevice();
+			if (checkOutput.Checked)
+				UpdateOutputDevice();
 		}
 
 		private void comboRes_SelectedIndexChanged(object sender, System.EventArgs e)
@@ -593,15 +597,15 @@ namespace IxteVexApp
 				{
 					MLCAPTUREASFLib.PUBLISH_PROPS objProps = new MLCAPTUREASFLib.PUBLISH_PROPS();
 					objProps.bFileCapture = (short) (checkBoxWMVFile.Checked ? 1 : 0);
-					// If the user cancels the file dialog, file capture is dropped. Streaming
-					// still starts if HTTP or push streaming is checked.
+					// If the user cancels the file dialog, file capture is dropped. Unchecking
+					// the box runs this method again, which still starts streaming if HTTP or
+					// push streaming is checked, so this call has nothing left to start.
 					if (checkBoxWMVFile.Checked && textBoxWMVFile.Text == "")
 					{
 						if (saveFileWMV.ShowDialog(this) != DialogResult.OK)
 						{
 							checkBoxWMVFile.Checked = false;
-							if (!checkBoxHTTP.Checked && !checkBoxMMS.Checked)
-								return;
+							return;
 						}
 						textBoxWMVFile.Text = saveFileWMV.FileName;
 					}

@@ -224,6 +224,12 @@ namespace IxteVexApp.Tests
 			{
 				AddBars(form, 1);
 				Click(form, "buttonApply");
+				// With the output off, keying changes start no output device.
+				Combo(form, "comboBoxKeyType").SelectedIndex = 1;
+				Combo(form, "comboBoxKeyType").SelectedIndex = 0;
+				Assert.False(C<Label>(form, "labelOutput").Visible);
+				Assert.False(Private<bool>(C<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
+
 				Combo(form, "comboOutput").SelectedIndex = 1;
 				C<CheckBox>(form, "checkOutput").Checked = true;
 				MGDECKLINKLib.CoDeckLinkSinkClass deckLink = C<MGDECKLINKLib.CoDeckLinkSinkClass>(form, "m_objDLCapture");
@@ -269,6 +275,28 @@ namespace IxteVexApp.Tests
 				Assert.True(C<CheckBox>(form, "checkBoxRTMP").Checked);
 				Assert.False(C<Label>(form, "labelOutRTMP").Visible);
 				Assert.False(Private<bool>(C<RTMPCAPTURELib.CoRTMPCaptureClass>(form, "m_objRTMPCapture"), "m_bRunning"));
+			});
+		}
+
+		[Fact]
+		public void CancelledWMVFileDialogKeepsTheHTTPStreamingWithoutTheFile()
+		{
+			Run(form =>
+			{
+				AddBars(form, 1);
+				Click(form, "buttonApply");
+				C<CheckBox>(form, "checkBoxHTTP").Checked = true;
+				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
+				C<CheckBox>(form, "checkBoxWMVFile").Checked = true;
+
+				Assert.False(C<CheckBox>(form, "checkBoxWMVFile").Checked);
+				Assert.True(C<CheckBox>(form, "checkBoxHTTP").Checked);
+				Assert.True(C<Label>(form, "labelOutputWMV").Visible);
+				MLCAPTUREASFLib.CoMLCaptureASFClass asf = C<MLCAPTUREASFLib.CoMLCaptureASFClass>(form, "m_objASFCapture");
+				Assert.True(Private<bool>(asf, "m_bRunning"));
+				MLCAPTUREASFLib.PUBLISH_PROPS props = Private<MLCAPTUREASFLib.PUBLISH_PROPS>(asf, "m_publishProps");
+				Assert.Equal(1, props.bHTTPStreaming);
+				Assert.Equal(0, props.bFileCapture);
 			});
 		}
 
