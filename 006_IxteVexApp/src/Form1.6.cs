@@ -17,7 +17,6 @@ namespace IxteVexApp
 			// entry again.
 			comboTrans.Items.Clear();
 			comboTrans.Items.Add(new CTransInfo("Random","Name=DXImageTransform.Microsoft.RevealTrans"));
-			comboTrans.Items.Add(new CTransInfo("Random","Name=DXImageTransform.Microsoft.RevealTrans"));
 			comboTrans.Items.Add(new CTransInfo("CheckerBoard","Name=DXImageTransform.Microsoft.CheckerBoard Direction=Down"));
 			comboTrans.Items.Add(new CTransInfo("Fade","Name=DXImageTransform.Microsoft.Fade"));
 			comboTrans.Items.Add(new CTransInfo("Iris","Name=DXImageTransform.Microsoft.Iris"));
@@ -256,10 +255,11 @@ namespace IxteVexApp
 		private void UpdateDemoMode()
 		{
 			//Check if MLCharGen installed in demo mode
-			int nDemo = (int)Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoMode",0);
+			// Without the key (MLCharGen never set up) GetValue gives null rather than the default.
+			int nDemo = (int)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoMode",0) ?? 0);
 			checkBoxCGDemo.Checked = ((nDemo > 0) ? true : false);
 			
-			string sDemoPath = (string)Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoPath","");
+			string sDemoPath = (string)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoPath","") ?? "");
 			// When the stored path is empty, the file list is left untouched.
 			if (sDemoPath != "")
 			{

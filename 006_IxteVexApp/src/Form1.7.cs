@@ -141,9 +141,9 @@ namespace IxteVexApp
                 }
                 catch (Exception ex)
                 {
-                    // On any failure x ranks before y, even when the two arguments are the same
-                    // item.
-                    returnVal = -1;
+                    // On any failure the two items rank as equal, so an item still compares
+                    // equal to itself and both orders of a pair agree.
+                    returnVal = 0;
                 }
                 return returnVal;
             }

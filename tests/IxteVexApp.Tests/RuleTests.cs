@@ -54,8 +54,8 @@ namespace IxteVexApp.Tests
 			Assert.Equal(1, comparer.Compare(first, second));
 			Assert.Equal(-1, comparer.Compare(second, first));
 			Assert.Equal(0, comparer.Compare(first, first));
-			// An item that has no stream number ranks first, even against itself.
-			Assert.Equal(-1, comparer.Compare(untagged, untagged));
+			// An item that has no stream number ranks equal, so it compares equal to itself.
+			Assert.Equal(0, comparer.Compare(untagged, untagged));
 		}
 
 		[Fact]
