@@ -46,19 +46,27 @@ namespace IxteVexApp
                 // FromHbitmap copies the pixels into a managed Bitmap. The GDI handle still
                 // belongs to this code, so it is released with DeleteObject after saving.
                 Bitmap bmp = (Bitmap)Bitmap.FromHbitmap(new IntPtr(nHBmp));
-
-                System.Windows.Forms.SaveFileDialog saveFileDialog = new System.Windows.Forms.SaveFileDialog();
-                saveFileDialog.Filter = "BMP Files (*.bmp)|*.bmp";
-                saveFileDialog.DefaultExt = ".bmp";
-                if (saveFileDialog.ShowDialog(this) == System.Windows.Forms.DialogResult.OK)
+                try
                 {
-                    bmp.Save(saveFileDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp);
+                    System.Windows.Forms.SaveFileDialog saveFileDialog = new System.Windows.Forms.SaveFileDialog();
+                    saveFileDialog.Filter = "BMP Files (*.bmp)|*.bmp";
+                    saveFileDialog.DefaultExt = ".bmp";
+                    if (saveFileDialog.ShowDialog(this) == System.Windows.Forms.DialogResult.OK)
+                    {
+                        bmp.Save(saveFileDialog.FileName, System.Drawing.Imaging.ImageFormat.Bmp);
+                    }
                 }
-                // DeleteObject is skipped if any step above throws, for example if the save fails.
-                DeleteObject(new IntPtr(nHBmp));
+                finally
+                {
+                    // The copy and the handle are released even if the save fails; the copy
+                    // first, so that a failing DeleteObject does not keep it.
+                    bmp.Dispose();
+                    DeleteObject(new IntPtr(nHBmp));
+                }
             }
-            catch (System.Exception)
+            catch (System.Exception ex)
             {
+                System.Windows.Forms.MessageBox.Show(this, "Snapshot FAILED:\n" + ex.ToString(), "AlnoDex Vision Mixer");
             }
         }
 
@@ -561,8 +569,9 @@ namespace IxteVexApp
 
                         m_bDirty = true;
                     }
-                    catch (System.Exception)
+                    catch (System.Exception ex)
                     {
+                        System.Windows.Forms.MessageBox.Show(this, "Add mixing rectangle FAILED:\n" + ex.ToString(), "AlnoDex Vision Mixer");
                     }
                 }
             }

@@ -380,8 +380,9 @@ namespace IxteVexApp
 			}
 			catch(Exception) {;}
 
-			// Returning true stops further processing of the key.
-			return bRetVal;
+			// Returning true stops further processing of the key; other keys go on to the
+			// form's own handling.
+			return bRetVal || base.ProcessCmdKey(ref msg, keyData);
 		}
 		private void newToolStripMenuNew_Click(object sender, System.EventArgs e)
 		{
@@ -441,7 +442,10 @@ namespace IxteVexApp
 					}
 				}
 			}
-			catch(Exception) {;}
+			catch(Exception exc)
+			{
+				MessageBox.Show(this,"Open project FAILED:\n"+exc.ToString(),"AlnoDex Vision Mixer");
+			}
 		}
 
 		private void saveToolStripMenuSave_Click(object sender, System.EventArgs e)
@@ -521,6 +525,7 @@ namespace IxteVexApp
 			frStart.m_pMixerConfig = m_objVideoMixer;
 
 			DialogResult res = frStart.ShowDialog(this);
+			frStart.Dispose();
 		}
 		private void timerShortcut_Tick(object sender, System.EventArgs e)
 		{

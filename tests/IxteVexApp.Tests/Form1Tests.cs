@@ -934,7 +934,7 @@ namespace IxteVexApp.Tests
 		}
 
 		[Fact]
-		public void SnapshotSavesTheOutputOrOpensNoSaveDialogWhenTheCaptureFails()
+		public void SnapshotSavesTheOutputOrShowsTheErrorWhenTheCaptureFails()
 		{
 			Run(form =>
 			{
@@ -955,11 +955,18 @@ namespace IxteVexApp.Tests
 				}
 
 				bool bAsked = false;
-				Ui.OnNextDialog(d => { bAsked = true; Ui.SaveAs(d, sBitmap, 1); });
+				string sText = null;
+				if (bCaptures)
+					Ui.OnNextDialog(d => { bAsked = true; Ui.SaveAs(d, sBitmap, 1); });
+				else
+					OnNextMessage("OK", t => sText = t);
 				Click(form, "buttonBitmap");
 				Ui.Wait(300);
 				Assert.Equal(bCaptures, bAsked);
 				Assert.Equal(bCaptures, File.Exists(sBitmap));
+				// A failed capture is reported.
+				if (!bCaptures)
+					Assert.StartsWith("Snapshot FAILED:", sText);
 				Assert.False(form.IsDisposed);
 			});
 		}
