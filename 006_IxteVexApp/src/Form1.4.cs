@@ -530,10 +530,12 @@ namespace IxteVexApp
 		private void comboOutput_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
 			// A new selection is applied only while output is on. Otherwise it takes effect the
-			// next time output is checked.
+			// next time output is checked. Unchecking closes the sink of the previous device, and
+			// checking again starts the selected one.
 			if (checkOutput.Checked)
 			{
-				UpdateOutputDevice();
+				checkOutput.Checked = false;
+				checkOutput.Checked = true;
 			}
 		}
 

@@ -797,6 +797,7 @@ namespace IxteVexApp.Tests
 				Combo(form, "comboOutput").SelectedIndex = 0;
 				Assert.Equal("Out: DV 1", C<Label>(form, "labelOutput").Text);
 				Assert.True(Private<bool>(C<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
+				Assert.False(Private<bool>(deckLink, "m_bRunning"));
 
 				C<CheckBox>(form, "checkOutput").Checked = false;
 				Assert.False(C<Label>(form, "labelOutput").Visible);
