@@ -559,26 +559,28 @@ namespace IxteVexApp.Tests
 				Click(editor, "buttonOK");
 				Assert.False(editor.Visible);
 
-				IKeyAdjust adjust;
 				VM_CHROMA_KEY3 key;
-				Mixer(form).SetStreamForChromaKey(1);
-				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
-				adjust.GetChromaKey(out key);
+				KeyAdjust(form, 1).GetChromaKey(out key);
 				Assert.Equal(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
-				Mixer(form).SetStreamForChromaKey(0);
-				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
-				adjust.GetChromaKey(out key);
+				KeyAdjust(form, 0).GetChromaKey(out key);
 				Assert.NotEqual(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
 			});
+		}
+
+		/// <summary>The chroma-key adjust object of the stream's key, as the mixer hands it out.</summary>
+		static IKeyAdjust KeyAdjust(Form1 form, int nStream)
+		{
+			IKeyAdjust adjust;
+			Mixer(form).SetStreamForChromaKey(nStream);
+			((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
+			return adjust;
 		}
 
 		/// <summary>Gives the stream's key the type, anti-spill, inverse and the first two keys enabled in red.</summary>
 		static void SetKey(Form1 form, int nStream, eVM_ChromaKey eType)
 		{
-			IKeyAdjust adjust;
+			IKeyAdjust adjust = KeyAdjust(form, nStream);
 			VM_CHROMA_KEY3 key;
-			Mixer(form).SetStreamForChromaKey(nStream);
-			((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
 			adjust.GetChromaKey(out key);
 			key.eType = eType;
 			key.bColorCancel = 1;
@@ -610,11 +612,8 @@ namespace IxteVexApp.Tests
 				Assert.False(C<Panel>(editor, "panelCancel").Enabled);
 				Assert.True(C<CheckBox>(editor, "checkBoxInverse").Checked);
 				Click(editor, "buttonOK");
-				IKeyAdjust adjust;
 				VM_CHROMA_KEY3 key;
-				Mixer(form).SetStreamForChromaKey(0);
-				((IMLChromaKey)Mixer(form)).CreateKeyAdjust(out adjust, 0, 0);
-				adjust.GetChromaKey(out key);
+				KeyAdjust(form, 0).GetChromaKey(out key);
 				Assert.Equal(1, key.nInverseKey);
 
 				// Key 2 sampled (the stand-in reads key green) and the inverse turned off after opening; then Reset Key on key 1.
