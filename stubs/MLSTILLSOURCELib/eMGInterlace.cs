@@ -1,4 +1,4 @@
-// Stand-in for the still-source library's interlace enum, which 001_My/src/CGDemo/CResInfo.cs names.
+// Stand-in for the still-source library's interlace enum, which My/src/CGDemo/CResInfo.cs names.
 namespace MLSTILLSOURCELib
 {
     public enum eMGInterlace
