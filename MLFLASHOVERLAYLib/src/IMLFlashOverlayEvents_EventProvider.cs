@@ -18,7 +18,7 @@ namespace MLFLASHOVERLAYLib
 		/// </summary>
 		private void Init()
 		{
-			IConnectionPoint ucomiConnectionPoint = null;
+			IConnectionPoint ucomiConnectionPoint;
 			// Interface id passed to FindConnectionPoint to pick the event source on the
 			// container.
 			Guid guid = new Guid(new byte[]
@@ -41,7 +41,7 @@ namespace MLFLASHOVERLAYLib
 				218
 			});
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out ucomiConnectionPoint);
-			this.m_ConnectionPoint = (IConnectionPoint)ucomiConnectionPoint;
+			this.m_ConnectionPoint = ucomiConnectionPoint;
 			this.m_aEventSinkHelpers = new ArrayList();
 		}
 
@@ -64,7 +64,7 @@ namespace MLFLASHOVERLAYLib
 					this.Init();
 				}
 				IMLFlashOverlayEvents_SinkHelper eventSink_Helper = new IMLFlashOverlayEvents_SinkHelper();
-				int pdwCookie = 0;
+				int pdwCookie;
 				// Each handler gets its own sink and cookie, so adding the same handler twice
 				// makes two subscriptions. If Advise throws, the sink is never added to the list.
 				this.m_ConnectionPoint.Advise(eventSink_Helper, out pdwCookie);
@@ -140,7 +140,7 @@ namespace MLFLASHOVERLAYLib
 					this.Init();
 				}
 				IMLFlashOverlayEvents_SinkHelper eventSink_Helper = new IMLFlashOverlayEvents_SinkHelper();
-				int pdwCookie = 0;
+				int pdwCookie;
 				this.m_ConnectionPoint.Advise(eventSink_Helper, out pdwCookie);
 				eventSink_Helper.m_dwCookie = pdwCookie;
 				eventSink_Helper.m_OnEndOfClipDelegate = handler;
@@ -202,7 +202,7 @@ namespace MLFLASHOVERLAYLib
 					this.Init();
 				}
 				IMLFlashOverlayEvents_SinkHelper eventSink_Helper = new IMLFlashOverlayEvents_SinkHelper();
-				int pdwCookie = 0;
+				int pdwCookie;
 				this.m_ConnectionPoint.Advise(eventSink_Helper, out pdwCookie);
 				eventSink_Helper.m_dwCookie = pdwCookie;
 				eventSink_Helper.m_OnTransitionDoneDelegate = handler;
@@ -264,7 +264,7 @@ namespace MLFLASHOVERLAYLib
 					this.Init();
 				}
 				IMLFlashOverlayEvents_SinkHelper eventSink_Helper = new IMLFlashOverlayEvents_SinkHelper();
-				int pdwCookie = 0;
+				int pdwCookie;
 				this.m_ConnectionPoint.Advise(eventSink_Helper, out pdwCookie);
 				eventSink_Helper.m_dwCookie = pdwCookie;
 				eventSink_Helper.m_OnFlashCallbackDelegate = handler;
