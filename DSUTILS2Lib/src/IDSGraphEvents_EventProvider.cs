@@ -20,10 +20,10 @@ namespace DSUTILS2Lib
     /// </summary>
     private void Init()
     {
-      IConnectionPoint tmp = null;
+      IConnectionPoint tmp;
       Guid tmpGuid = new Guid("d9ee6cc2-1502-4517-9d69-8a91bfc003f0");
       m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-      m_ConnectionPoint = (IConnectionPoint) tmp;
+      m_ConnectionPoint = tmp;
       m_aEventSinkHelpers = new ArrayList();
     }
 
@@ -51,7 +51,7 @@ namespace DSUTILS2Lib
         // Null before any add and after the last remove, so removing then does nothing.
         if(null == m_aEventSinkHelpers)
         {
-	  return;
+          return;
         }
         int count = m_aEventSinkHelpers.Count;
         for(int index = 0; index < count; index++)

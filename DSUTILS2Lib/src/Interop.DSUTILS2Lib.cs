@@ -25,7 +25,6 @@ namespace DSUTILS2Lib {
         public void OnGraphEvent(int eventCode, int param1, int param2) {
             if (m_OnGraphEventDelegate != null) {
                 m_OnGraphEventDelegate.Invoke(eventCode, param1, param2);
-                return;
             }
         }
         /// <summary>
