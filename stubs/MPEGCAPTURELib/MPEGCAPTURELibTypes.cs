@@ -1,4 +1,4 @@
-// Stands in for the enums and structs of the MPEG-2 capture library (MPEGCAPTURELib) that the preview program (005) uses.
+// Stands in for the enums and structs of the MPEG-2 capture library (MPEGCAPTURELib) that the preview program uses.
 namespace MPEGCAPTURELib
 {
 	public enum eMGState
