@@ -28,16 +28,16 @@ namespace MGPreview.Tests
 			Directory.Delete(m_dir, true);
 		}
 
-		static T C<T>(object obj, string name) { return Ui.Field<T>(obj, name); }
+		static T Field<T>(object obj, string name) { return Ui.Field<T>(obj, name); }
 
 		/// <summary>The name under which the sink list shows the object that the preview is connected to.</summary>
 		static string SourceName(Form1 form, CoMGPreviewClass preview)
 		{
-			object source = C<object>(preview, "m_objSource");
-			return C<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Single(item => ReferenceEquals(item.Tag, source)).Text;
+			object source = Field<object>(preview, "m_objSource");
+			return Field<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Single(item => ReferenceEquals(item.Tag, source)).Text;
 		}
-		static CoMGPreviewClass Preview(Form1 form) { return C<CoMGPreviewClass>(form, "m_objMGPreview"); }
-		static CoMPEGCaptureClass Capture(Form1 form) { return C<CoMPEGCaptureClass>(form, "m_objMPEGCapturing"); }
+		static CoMGPreviewClass Preview(Form1 form) { return Field<CoMGPreviewClass>(form, "m_objMGPreview"); }
+		static CoMPEGCaptureClass Capture(Form1 form) { return Field<CoMPEGCaptureClass>(form, "m_objMPEGCapturing"); }
 
 		static MGCORELib.eMGState State(CoMGPreviewClass preview)
 		{
@@ -55,15 +55,15 @@ namespace MGPreview.Tests
 
 		static void Connect(Form1 form, int sink)
 		{
-			C<ListView>(form, "listSinks").Items[sink].Selected = true;
-			C<Button>(form, "buttonConnect").PerformClick();
+			Field<ListView>(form, "listSinks").Items[sink].Selected = true;
+			Field<Button>(form, "buttonConnect").PerformClick();
 		}
 
 		/// <summary>Clicks Start and answers the save dialog with the name and file type.</summary>
 		void StartCapture(Form1 form, string name, int filterIndex)
 		{
 			Ui.OnNextDialog(d => Ui.SaveAs(d, Path.Combine(m_dir, name), filterIndex));
-			C<Button>(form, "buttonStart").PerformClick();
+			Field<Button>(form, "buttonStart").PerformClick();
 		}
 
 		// --- the jobs ---
@@ -74,14 +74,14 @@ namespace MGPreview.Tests
 			Ui.Run(() =>
 			{
 				Form1 form = Ui.Show(new Form1());
-				ListView sinks = C<ListView>(form, "listSinks");
+				ListView sinks = Field<ListView>(form, "listSinks");
 				Assert.Equal(new[] { "Studio A|Video + Audio|Remote|Running", "Studio B|Video 1080i|Remote|Running" },
 					sinks.Items.Cast<ListViewItem>().Select(i => string.Join("|", i.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(s => s.Text))));
-				Assert.Equal(new object[] { "Screen 1", "Screen 2" }, C<ComboBox>(form, "comboVidDevice").Items.Cast<object>());
-				Assert.Equal("Screen 1", C<ComboBox>(form, "comboVidDevice").SelectedItem);
-				Assert.Equal(new object[] { "Speakers", "Headphones" }, C<ComboBox>(form, "comboAudDevice").Items.Cast<object>());
-				Assert.Equal("Speakers", C<ComboBox>(form, "comboAudDevice").SelectedItem);
-				Assert.False(C<Button>(form, "buttonConnect").Enabled);
+				Assert.Equal(new object[] { "Screen 1", "Screen 2" }, Field<ComboBox>(form, "comboVidDevice").Items.Cast<object>());
+				Assert.Equal("Screen 1", Field<ComboBox>(form, "comboVidDevice").SelectedItem);
+				Assert.Equal(new object[] { "Speakers", "Headphones" }, Field<ComboBox>(form, "comboAudDevice").Items.Cast<object>());
+				Assert.Equal("Speakers", Field<ComboBox>(form, "comboAudDevice").SelectedItem);
+				Assert.False(Field<Button>(form, "buttonConnect").Enabled);
 			});
 		}
 
@@ -92,8 +92,8 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Environment.SetEnvironmentVariable("MG_OBJECTS", "Studio C");
-				C<Button>(form, "buttonRefresh").PerformClick();
-				Assert.Equal(new[] { "Studio C" }, C<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Select(i => i.Text));
+				Field<Button>(form, "buttonRefresh").PerformClick();
+				Assert.Equal(new[] { "Studio C" }, Field<ListView>(form, "listSinks").Items.Cast<ListViewItem>().Select(i => i.Text));
 			});
 		}
 
@@ -103,21 +103,21 @@ namespace MGPreview.Tests
 			Ui.Run(() =>
 			{
 				Form1 form = Ui.Show(new Form1());
-				C<ComboBox>(form, "comboVidDevice").SelectedIndex = 1;
-				C<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
+				Field<ComboBox>(form, "comboVidDevice").SelectedIndex = 1;
+				Field<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
 				Connect(form, 1);
 
 				CoMGPreviewClass preview = Preview(form);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(preview));
 				Assert.Equal("Studio B", SourceName(form, preview));
-				Assert.Equal("Screen 2", C<string>(preview, "m_strVideoDevice"));
-				Assert.Equal("Headphones", C<string>(preview, "m_strAudioDevice"));
-				Assert.Equal(1, C<int>(preview, "m_nStartMode"));
-				Assert.Equal(C<Panel>(form, "panelPreview").Handle.ToInt32(), C<int>(preview, "m_hwndOutput"));
-				Assert.Same(C<object>(preview, "m_objSource"), C<object>(Capture(form), "m_objSource"));
+				Assert.Equal("Screen 2", Field<string>(preview, "m_strVideoDevice"));
+				Assert.Equal("Headphones", Field<string>(preview, "m_strAudioDevice"));
+				Assert.Equal(1, Field<int>(preview, "m_nStartMode"));
+				Assert.Equal(Field<Panel>(form, "panelPreview").Handle.ToInt32(), Field<int>(preview, "m_hwndOutput"));
+				Assert.Same(Field<object>(preview, "m_objSource"), Field<object>(Capture(form), "m_objSource"));
 				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_INIT, State(Capture(form)));
-				Assert.True(C<Button>(form, "buttonDisconnect").Enabled);
-				Assert.True(C<Panel>(form, "panelMPEG").Enabled);
+				Assert.True(Field<Button>(form, "buttonDisconnect").Enabled);
+				Assert.True(Field<Panel>(form, "panelMPEG").Enabled);
 			});
 		}
 
@@ -129,17 +129,17 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
-				C<Button>(form, "buttonDisconnect").PerformClick();
+				Field<Button>(form, "buttonDisconnect").PerformClick();
 
 				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
 				Assert.Equal(MPEGCAPTURELib.eMGState.STATE_NULL, State(Capture(form)));
-				Assert.False(C<Button>(form, "buttonDisconnect").Enabled);
-				Assert.False(C<Panel>(form, "panelMPEG").Enabled);
+				Assert.False(Field<Button>(form, "buttonDisconnect").Enabled);
+				Assert.False(Field<Panel>(form, "panelMPEG").Enabled);
 
 				Connect(form, 0);
-				C<Button>(form, "buttonStop").PerformClick();
-				Assert.True(C<Button>(form, "buttonStart").Enabled);
-				Assert.False(C<Button>(form, "buttonStop").Enabled);
+				Field<Button>(form, "buttonStop").PerformClick();
+				Assert.True(Field<Button>(form, "buttonStart").Enabled);
+				Assert.False(Field<Button>(form, "buttonStop").Enabled);
 			});
 		}
 
@@ -151,12 +151,12 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				CoMGPreviewClass preview = Preview(form);
-				C<CheckBox>(form, "checkKeepAspect").Checked = true;
-				Assert.True(C<bool>(preview, "m_bKeepAspect"));
-				C<CheckBox>(form, "checkBoxAudio").Checked = false;
-				Assert.False(C<bool>(preview, "m_bAudio"));
-				C<CheckBox>(form, "checkBoxVideo").Checked = false;
-				Assert.False(C<bool>(preview, "m_bVideo"));
+				Field<CheckBox>(form, "checkKeepAspect").Checked = true;
+				Assert.True(Field<bool>(preview, "m_bKeepAspect"));
+				Field<CheckBox>(form, "checkBoxAudio").Checked = false;
+				Assert.False(Field<bool>(preview, "m_bAudio"));
+				Field<CheckBox>(form, "checkBoxVideo").Checked = false;
+				Assert.False(Field<bool>(preview, "m_bVideo"));
 			});
 		}
 
@@ -167,10 +167,10 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				C<Button>(form, "buttonFullScreen").PerformClick();
-				Assert.True(C<bool>(Preview(form), "m_bFullScreen"));
-				Ui.Raise(C<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
-				Assert.False(C<bool>(Preview(form), "m_bFullScreen"));
+				Field<Button>(form, "buttonFullScreen").PerformClick();
+				Assert.True(Field<bool>(Preview(form), "m_bFullScreen"));
+				Ui.Raise(Field<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
+				Assert.False(Field<bool>(Preview(form), "m_bFullScreen"));
 			});
 		}
 
@@ -181,9 +181,9 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				C<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
+				Field<ComboBox>(form, "comboAudDevice").SelectedIndex = 1;
 				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
-				Assert.False(C<Button>(form, "buttonDisconnect").Enabled);
+				Assert.False(Field<Button>(form, "buttonDisconnect").Enabled);
 			});
 		}
 
@@ -194,24 +194,24 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				C<CheckBox>(form, "checkBoxAddTime").Checked = true;
-				C<CheckBox>(form, "checkBoxDirect").Checked = true;
+				Field<CheckBox>(form, "checkBoxAddTime").Checked = true;
+				Field<CheckBox>(form, "checkBoxDirect").Checked = true;
 				StartCapture(form, "take.ts", 2);
 
 				CoMPEGCaptureClass capture = Capture(form);
-				Assert.True((State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
-				Assert.Equal(eMPEG_StreamType.MLMUX_TRANSP_STREAM, C<MG_MPEG2_PROPS>(capture, "m_props").eStreamType);
-				Assert.True(C<bool>(capture, "m_bDirectConnect"));
-				Assert.Equal(m_dir, Path.GetDirectoryName(C<string>(capture, "m_strCurrentFile")));
-				Assert.Matches(@"^take_\d{8}_\d{6}\.ts$", Path.GetFileName(C<string>(capture, "m_strCurrentFile")));
-				Assert.True(File.Exists(C<string>(capture, "m_strCurrentFile")));
+				Assert.True(State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
+				Assert.Equal(eMPEG_StreamType.MLMUX_TRANSP_STREAM, Field<MG_MPEG2_PROPS>(capture, "m_props").eStreamType);
+				Assert.True(Field<bool>(capture, "m_bDirectConnect"));
+				Assert.Equal(m_dir, Path.GetDirectoryName(Field<string>(capture, "m_strCurrentFile")));
+				Assert.Matches(@"^take_\d{8}_\d{6}\.ts$", Path.GetFileName(Field<string>(capture, "m_strCurrentFile")));
+				Assert.True(File.Exists(Field<string>(capture, "m_strCurrentFile")));
 				Assert.Equal(MGCORELib.eMGState.STATE_NULL, State(Preview(form)));
-				Assert.True(C<Label>(form, "labelMPEG").Visible);
-				Assert.False(C<Button>(form, "buttonStart").Enabled);
-				Assert.False(C<Button>(form, "buttonProps").Enabled);
-				Assert.True(C<Button>(form, "buttonStop").Enabled);
-				Assert.True(C<Button>(form, "buttonSwitch").Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxDirect").Enabled);
+				Assert.True(Field<Label>(form, "labelMPEG").Visible);
+				Assert.False(Field<Button>(form, "buttonStart").Enabled);
+				Assert.False(Field<Button>(form, "buttonProps").Enabled);
+				Assert.True(Field<Button>(form, "buttonStop").Enabled);
+				Assert.True(Field<Button>(form, "buttonSwitch").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxDirect").Enabled);
 			});
 		}
 
@@ -224,8 +224,8 @@ namespace MGPreview.Tests
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
 				Ui.Wait(1300);
-				Assert.Matches(@"^MPEG-2 Capturing: 00:00:0[1-9]:\d\d$", C<Label>(form, "labelMPEG").Text);
-				Assert.Equal("V: 3/16/3\r\nA: 3/16/3\r\n", C<Label>(form, "labelOutBuffers").Text);
+				Assert.Matches(@"^MPEG-2 Capturing: 00:00:0[1-9]:\d\d$", Field<Label>(form, "labelMPEG").Text);
+				Assert.Equal("V: 3/16/3\r\nA: 3/16/3\r\n", Field<Label>(form, "labelOutBuffers").Text);
 			});
 		}
 
@@ -237,12 +237,12 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
-				C<Button>(form, "buttonSwitch").PerformClick();
+				Field<Button>(form, "buttonSwitch").PerformClick();
 
 				CoMPEGCaptureClass capture = Capture(form);
-				Assert.Equal(new[] { "take.mpg", "take_2.mpg" }, C<System.Collections.Generic.List<string>>(capture, "m_listFiles").Select(Path.GetFileName));
-				Assert.True(File.Exists(C<string>(capture, "m_strCurrentFile")));
-				Assert.True((State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
+				Assert.Equal(new[] { "take.mpg", "take_2.mpg" }, Field<System.Collections.Generic.List<string>>(capture, "m_listFiles").Select(Path.GetFileName));
+				Assert.True(File.Exists(Field<string>(capture, "m_strCurrentFile")));
+				Assert.True(State(capture) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
 			});
 		}
 
@@ -254,15 +254,15 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
-				C<Button>(form, "buttonStop").PerformClick();
+				Field<Button>(form, "buttonStop").PerformClick();
 
-				Assert.False((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
-				Assert.False(C<Label>(form, "labelMPEG").Visible);
-				Assert.True(C<Button>(form, "buttonStart").Enabled);
-				Assert.True(C<Button>(form, "buttonProps").Enabled);
-				Assert.False(C<Button>(form, "buttonStop").Enabled);
-				Assert.False(C<Button>(form, "buttonSwitch").Enabled);
-				Assert.True(C<CheckBox>(form, "checkBoxDirect").Enabled);
+				Assert.False(State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
+				Assert.False(Field<Label>(form, "labelMPEG").Visible);
+				Assert.True(Field<Button>(form, "buttonStart").Enabled);
+				Assert.True(Field<Button>(form, "buttonProps").Enabled);
+				Assert.False(Field<Button>(form, "buttonStop").Enabled);
+				Assert.False(Field<Button>(form, "buttonSwitch").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkBoxDirect").Enabled);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 				Assert.Equal("Studio A", SourceName(form, Preview(form)));
 
@@ -283,7 +283,7 @@ namespace MGPreview.Tests
 				Connect(form, 1);
 				string shown = null;
 				Ui.OnNextDialog(d => { shown = d.Controls.OfType<TextBox>().Single().Text; Ui.Accept(d); });
-				C<Button>(form, "buttonProps").PerformClick();
+				Field<Button>(form, "buttonProps").PerformClick();
 				Assert.Contains("MPEG-2 program stream", shown);
 				Assert.Contains("Source: Studio B", shown);
 			});
@@ -298,12 +298,12 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 1);
-				C<CheckBox>(form, "checkBoxLive").Checked = true;
-				Assert.Equal(-1, C<int>(Preview(form), "m_nStartMode"));
+				Field<CheckBox>(form, "checkBoxLive").Checked = true;
+				Assert.Equal(-1, Field<int>(Preview(form), "m_nStartMode"));
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 				Assert.Equal("Studio B", SourceName(form, Preview(form)));
-				C<CheckBox>(form, "checkBoxLive").Checked = false;
-				Assert.Equal(1, C<int>(Preview(form), "m_nStartMode"));
+				Field<CheckBox>(form, "checkBoxLive").Checked = false;
+				Assert.Equal(1, Field<int>(Preview(form), "m_nStartMode"));
 			});
 		}
 
@@ -314,17 +314,17 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				TrackBar slider = C<TrackBar>(form, "trackBarAudio");
+				TrackBar slider = Field<TrackBar>(form, "trackBarAudio");
 				slider.Value = 40;
 				Ui.Raise(slider, "OnScroll", EventArgs.Empty);
-				Assert.Equal("40%", C<Label>(form, "labelAudioVolume").Text);
-				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[0], 6);
-				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[1], 6);
+				Assert.Equal("40%", Field<Label>(form, "labelAudioVolume").Text);
+				Assert.Equal(0.7, Field<double[]>(Preview(form), "m_arrVolume")[0], 6);
+				Assert.Equal(0.7, Field<double[]>(Preview(form), "m_arrVolume")[1], 6);
 
 				// The other settings send the same volume again.
 				Preview(form).SetAudioVolume(0, 0, 1.0);
-				C<CheckBox>(form, "checkKeepAspect").Checked = true;
-				Assert.Equal(0.7, C<double[]>(Preview(form), "m_arrVolume")[0], 6);
+				Field<CheckBox>(form, "checkKeepAspect").Checked = true;
+				Assert.Equal(0.7, Field<double[]>(Preview(form), "m_arrVolume")[0], 6);
 			});
 		}
 
@@ -335,13 +335,13 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				C<CheckBox>(form, "checkBoxVideo").Checked = false;
+				Field<CheckBox>(form, "checkBoxVideo").Checked = false;
 				Connect(form, 1);
 
 				Assert.Equal("Studio B", SourceName(form, Preview(form)));
-				Assert.Same(C<object>(Preview(form), "m_objSource"), C<object>(Capture(form), "m_objSource"));
+				Assert.Same(Field<object>(Preview(form), "m_objSource"), Field<object>(Capture(form), "m_objSource"));
 				// Init would have switched the video on again.
-				Assert.False(C<bool>(Preview(form), "m_bVideo"));
+				Assert.False(Field<bool>(Preview(form), "m_bVideo"));
 			});
 		}
 
@@ -353,8 +353,8 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				StartCapture(form, "take.mpg", 1);
-				Assert.Equal(eMPEG_StreamType.MLMUX_PROG_STREAM, C<MG_MPEG2_PROPS>(Capture(form), "m_props").eStreamType);
-				Assert.Equal("take.mpg", Path.GetFileName(C<string>(Capture(form), "m_strCurrentFile")));
+				Assert.Equal(eMPEG_StreamType.MLMUX_PROG_STREAM, Field<MG_MPEG2_PROPS>(Capture(form), "m_props").eStreamType);
+				Assert.Equal("take.mpg", Path.GetFileName(Field<string>(Capture(form), "m_strCurrentFile")));
 			});
 		}
 
@@ -365,9 +365,9 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				C<CheckBox>(form, "checkBoxCapture_w_Preview").Checked = true;
+				Field<CheckBox>(form, "checkBoxCapture_w_Preview").Checked = true;
 				StartCapture(form, "take.mpg", 1);
-				Assert.True((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
+				Assert.True(State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 			});
 		}
@@ -380,9 +380,9 @@ namespace MGPreview.Tests
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
 				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
-				C<Button>(form, "buttonStart").PerformClick();
-				Assert.False((State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING));
-				Assert.True(C<Button>(form, "buttonStart").Enabled);
+				Field<Button>(form, "buttonStart").PerformClick();
+				Assert.False(State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
+				Assert.True(Field<Button>(form, "buttonStart").Enabled);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, State(Preview(form)));
 			});
 		}
