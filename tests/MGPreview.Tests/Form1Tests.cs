@@ -10,7 +10,7 @@ using Xunit;
 
 namespace MGPreview.Tests
 {
-	/// <summary>The jobs of the preview and MPEG-2 capture program, driven through Form1 as Main creates it.</summary>
+	/// <summary>What the preview and MPEG-2 capture program does, driven through Form1 as Main creates it.</summary>
 	public class Form1Tests : IDisposable
 	{
 		readonly string m_dir = Path.Combine(Path.GetTempPath(), "mgpreview-tests-" + Guid.NewGuid().ToString("N"));
@@ -66,7 +66,7 @@ namespace MGPreview.Tests
 			Field<Button>(form, "buttonStart").PerformClick();
 		}
 
-		// --- the jobs ---
+		// --- what the program does ---
 
 		[Fact]
 		public void OpenListsTheSinksAndTheOutputDevices()
@@ -289,7 +289,7 @@ namespace MGPreview.Tests
 			});
 		}
 
-		// --- the rules the jobs rest on ---
+		// --- the rules behind it ---
 
 		[Fact]
 		public void LiveInputRestartsThePreviewAsMasterAndBack()
@@ -379,7 +379,7 @@ namespace MGPreview.Tests
 			{
 				Form1 form = Ui.Show(new Form1());
 				Connect(form, 0);
-				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
+				Ui.OnNextDialog(d => d.CancelButton.PerformClick());
 				Field<Button>(form, "buttonStart").PerformClick();
 				Assert.False(State(Capture(form)) == MPEGCAPTURELib.eMGState.STATE_RUNNING);
 				Assert.True(Field<Button>(form, "buttonStart").Enabled);
