@@ -1,5 +1,5 @@
-// Stands in for the enums and structs of the MultiGraph core library (MGCORELib) that the preview program (005) and
-// the vision mixer's preview window (007 FormPreview.vb) use. tagRECT is not defined here: SetVideoCropping takes
+// Stands in for the enums and structs of the MultiGraph core library (MGCORELib) that the preview program and
+// the vision mixers' preview windows (FormPreview) use. tagRECT is not defined here: SetVideoCropping takes
 // VelneLor.tagRECT, so a file that imports both namespaces can name it unqualified.
 namespace MGCORELib
 {
@@ -9,7 +9,7 @@ namespace MGCORELib
 		eOBJTYPE_SINK = 1,
 	}
 
-	/// <summary>Run state of an MG object. 005 names the stopped state STATE_NULL, 007 names it eStop.</summary>
+	/// <summary>Run state of an MG object. The preview program names the stopped state STATE_NULL, the vision mixers name it eStop.</summary>
 	public enum eMGState
 	{
 		STATE_NULL = 0,
@@ -18,7 +18,7 @@ namespace MGCORELib
 		STATE_RUNNING = 2,
 	}
 
-	/// <summary>The preview's output devices. 005 names them DEVTYPE_*, 007 eDevice*Output.</summary>
+	/// <summary>The preview's output devices. The preview program names them DEVTYPE_*, the vision mixers eDevice*Output.</summary>
 	public enum eMGDeviceType
 	{
 		DEVTYPE_VIDEO = 0,

@@ -2,7 +2,7 @@
 // Only these names: the programs import VelneLor beside this namespace and use the VelneLor names unqualified.
 namespace MGDECKLINKLib
 {
-	/// <summary>The device kind passed with every device call: 006 names it MGDEVICE_OUTPUT, 007 eMG_DECKLINK_SINK.</summary>
+	/// <summary>The device kind passed with every device call: the C# vision mixer names it MGDEVICE_OUTPUT, the VB one eMG_DECKLINK_SINK.</summary>
 	public enum eMGDeviceType
 	{
 		MGDEVICE_OUTPUT = 1,
