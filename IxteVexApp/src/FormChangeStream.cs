@@ -686,7 +686,7 @@ namespace IxteVexApp
 				// The count restarts only when the test starts; stopping keeps the final count on
 				// screen.
 				if(!timerTest.Enabled) m_nCount = 0;
-				timerTest.Enabled = timerTest.Enabled ? false:true;
+				timerTest.Enabled = !timerTest.Enabled;
 			}
 
 			labelCount.Text = "Count: " + m_nCount;
@@ -870,8 +870,8 @@ namespace IxteVexApp
                     m_pMixerConfig.GetInputDevice(m_nStream, out sDevVid, out sDevAud, out oNone);
                     // The "+" separator appears only when an audio device name is present.
                     this.Text = "Change Stream: [" + sDevVid + (sDevAud.Length > 0 ? "+":"") + sDevAud + "]";
-                    // Audio is editable when eState is below 2, or always for RTMP.
-                    bool bEnableAudio = (int)m_mgInfo.eState < 2 || m_eType == eMGStreamType.eMGStreamRTMP;
+                    // Audio is editable while the mixer is not running, or always for RTMP.
+                    bool bEnableAudio = m_mgInfo.eState < eMGState.eMGRunning || m_eType == eMGStreamType.eMGStreamRTMP;
                     UpdateDeviceList(bEnableAudio);
                 }
                 else
@@ -946,9 +946,9 @@ namespace IxteVexApp
 					m_pMixerConfig.SetPreparedDevice(m_nStream, 0);
 					// m_mgInfo is only refreshed by UpdateProps, so this state check uses the
 					// value read when the dialog was last filled.
-					comboFormatVid.Enabled = (int)m_mgInfo.eState < 2;
-					comboAudDevice.Enabled = (int)m_mgInfo.eState < 2;
-					bEnableAudio = (int)m_mgInfo.eState < 2;
+					comboFormatVid.Enabled = m_mgInfo.eState < eMGState.eMGRunning;
+					comboAudDevice.Enabled = m_mgInfo.eState < eMGState.eMGRunning;
+					bEnableAudio = m_mgInfo.eState < eMGState.eMGRunning;
 				}else if(eType == eMGStreamType.eMGStreamRTMP){
 					IMGDeviceConfig pDevConfig = (IMGDeviceConfig)m_pMixerConfig;
 					try{

@@ -370,7 +370,7 @@ namespace IxteVexApp
                 int nVal = comboScale.SelectedIndex;
                 // The list index is the scale value passed to SetScale. Index 0 ("Whole Image")
                 // gives 0 and 1..6 give x1..x6, so the list order must not change.
-                m_pKeyAdjust.SetScale((double)nVal);
+                m_pKeyAdjust.SetScale(nVal);
             }
             catch (Exception ex)
             {

@@ -173,7 +173,7 @@ namespace IxteVexApp
 			{ 
 				// The rect number is passed by ref, so m_nRectNumber may hold a different value
 				// after this call.
-				m_pMLVideoMixer.SetInputRect( (Int32) m_nStreamNumber, ref m_nRectNumber, ref r );
+				m_pMLVideoMixer.SetInputRect( m_nStreamNumber, ref m_nRectNumber, ref r );
 			}
 			catch( System.Exception /*exc*/ )
 			{
@@ -260,9 +260,9 @@ namespace IxteVexApp
 			{ 
 				// The boxes and the bars span the same angles, -180 to 180 for tilt and 0 to 180
 				// for the view angle.
-				numericViewAngle.Value = ( int )trackBarViewAngle.Value;
-				numericHorzAngle.Value = ( int )trackBarHorzAngle.Value;
-				numericVertAngle.Value = ( int )trackBarVertAngle.Value;
+				numericViewAngle.Value = trackBarViewAngle.Value;
+				numericHorzAngle.Value = trackBarHorzAngle.Value;
+				numericVertAngle.Value = trackBarVertAngle.Value;
 				
 				// The offset bars hold hundredths: 250 gives 2.50, within the boxes' -5 to 5.
 				numericHorzOffset.Value = ( Decimal )trackBarHorzOffset.Value / 100 ;

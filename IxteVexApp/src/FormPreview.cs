@@ -168,7 +168,7 @@ namespace IxteVexApp
                     m_objMGPreview.SetDevice(comboVidDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceVideoOutput);
                     m_objMGPreview.SetDevice(comboAudDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceAudioOutput);
 
-                    m_objMGPreview.Init((object)m_pMGSrcObject, "MG Preview");
+                    m_objMGPreview.Init(m_pMGSrcObject, "MG Preview");
 
                     MGCORELib.MG_VID_PROPS initialProps;
                     // This fills m_vidProps, whose rate DBL2String uses for the frame part of the
@@ -216,7 +216,7 @@ namespace IxteVexApp
             {
                 // Changing the master mode needs a full Close, Init and Start.
                 m_objMGPreview.Close();
-                m_objMGPreview.Init((object)m_pMGSrcObject, "MG Preview");
+                m_objMGPreview.Init(m_pMGSrcObject, "MG Preview");
                 // Master starts with -1, as in InitPreview.
                 m_objMGPreview.Start(checkBoxMaster.Checked ? -1 : 0);
             }

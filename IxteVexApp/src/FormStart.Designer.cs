@@ -55,7 +55,7 @@ namespace IxteVexApp
             // 
             // label1
             // 
-            this.label1.BackColor = System.Drawing.Color.FromArgb(((int)(((short)(222)))), ((int)(((short)(232)))), ((int)(((short)(254)))));
+            this.label1.BackColor = System.Drawing.Color.FromArgb(222, 232, 254);
             this.label1.Location = new System.Drawing.Point(12, 72);
             this.label1.Name = "label1";
             this.label1.Size = new System.Drawing.Size(216, 183);

@@ -21,7 +21,7 @@ namespace IxteVexApp
         private void FormStart_Load(object sender, System.EventArgs e)
         {
             Location = ptLeftTop;
-            if (m_bAbout == true)
+            if (m_bAbout)
             {
                 // Hides Load and Exit, whose tops are at 184 and 216, leaving only buttonNew visible.
                 Height = 186;
