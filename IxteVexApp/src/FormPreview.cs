@@ -366,8 +366,8 @@ namespace IxteVexApp
         {
             try
             {
-                // The panel keeps fixed margins to the right and below, and sits under the controls
-                // that start at y 118.
+                // The panel keeps fixed margins to the right and below; it sits at y 118, under the
+                // controls.
                 panelPreview.Width = this.Width - 25;
                 panelPreview.Height = this.Height - 157;
                 // The handle is passed again after every resize.

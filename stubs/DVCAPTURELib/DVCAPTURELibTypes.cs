@@ -1,5 +1,5 @@
 // Stands in for the structs of the DV capture library (DVCAPTURELib) that the vision mixer programs name. This library
-// has its own MG_TIMECODE, distinct from VelneLor's and MLCAPTUREASFLib's (the programs overload TC2Str on all three).
+// has its own MG_TIMECODE, distinct from VelneLor's and MLCAPTUREASFLib's (the programs overload TC2Str on it).
 namespace DVCAPTURELib
 {
 	public struct MG_TIMECODE

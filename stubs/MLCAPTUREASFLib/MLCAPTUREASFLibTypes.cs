@@ -1,5 +1,5 @@
 // Stands in for the structs of the Windows Media capture library (MLCAPTUREASFLib) that the vision mixer programs name.
-// This library has its own MG_TIMECODE, distinct from VelneLor's and DVCAPTURELib's (the programs overload TC2Str on all three).
+// This library has its own MG_TIMECODE, distinct from VelneLor's and DVCAPTURELib's (the programs overload TC2Str on it).
 namespace MLCAPTUREASFLib
 {
 	public struct MG_TIMECODE
