@@ -168,7 +168,7 @@ namespace IxteVexApp
                     m_objMGPreview.SetDevice(comboVidDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceVideoOutput);
                     m_objMGPreview.SetDevice(comboAudDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceAudioOutput);
 
-                    m_objMGPreview.Init((object)m_pMGSrcObject, "MG Preview");
+                    m_objMGPreview.Init(m_pMGSrcObject, "MG Preview");
 
                     MGCORELib.MG_VID_PROPS initialProps;
                     // This fills m_vidProps, whose rate DBL2String uses for the frame part of the
@@ -216,7 +216,7 @@ namespace IxteVexApp
             {
                 // Changing the master mode needs a full Close, Init and Start.
                 m_objMGPreview.Close();
-                m_objMGPreview.Init((object)m_pMGSrcObject, "MG Preview");
+                m_objMGPreview.Init(m_pMGSrcObject, "MG Preview");
                 // Master starts with -1, as in InitPreview.
                 m_objMGPreview.Start(checkBoxMaster.Checked ? -1 : 0);
             }
@@ -366,8 +366,8 @@ namespace IxteVexApp
         {
             try
             {
-                // The panel keeps fixed margins to the right and below, and sits under the controls
-                // that start at y 118.
+                // The panel keeps fixed margins to the right and below; it sits at y 118, under the
+                // controls.
                 panelPreview.Width = this.Width - 25;
                 panelPreview.Height = this.Height - 157;
                 // The handle is passed again after every resize.
