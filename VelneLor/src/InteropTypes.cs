@@ -17,7 +17,7 @@ namespace VelneLor {
     }
 
     /// <summary>
-    /// The 006 and 007 programs name several values differently; each enum holds both names with
+    /// The C# and VB vision mixers name several values differently; each enum holds both names with
     /// the same value.
     /// </summary>
     public enum eMGState {
