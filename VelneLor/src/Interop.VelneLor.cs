@@ -5,13 +5,13 @@ namespace VelneLor
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// InterfaceType 1 is InterfaceIsIUnknown, so calls go through the vtable and not through
+    /// As an InterfaceIsIUnknown interface it is called through the vtable and not through
     /// IDispatch. The order of the members below therefore has to match the native slot order
     /// exactly. .NET does not lay out slots for an inherited COM interface, so any members of the
     /// base interface have to be declared again at the top, in their native order. Reordering,
     /// inserting or removing a declaration shifts every later call onto the wrong native method.
     /// </summary>
-    [ComImport, Guid("A76006D2-515A-4A97-AFCC-9EE042FF2E61"), InterfaceType((short)1)]
+    [ComImport, Guid("A76006D2-515A-4A97-AFCC-9EE042FF2E61"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IMGMixerConfig : IMGObject
     {
         /// <summary>
@@ -135,7 +135,7 @@ namespace VelneLor
     /// This is also a vtable-bound interface with no base interface, so its slot order is exactly
     /// the declaration order below.
     /// </summary>
-    [ComImport, Guid("A76006E2-515A-4A97-AFCC-9EE042FF2E61"), InterfaceType((short)1)]
+    [ComImport, Guid("A76006E2-515A-4A97-AFCC-9EE042FF2E61"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IMGMixerAudio
     {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
@@ -175,7 +175,7 @@ namespace VelneLor
         void IsRarrangeAudioWithVideo(out int _pbRearrange);
     }
 
-    [ComImport, InterfaceType((short)1), Guid("B957AF37-D68E-4237-822B-DCE7E6B691A6")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("B957AF37-D68E-4237-822B-DCE7E6B691A6")]
     public interface IKeyAdjust
     {
         /// <summary>
@@ -224,10 +224,10 @@ namespace VelneLor
     public delegate void IMGEvents_OnEventEventHandler([In] int lEventCode, [In] int lParam1, [In] int lParam2, [In] int lExtParam);
 
     /// <summary>
-    /// InterfaceType 2 is InterfaceIsIDispatch, so the source calls this sink through
-    /// IDispatch.Invoke and not through a vtable. TypeLibType 0x1000 marks it as dispatchable.
+    /// As an InterfaceIsIDispatch interface, this sink is called by the source through
+    /// IDispatch.Invoke and not through a vtable.
     /// </summary>
-    [ComImport, Guid("4F367970-473F-4AD5-A5C2-428FE0C8E03E"), TypeLibType((short)0x1000), InterfaceType((short)2)]
+    [ComImport, Guid("4F367970-473F-4AD5-A5C2-428FE0C8E03E"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface IMGEvents
     {
         /// <summary>
@@ -238,7 +238,7 @@ namespace VelneLor
         void OnEvent([In] int lEventCode, [In] int lParam1, [In] int lParam2, [In] int lExtParam);
     }
 
-    [ComImport, Guid("4D4C7950-473F-4AD5-A5C2-428FE0C8E03E"), InterfaceType((short)1)]
+    [ComImport, Guid("4D4C7950-473F-4AD5-A5C2-428FE0C8E03E"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IMGDeviceConfig
     {
         /// <summary>

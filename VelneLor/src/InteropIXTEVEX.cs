@@ -222,11 +222,11 @@ namespace VelneLor {
     
     
     /// <summary>
-    /// InterfaceType 1 means the interface derives from IUnknown only; methods are called through
+    /// InterfaceIsIUnknown means the interface derives from IUnknown only; methods are called through
     /// the vtable in declaration order, so methods must never be reordered, inserted or removed.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("01643025-810D-42CF-8D2B-2E3110A2194E")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IMLVideoMixerScene {
         
@@ -263,7 +263,7 @@ namespace VelneLor {
     }
     
     [System.Runtime.InteropServices.GuidAttribute("3D8D5BCD-714F-4E15-B74B-ECB20D6A1134")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IMLXMLPersist {
         
@@ -286,7 +286,7 @@ namespace VelneLor {
     /// System.IServiceProvider.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("6D5140C1-7436-11CE-8034-00AA006009FA")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IServiceProvider {
         
@@ -299,7 +299,7 @@ namespace VelneLor {
     /// interface.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("0000000C-0000-0000-C000-000000000046")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IStream : ISequentialStream {
         
@@ -332,7 +332,7 @@ namespace VelneLor {
     }
     
     [System.Runtime.InteropServices.GuidAttribute("0C733A30-2A1C-11CE-ADE5-00AA0044773D")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface ISequentialStream {
         
@@ -349,7 +349,7 @@ namespace VelneLor {
     /// whatever time format is currently selected.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("36B73880-C2C8-11CF-8B46-00805F6CEF60")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IMediaSeeking {
         
@@ -397,7 +397,7 @@ namespace VelneLor {
     /// _nMSecToChange occupy later slots and cannot be moved next to the methods they extend.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("01643024-810D-42CF-8D2B-2E3110A2194E")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IMLVideoMixer {
         
@@ -484,7 +484,7 @@ namespace VelneLor {
     }
     
     [System.Runtime.InteropServices.GuidAttribute("0000010C-0000-0000-C000-000000000046")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IPersist {
         
@@ -497,7 +497,7 @@ namespace VelneLor {
     /// methods by one slot.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("00000109-0000-0000-C000-000000000046")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(1)))]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIUnknown)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IPersistStream : IPersist {
         
