@@ -1,7 +1,6 @@
 namespace VelneLor
 {
     using System.Runtime.InteropServices;
-    using System.Security;
 
     /// <summary>
     /// Sequential layout with 4-byte packing fixes five ints at offsets 0-16, 20 bytes total.
