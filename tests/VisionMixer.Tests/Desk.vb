@@ -123,7 +123,7 @@ End Module
 Public MustInherit Class DeskTests
     Implements IDisposable
 
-    ''' <summary>The registry key of the character generator's template folder and demo mode (Form1.9.vb).</summary>
+    ''' <summary>The registry key of the character generator's template folder and demo mode (Form1.TransitionsAndCG.vb).</summary>
     Protected Const CgKey As String = "Software\AlnoDex\MLCharGen"
 
     Protected ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "visionmixer-tests-" & Guid.NewGuid().ToString("N"))
