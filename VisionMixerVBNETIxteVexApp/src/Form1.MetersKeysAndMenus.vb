@@ -272,9 +272,9 @@ Partial Public Class Form1
                             ' IMediaSeeking time unit, so 150000000 is 15 seconds. Ctrl+R makes it
                             ' negative to seek back.
                             Dim lngPosition As Long = CLng(IIf(keyData = (Keys.R Or Keys.Control), -150000000, 150000000))
-                            ' Flag 2 makes the current position relative, so it moves by 15 s from
-                            ' where it is. Flag 0 leaves the stop position unchanged.
-                            seeking.SetPositions(lngPosition, 2, lngPosition, 0)
+                            ' The current position moves by 15 s from where it is; the stop position
+                            ' is left unchanged.
+                            seeking.SetPositions(lngPosition, CUInt(VelneLor.AM_SEEKING_SeekingFlags.AM_SEEKING_RelativePositioning), lngPosition, CUInt(VelneLor.AM_SEEKING_SeekingFlags.AM_SEEKING_NoPositioning))
                             labelShortcut.Text += IIf(keyData = (Keys.R Or Keys.Control), "Back 15 second", "Forward 15 seconds")
                         Catch ex As Exception
                         End Try

@@ -100,8 +100,7 @@ Partial Public Class Form1
                     mixRectangle.rcTarget.top = CInt(Fix(m_rcTarget.Top * dblTargetHeightScale))
                     mixRectangle.rcTarget.bottom = CInt(Fix(m_rcTarget.Bottom * dblTargetHeightScale))
 
-                    ' &HFFFFFFFF is the Integer -1 here.
-                    Dim nIndex As Integer = &HFFFFFFFF
+                    Dim nIndex As Integer = -1
                     m_pMLVideoMixer.SetInputRect(m_nStream, nIndex, mixRectangle)
 
                     'enable input stream
@@ -331,13 +330,13 @@ Partial Public Class Form1
     Private Function GetSelStream() As Integer
         Try
             If 0 < listDevices.SelectedIndices.Count Then
-                ' Returns -1 (&HFFFFFFFF) when nothing is selected or the Tag cannot be converted.
+                ' Returns -1 when nothing is selected or the Tag cannot be converted.
                 ' Callers treat any negative value as no file stream.
                 Return Fix(listDevices.SelectedItems(0).Tag)
             End If
         Catch ex As Exception
         End Try
-        Return &HFFFFFFFF
+        Return -1
     End Function
 
 

@@ -233,9 +233,9 @@ SaveDone:
     Try
       Dim _Info As VelneLor.MGO_INFO
       m_objVideoMixer.GetInfo(_Info)
-      ' Output format and start-up run only while the mixer state is below 2. In any other state
-      ' nothing is reconfigured and the device list is just refreshed.
-      If CInt(_Info.eState) < 2 Then
+      ' Output format and start-up run only while the mixer state is below eMGSTATE_INIT. In any
+      ' other state nothing is reconfigured and the device list is just refreshed.
+      If _Info.eState < VelneLor.eMGState.eMGSTATE_INIT Then
 
         ' set output props
         Dim CurrentRes As CResInfo = CType(comboRes.SelectedItem, CResInfo)
@@ -262,12 +262,12 @@ SaveDone:
 
         ' Start processing frames 
         m_dblRate = CType(IIf(CurrentRes.m_dblFps > 0R, CurrentRes.m_dblFps, 25R), Double)
-        m_pMLVideoMixer.SetBackground(CType(1, VelneLor.eVM_Background), 0, "")
+        m_pMLVideoMixer.SetBackground(VelneLor.eVM_Background.ePrimaryImage, 0, "")
 
         Dim obj As Object = New Object
         m_objVideoMixer.Init(obj, "C Sharp")
 
-        m_objVideoMixer.SetPreviewDeinterlace(0, CType(3, VelneLor.eMGPreviewDeinterlace))
+        m_objVideoMixer.SetPreviewDeinterlace(0, VelneLor.eMGPreviewDeinterlace.eMGPD_SMART)
 
         m_objVideoMixer.Start(0)
 
@@ -350,9 +350,9 @@ SaveDone:
 
         Dim _nDeviceResAsText As String = pProps.picProps.nWidth & "x" & pProps.picProps.nHeight
         _nDeviceResAsText = _nDeviceResAsText & "@" & pProps.dblStreamFPS.ToString("N2")
-        If (pProps.eInterlace = CType(3, VelneLor.eVM_Interlace)) Then
+        If (pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_BOTTOM_FIRST) Then
           _nDeviceResAsText = _nDeviceResAsText & "i (Bottom)"
-        ElseIf pProps.eInterlace = CType(2, VelneLor.eVM_Interlace) Then
+        ElseIf pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_TOP_FIRST Then
           _nDeviceResAsText = _nDeviceResAsText & "i (Top)"
         Else
           _nDeviceResAsText = _nDeviceResAsText & "p"
@@ -484,7 +484,7 @@ SaveDone:
       Dim nDevicesCount As Integer
       Try
         nDevicesCount = 0
-        m_objVideoMixer.GetAvailableDeviceCount(0, nDevicesCount)
+        m_objVideoMixer.GetAvailableDeviceCount(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_VIDEO, nDevicesCount)
 
       Catch e As Exception
         MessageBox.Show(Me, "m_objVideoMixer.GetDeviceCount() FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
@@ -496,7 +496,7 @@ SaveDone:
         Dim _bDevNotInList As Boolean = True
         Dim _sDeviceName As String = ""
         Try
-          m_objVideoMixer.GetDeviceName(0, _i, _sDeviceName)
+          m_objVideoMixer.GetDeviceName(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_VIDEO, _i, _sDeviceName)
           ' "<None>" is never offered as a video input. Other names starting with "<" are never
           ' hidden as already in use.
           If _sDeviceName = "<None>" Then _bDevNotInList = False
@@ -543,7 +543,7 @@ SaveDone:
       Dim nDevicesCount As Integer
       Try
         nDevicesCount = 0
-        m_objVideoMixer.GetAvailableDeviceCount(1, nDevicesCount)
+        m_objVideoMixer.GetAvailableDeviceCount(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_AUDIO, nDevicesCount)
 
       Catch e As Exception
         MessageBox.Show(Me, "m_objVideoMixer.GetDeviceCount() FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
@@ -555,7 +555,7 @@ SaveDone:
         Dim _bDevNotInList As Boolean = True
         Dim _sDeviceName As String = ""
         Try
-          m_objVideoMixer.GetDeviceName(1, _i, _sDeviceName)
+          m_objVideoMixer.GetDeviceName(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_AUDIO, _i, _sDeviceName)
         Catch e As Exception
           MessageBox.Show(Me, " m_objVideoMixer.GetDeviceName(" & _i.ToString() & ") FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
           Exit Sub
