@@ -233,25 +233,25 @@ Partial Public Class Form1
                         m_objVideoMixer.SetStreamOrder(0, m_nSelStreamOrder, CType(IIf(checkBoxRearrangeScene.Checked, 1, 0), Integer), _
                                                    Convert.ToInt32(Fix(numericSceneChnageTime.Value)))
                         labelShortcut.Text = "Change Order: Stream " & _
-                            CType(m_nSelStreamOrder + 1, Integer).ToString & " to 1"
+                            (m_nSelStreamOrder + 1).ToString & " to 1"
                         bHandled = True
                     Case Keys.Control Or Keys.D2
                         m_objVideoMixer.SetStreamOrder(1, m_nSelStreamOrder, CType(IIf(checkBoxRearrangeScene.Checked, 1, 0), Integer), _
                                                    Convert.ToInt32(Fix(numericSceneChnageTime.Value)))
                         labelShortcut.Text = "Change Order: Stream " & _
-                            CType(m_nSelStreamOrder + 1, Integer).ToString & " to 2"
+                            (m_nSelStreamOrder + 1).ToString & " to 2"
                         bHandled = True
                     Case Keys.Control Or Keys.D3
                         m_objVideoMixer.SetStreamOrder(2, m_nSelStreamOrder, CType(IIf(checkBoxRearrangeScene.Checked, 1, 0), Integer), _
                                                    Convert.ToInt32(Fix(numericSceneChnageTime.Value)))
                         labelShortcut.Text = "Change Order: Stream " & _
-                            CType(m_nSelStreamOrder + 1, Integer).ToString & " to 3"
+                            (m_nSelStreamOrder + 1).ToString & " to 3"
                         bHandled = True
                     Case Keys.Control Or Keys.D4
                         m_objVideoMixer.SetStreamOrder(3, m_nSelStreamOrder, CType(IIf(checkBoxRearrangeScene.Checked, 1, 0), Integer), _
                                                    Convert.ToInt32(Fix(numericSceneChnageTime.Value)))
                         labelShortcut.Text = "Change Order: Stream " & _
-                            CType(m_nSelStreamOrder + 1, Integer).ToString & " to 4"
+                            (m_nSelStreamOrder + 1).ToString & " to 4"
                         bHandled = True
 
                     Case Keys.Control Or Keys.F, Keys.Control Or Keys.R
@@ -262,7 +262,7 @@ Partial Public Class Form1
                             If nSelStream >= 0 Then
                                 m_objVideoMixer.SetSeekingFile(nSelStream)
                                 labelShortcut.Text = "Stream " & _
-                                    CType(nSelStream + 1, Integer).ToString & ": "
+                                    (nSelStream + 1).ToString & ": "
                             Else
                                 m_objVideoMixer.SetSeekingFile(-1)
                                 labelShortcut.Text = "All Streams: "
@@ -308,8 +308,8 @@ Partial Public Class Form1
                         CType(IIf(checkBothTrans.Checked, 1, 0), Integer), _
                         0, Convert.ToInt32(Fix(numericSceneChnageTime.Value)))
                     labelShortcut.Text = "Transition: Stream " & _
-                        CType(m_nSelStreamOrder + 1, Integer).ToString & " to " & _
-                        CType(nNewStreamOrder + 1, Integer).ToString
+                        (m_nSelStreamOrder + 1).ToString & " to " & _
+                        (nNewStreamOrder + 1).ToString
                 End If
 
                 ' Alt+letter minus Alt+A gives 0..25, an index into listScene. For example, Alt+C
@@ -472,7 +472,7 @@ NewFIleName:
         pt.Y = Me.Location.Y + Me.Height \ 2 - formStart.Height \ 2
         formStart.ptLeftTop = pt
         formStart.m_pMixerConfig = m_objVideoMixer
-        Dim dlgResult As DialogResult = formStart.ShowDialog(Me)
+        formStart.ShowDialog(Me)
 
     End Sub
 

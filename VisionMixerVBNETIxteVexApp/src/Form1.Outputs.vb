@@ -374,7 +374,7 @@ Partial Public Class Form1
                     End If
                     Me.textBoxWMVFile.Text = Me.saveFileWMV.FileName
                 End If
-                sPublishProps.bsFileName = CType(Me.textBoxWMVFile.Text, String)
+                sPublishProps.bsFileName = Me.textBoxWMVFile.Text
                 sPublishProps.bHTTPStreaming = CShort(Fix(IIf(Me.checkBoxHTTP.Checked, 1, 0)))
                 sPublishProps.nHTTPPort = CType(Fix(Me.numericPort.Value), System.Int32)
                 sPublishProps.bPushStreaming = CShort(Fix(IIf(Me.checkBoxMMS.Checked, 1, 0)))

@@ -24,9 +24,7 @@ Partial Public Class Form1
 #Region "Mouse operations"
 
     Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles panelPreview.MouseUp, panelStream1.MouseUp, panelStream2.MouseUp, panelStream4.MouseUp, panelStream3.MouseUp, Me.MouseUp
-        If m_bSourceRect AndAlso 1 AndAlso m_nStream <> -1 Then
-            Dim ptEnd As Point = New Point(e.X, e.Y)
-
+        If m_bSourceRect AndAlso m_nStream <> -1 Then
             ' Width and Height run from the stored Left and Top to the release point. Releasing
             ' above or left of the start gives negative values.
             m_rcSource.Width = e.X - m_rcSource.Left
@@ -50,9 +48,7 @@ Partial Public Class Form1
             m_bSourceRect = False
             m_bTargetRect = True
         End If
-        If m_bTargetRect AndAlso 1 AndAlso labelDstRect.Parent Is panelPreview Then
-            Dim ptEnd As Point = New Point(e.X, e.Y)
-
+        If m_bTargetRect AndAlso labelDstRect.Parent Is panelPreview Then
             m_rcTarget.Width = e.X - m_rcTarget.Left
             m_rcTarget.Height = e.Y - m_rcTarget.Top
 
@@ -366,12 +362,10 @@ Partial Public Class Form1
                 ' This updates the position display now instead of on the next timer tick.
                 timerPos_Tick(Me, New System.EventArgs())
 
-                Dim nLoop As Integer = False
+                Dim nLoop As Integer = 0
                 Dim lOffset As Integer = 0
                 m_objVideoMixer.IsStreamLooped(nStream, nLoop, lOffset)
-                checkBoxLoop.Checked = IIf(0 <> nLoop, _
-                                        True, _
-                                        False)
+                checkBoxLoop.Checked = (0 <> nLoop)
 
                 Dim strName As String
                 Dim dblStart, dblEnd As Double

@@ -243,7 +243,7 @@ SaveDone:
         Dim pProps As New VelneLor.VM_VIDEO_PROPS
         pProps.picProps.fccType = Fix(comboFCC.SelectedItem)
         pProps.picProps.nWidth = Convert.ToInt32(CurrentRes.m_nWidth)
-        pProps.picProps.nHeight = Fix(CurrentRes.m_nHeight)
+        pProps.picProps.nHeight = CurrentRes.m_nHeight
         pProps.nAspectX = CurrentRes.m_nAspectX
         pProps.nAspectY = CurrentRes.m_nAspectY
         pProps.dblStreamFPS = CurrentRes.m_dblFps
@@ -323,7 +323,7 @@ SaveDone:
     ' still exists.
     Dim _nSelect As Integer = -1
     If listDevices.SelectedIndices.Count > 0 Then
-      _nSelect = CType(listDevices.SelectedIndices(0), Integer)
+      _nSelect = listDevices.SelectedIndices(0)
     End If
     listDevices.Items.Clear()
     comboBoxTransTo.Items.Clear()
@@ -514,7 +514,7 @@ SaveDone:
           Next
         End If
         If _bDevNotInList Then
-          Dim _nComboIndex As Integer = comboVidInputs.Items.Add(_sDeviceName)
+          comboVidInputs.Items.Add(_sDeviceName)
         End If
       Next
       If comboVidInputs.Items.Count > 0 Then
@@ -572,7 +572,7 @@ SaveDone:
           Next
         End If
         If _bDevNotInList Then
-          Dim _nComboIndex As Integer = comboAudInputs.Items.Add(_sDeviceName)
+          comboAudInputs.Items.Add(_sDeviceName)
         End If
       Next
       If comboAudInputs.Items.Count > 0 Then

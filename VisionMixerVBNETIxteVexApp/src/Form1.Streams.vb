@@ -253,7 +253,7 @@ Partial Public Class Form1
     Private Sub buttonPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonPreview.Click
         Try
             Dim pPreview As New FormPreview()
-            pPreview.m_pMGSrcObject = CType(m_objVideoMixer, Object)
+            pPreview.m_pMGSrcObject = m_objVideoMixer
             pPreview.Show()
         Catch ex As Exception
 
@@ -291,7 +291,6 @@ Partial Public Class Form1
             End If
             b.Dispose()
 
-            ptr = New IntPtr(hBitmap)
             ' The handle is released after the managed copy has been saved or discarded.
             Form1.DeleteObject(ptr)
 
@@ -450,8 +449,7 @@ Partial Public Class Form1
         ' without a radio focused and are not pushed to the mixer. A user click raises
         ' CheckedChanged on both the old and the new radio while one of them has focus, so
         ' SetBackground can run twice per click.
-        Dim bSet As Integer = IIf(Me.radioBGColor.Focused OrElse radioBGNone.Focused OrElse radioBGPicture.Focused, 1, 0)
-        If (bSet <> 0) Then
+        If Me.radioBGColor.Focused OrElse radioBGNone.Focused OrElse radioBGPicture.Focused Then
             UpdateBackround(True)
         End If
 
@@ -529,7 +527,7 @@ Partial Public Class Form1
                         ' index into the low 16. For example, stream 2 and rect 3 give (2 << 16)
                         ' Or 3 = 131075. This holds only while the rect index stays below 65536.
                         ' The values are unpacked with >> 16 and And 65535.
-                        pItem.Tag = CObj((nStream << 16) Or nRect)
+                        pItem.Tag = (nStream << 16) Or nRect
                     Next
                 End If
             Next
@@ -556,11 +554,6 @@ Partial Public Class Form1
         If (listRects.SelectedIndices.Count > 0) Then
             buttonRemoveRect.Enabled = True
             buttonChangeRect.Enabled = True
-
-            Dim nData As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
-            Dim nStream As Integer = nData >> 16
-            Dim nRect As Integer = nData And 65535
-
         Else
             buttonRemoveRect.Enabled = False
             buttonChangeRect.Enabled = False
@@ -679,8 +672,6 @@ Partial Public Class Form1
     panelStream1.MouseMove, panelStream2.MouseMove, panelStream3.MouseMove, panelStream4.MouseMove, _
     panelPreview.MouseMove
         If (m_bSourceRect) AndAlso (m_nStream <> -1) AndAlso (sender.Equals(m_panelCapture)) Then
-            Dim pt As New Point(e.X, e.Y)
-
             ' Size is measured from the press point, so only dragging right and down gives
             ' positive width and height.
             m_rcSource.Width = (e.X - m_rcSource.Left)
@@ -692,8 +683,6 @@ Partial Public Class Form1
 
         ' The parent check ensures the drag began with a press on the preview.
         If (m_bTargetRect) AndAlso (sender.Equals(panelPreview)) AndAlso (labelDstRect.Parent Is panelPreview) Then
-            Dim pt As New Point(e.X, e.Y)
-
             m_rcTarget.Width = (e.X - m_rcTarget.Left)
             m_rcTarget.Height = (e.Y - m_rcTarget.Top)
 
