@@ -24,7 +24,7 @@ Partial Public Class Form1
 	End Sub
 #End Region
 
-#Region "State & helper classes shared by different parts of form "
+#Region "State shared by different parts of the form"
 	Private m_bDirty As Boolean = False
 	Private m_bCaptureInit As Boolean = False
 	Private m_nSelStreamOrder As Int32 = 0

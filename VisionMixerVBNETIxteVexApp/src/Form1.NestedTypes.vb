@@ -3,8 +3,6 @@ Option Explicit On
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-#Region "Form Controls"
-#End Region
 
     ''' <summary>
     ''' Orders the rows of a ListView by the scene's stream order, so the list follows the stacking

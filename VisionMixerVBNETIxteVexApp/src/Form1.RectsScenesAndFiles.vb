@@ -10,17 +10,6 @@ Imports MGDECKLINKLib
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Form private variables "
-
-#Region "Layout private variables"
-
-#End Region
-
-#End Region
-
-#Region "Mouse operations globals"
-
-#End Region
 #Region "Mouse operations"
 
     Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles panelPreview.MouseUp, panelStream1.MouseUp, panelStream2.MouseUp, panelStream4.MouseUp, panelStream3.MouseUp, Me.MouseUp

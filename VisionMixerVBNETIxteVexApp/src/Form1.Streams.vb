@@ -3,10 +3,6 @@ Imports VelneLor
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     Private Sub buttonConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonConfig.Click
 
         ' The inputs panel is sized to enclose the add and apply buttons with a 4-pixel margin.

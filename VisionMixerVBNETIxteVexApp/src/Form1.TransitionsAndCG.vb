@@ -5,20 +5,6 @@ Imports MLCHARGENLib
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
-#Region "IxteVex"
-#End Region
-
-#Region "MLCharGen"
-#End Region
-
-#Region "demo stuff"
-
-#End Region
-
     Private Sub FillTransitionsList()
         ' Cleared first so a repeated call does not add the entries twice.
         comboTrans.Items.Clear()
