@@ -111,9 +111,9 @@ Partial Public Class Form1
 
             ' The item Tag packs the stream number in the upper 16 bits and the rectangle number
             ' in the lower 16. For example, &H20003 gives stream 2, rectangle 3.
-            Dim nRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
-            Dim nStream As Integer = nRect >> 16
-            Dim nRectNumber As Integer = nRect And &HFFFF
+            Dim nStreamAndRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
+            Dim nStream As Integer = nStreamAndRect >> 16
+            Dim nRectNumber As Integer = nStreamAndRect And &HFFFF
 
             Try
                 m_pMLVideoMixer.RemoveInputRect(nStream, nRectNumber)
@@ -131,10 +131,10 @@ Partial Public Class Form1
         If 0 < listRects.SelectedIndices.Count Then
             ' This uses the same Tag packing as buttonRemoveRect_Click: stream in the upper 16
             ' bits, rectangle number in the lower 16.
-            Dim nRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
+            Dim nStreamAndRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
 
-            m_formMixRect.m_nStreamNumber = nRect >> 16
-            m_formMixRect.m_nRectNumber = nRect And &HFFFF
+            m_formMixRect.m_nStreamNumber = nStreamAndRect >> 16
+            m_formMixRect.m_nRectNumber = nStreamAndRect And &HFFFF
             m_formMixRect.m_pMLVideoMixer = m_pMLVideoMixer
 
             ' Hide before Show(Me) lets the same instance be reopened whether or not it is still

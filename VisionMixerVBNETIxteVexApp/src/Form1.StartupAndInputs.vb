@@ -348,17 +348,17 @@ SaveDone:
         Dim pProps As New VelneLor.VM_VIDEO_PROPS
         m_objVideoMixer.GetInputStreamProps(_i, pProps)
 
-        Dim _nDeviceResAsText As String = pProps.picProps.nWidth & "x" & pProps.picProps.nHeight
-        _nDeviceResAsText = _nDeviceResAsText & "@" & pProps.dblStreamFPS.ToString("N2")
+        Dim _sDeviceResAsText As String = pProps.picProps.nWidth & "x" & pProps.picProps.nHeight
+        _sDeviceResAsText = _sDeviceResAsText & "@" & pProps.dblStreamFPS.ToString("N2")
         If (pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_BOTTOM_FIRST) Then
-          _nDeviceResAsText = _nDeviceResAsText & "i (Bottom)"
+          _sDeviceResAsText = _sDeviceResAsText & "i (Bottom)"
         ElseIf pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_TOP_FIRST Then
-          _nDeviceResAsText = _nDeviceResAsText & "i (Top)"
+          _sDeviceResAsText = _sDeviceResAsText & "i (Top)"
         Else
-          _nDeviceResAsText = _nDeviceResAsText & "p"
+          _sDeviceResAsText = _sDeviceResAsText & "p"
         End If
         If pProps.nAspectX > 0 AndAlso pProps.nAspectY > 0 Then
-          _nDeviceResAsText = _nDeviceResAsText & " " & pProps.nAspectX & ":" & pProps.nAspectY
+          _sDeviceResAsText = _sDeviceResAsText & " " & pProps.nAspectX & ":" & pProps.nAspectY
         End If
 
         Dim nEnabled As Integer = 0
@@ -391,7 +391,7 @@ SaveDone:
         _lvi.Tag = _i
         _lvi.SubItems.Add(_sName)
         _lvi.SubItems.Add(_sFilterName)
-        _lvi.SubItems.Add(_nDeviceResAsText)
+        _lvi.SubItems.Add(_sDeviceResAsText)
         _lvi.Checked = Not (nEnabled = 0)
 
       Next _i

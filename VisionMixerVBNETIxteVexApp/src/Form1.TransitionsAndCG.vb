@@ -146,11 +146,11 @@ Partial Public Class Form1
             Else
                 Dim cntScenes As Integer
                 m_objVideoMixer.GetSceneCount(cntScenes)
-                Dim sceneAuthor As String
+                Dim sceneDescription As String
                 Dim sceneName As String
                 ' With zero scenes, index 0 is still requested; any failure from the mixer ends in
                 ' the Catch below.
-                m_objVideoMixer.GetSceneInfo(rand.Next(cntScenes), sceneName, sceneAuthor)
+                m_objVideoMixer.GetSceneInfo(rand.Next(cntScenes), sceneName, sceneDescription)
                 m_objVideoMixer.SelectScene2(sceneName, CInt(Fix(numericSceneChnageTime.Value)))
             End If
         Catch ex As Exception
