@@ -209,9 +209,9 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Routes the selected entry to the DV or DeckLink sink by m_nType. Any exception, including an
-    ''' empty selection, unchecks the output, which closes both sinks and hides the label, and is
-    ''' shown.
+    ''' Routes the selected entry to the DV or DeckLink sink by m_nType. A failure in the DeckLink
+    ''' keying settings sets the key type back to off. Any other exception, including an empty
+    ''' selection, unchecks the output, which closes both sinks and hides the label, and is shown.
     ''' </summary>
     Private Sub UpdateOutputDevice()
         Try

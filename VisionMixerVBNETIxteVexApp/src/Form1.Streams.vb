@@ -379,7 +379,7 @@ Partial Public Class Form1
 
     Private Sub UpdateBackround(ByVal _bSet As Boolean)
         If (_bSet) Then
-            ' There is no separate "none" type. None is sent as a colour background with value 0,
+            ' None is not sent as a type of its own: it is sent as a colour background with value 0,
             ' and reading back a colour of 0 selects None. So pure black cannot be told apart from
             ' no background.
             Dim nType As eVM_Background = IIf(radioBGPicture.Checked, eVM_Background.VM_BACKGROUND_PICTURE, eVM_Background.VM_BACKGROUND_COLOR)

@@ -257,9 +257,8 @@ Partial Public Class Form1
     Private m_objAVIFileCapture As CoAVICaptureClass
     Private m_objRTMPCapture As CoRTMPCaptureClass
     ''' <summary>
-    ''' Each child form field stays Nothing until its form is created. A form shown with Show is
-    ''' disposed when it closes, so the field must get a new instance before that form can be shown
-    ''' again.
+    ''' Each child form field stays Nothing until Form1_Load creates its form. The child forms hide
+    ''' instead of closing when the user closes them, so the same instance is shown again.
     ''' </summary>
     Private m_formChroma As FormChromaKey
     Private m_formAudMixer As FormAudMixer
