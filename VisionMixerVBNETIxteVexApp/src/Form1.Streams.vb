@@ -267,7 +267,7 @@ Partial Public Class Form1
                 m_objVideoMixer.GetInputDevice(0, sDeviceName, sDeviceClsName, obj)
 
                 Dim pIMG As IMGObject = CType(obj, IMGObject)
-                pIMG.CaptureVideoFrame(hBitmap, 0)
+                pIMG.CaptureVideoFrame(hBitmap, eMGCaptureFields.MGCAPTURE_FIELDS_AUTO)
             Else
                 ' The result is a GDI bitmap handle returned as an Integer.
                 m_objVideoMixer.CaptureBitmap(hBitmap, 0)

@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports VelneLor
 Imports MGDECKLINKLib
 Imports DVCAPTURELib
