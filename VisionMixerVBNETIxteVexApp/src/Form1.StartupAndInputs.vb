@@ -23,8 +23,7 @@ Partial Public Class Form1
     ' a signed Integer. A direct conversion would overflow whenever alpha is 128 or more. Example:
     ' opaque red (A=255, R=255) gives &HFF0000FF, returned as -16776961.
     Dim _rgba As UInteger = (CType(_col.A, UInteger) << 24) Or (CType(_col.B, UInteger) << 16) Or (CType(_col.G, UInteger) << 8) Or _col.R
-    Dim _rgbi As Integer = BitConverter.ToInt32(BitConverter.GetBytes(_rgba), 0)
-    Return _rgbi
+    Return BitConverter.ToInt32(BitConverter.GetBytes(_rgba), 0)
   End Function
 
   Public Shared Function RGB2Color(ByVal _rgba As Integer) As Color
@@ -34,8 +33,7 @@ Partial Public Class Form1
     ' red.
     Dim _col As UInteger = CType((&HFF000000L Or (_rgba And &HFF) << 16 Or (_rgba And &HFF00) Or (_rgba And &HFF0000) >> 16), UInteger)
     Dim _rgbx As Integer = BitConverter.ToInt32(BitConverter.GetBytes(_col), 0)
-    Dim _result As Color = Color.FromArgb(_rgbx)
-    Return _result
+    Return Color.FromArgb(_rgbx)
   End Function
 
 
@@ -264,8 +262,7 @@ SaveDone:
         m_dblRate = CType(IIf(CurrentRes.m_dblFps > 0R, CurrentRes.m_dblFps, 25R), Double)
         m_pMLVideoMixer.SetBackground(VelneLor.eVM_Background.ePrimaryImage, 0, "")
 
-        Dim obj As Object = New Object
-        m_objVideoMixer.Init(obj, "C Sharp")
+        m_objVideoMixer.Init(New Object, "C Sharp")
 
         m_objVideoMixer.SetPreviewDeinterlace(0, VelneLor.eMGPreviewDeinterlace.eMGPD_SMART)
 
