@@ -10,23 +10,10 @@ Imports MGDECKLINKLib
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Form private variables "
-
-#Region "Layout private variables"
-
-#End Region
-
-#End Region
-
-#Region "Mouse operations globals"
-
-#End Region
 #Region "Mouse operations"
 
     Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles panelPreview.MouseUp, panelStream1.MouseUp, panelStream2.MouseUp, panelStream4.MouseUp, panelStream3.MouseUp, Me.MouseUp
-        If m_bSourceRect AndAlso 1 AndAlso m_nStream <> -1 Then
-            Dim ptEnd As Point = New Point(e.X, e.Y)
-
+        If m_bSourceRect AndAlso m_nStream <> -1 Then
             ' Width and Height run from the stored Left and Top to the release point. Releasing
             ' above or left of the start gives negative values.
             m_rcSource.Width = e.X - m_rcSource.Left
@@ -50,9 +37,7 @@ Partial Public Class Form1
             m_bSourceRect = False
             m_bTargetRect = True
         End If
-        If m_bTargetRect AndAlso 1 AndAlso labelDstRect.Parent Is panelPreview Then
-            Dim ptEnd As Point = New Point(e.X, e.Y)
-
+        If m_bTargetRect AndAlso labelDstRect.Parent Is panelPreview Then
             m_rcTarget.Width = e.X - m_rcTarget.Left
             m_rcTarget.Height = e.Y - m_rcTarget.Top
 
@@ -100,8 +85,7 @@ Partial Public Class Form1
                     mixRectangle.rcTarget.top = CInt(Fix(m_rcTarget.Top * dblTargetHeightScale))
                     mixRectangle.rcTarget.bottom = CInt(Fix(m_rcTarget.Bottom * dblTargetHeightScale))
 
-                    ' &HFFFFFFFF is the Integer -1 here.
-                    Dim nIndex As Integer = &HFFFFFFFF
+                    Dim nIndex As Integer = -1
                     m_pMLVideoMixer.SetInputRect(m_nStream, nIndex, mixRectangle)
 
                     'enable input stream
@@ -127,9 +111,9 @@ Partial Public Class Form1
 
             ' The item Tag packs the stream number in the upper 16 bits and the rectangle number
             ' in the lower 16. For example, &H20003 gives stream 2, rectangle 3.
-            Dim nRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
-            Dim nStream As Integer = nRect >> 16
-            Dim nRectNumber As Integer = nRect And &HFFFF
+            Dim nStreamAndRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
+            Dim nStream As Integer = nStreamAndRect >> 16
+            Dim nRectNumber As Integer = nStreamAndRect And &HFFFF
 
             Try
                 m_pMLVideoMixer.RemoveInputRect(nStream, nRectNumber)
@@ -147,10 +131,10 @@ Partial Public Class Form1
         If 0 < listRects.SelectedIndices.Count Then
             ' This uses the same Tag packing as buttonRemoveRect_Click: stream in the upper 16
             ' bits, rectangle number in the lower 16.
-            Dim nRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
+            Dim nStreamAndRect As Integer = CInt(Fix(listRects.Items.Item(listRects.SelectedIndices(0)).Tag))
 
-            m_formMixRect.m_nStreamNumber = nRect >> 16
-            m_formMixRect.m_nRectNumber = nRect And &HFFFF
+            m_formMixRect.m_nStreamNumber = nStreamAndRect >> 16
+            m_formMixRect.m_nRectNumber = nStreamAndRect And &HFFFF
             m_formMixRect.m_pMLVideoMixer = m_pMLVideoMixer
 
             ' Hide before Show(Me) lets the same instance be reopened whether or not it is still
@@ -331,13 +315,13 @@ Partial Public Class Form1
     Private Function GetSelStream() As Integer
         Try
             If 0 < listDevices.SelectedIndices.Count Then
-                ' Returns -1 (&HFFFFFFFF) when nothing is selected or the Tag cannot be converted.
+                ' Returns -1 when nothing is selected or the Tag cannot be converted.
                 ' Callers treat any negative value as no file stream.
                 Return Fix(listDevices.SelectedItems(0).Tag)
             End If
         Catch ex As Exception
         End Try
-        Return &HFFFFFFFF
+        Return -1
     End Function
 
 
@@ -367,12 +351,10 @@ Partial Public Class Form1
                 ' This updates the position display now instead of on the next timer tick.
                 timerPos_Tick(Me, New System.EventArgs())
 
-                Dim nLoop As Integer = False
+                Dim nLoop As Integer = 0
                 Dim lOffset As Integer = 0
                 m_objVideoMixer.IsStreamLooped(nStream, nLoop, lOffset)
-                checkBoxLoop.Checked = IIf(0 <> nLoop, _
-                                        True, _
-                                        False)
+                checkBoxLoop.Checked = (0 <> nLoop)
 
                 Dim strName As String
                 Dim dblStart, dblEnd As Double

@@ -5,20 +5,6 @@ Imports MLCHARGENLib
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
-#Region "IxteVex"
-#End Region
-
-#Region "MLCharGen"
-#End Region
-
-#Region "demo stuff"
-
-#End Region
-
     Private Sub FillTransitionsList()
         ' Cleared first so a repeated call does not add the entries twice.
         comboTrans.Items.Clear()
@@ -160,11 +146,11 @@ Partial Public Class Form1
             Else
                 Dim cntScenes As Integer
                 m_objVideoMixer.GetSceneCount(cntScenes)
-                Dim sceneAuthor As String
+                Dim sceneDescription As String
                 Dim sceneName As String
                 ' With zero scenes, index 0 is still requested; any failure from the mixer ends in
                 ' the Catch below.
-                m_objVideoMixer.GetSceneInfo(rand.Next(cntScenes), sceneName, sceneAuthor)
+                m_objVideoMixer.GetSceneInfo(rand.Next(cntScenes), sceneName, sceneDescription)
                 m_objVideoMixer.SelectScene2(sceneName, CInt(Fix(numericSceneChnageTime.Value)))
             End If
         Catch ex As Exception

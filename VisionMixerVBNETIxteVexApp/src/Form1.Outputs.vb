@@ -209,9 +209,9 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Routes the selected entry to the DV or DeckLink sink by m_nType. Any exception, including an
-    ''' empty selection, unchecks the output, which closes both sinks and hides the label, and is
-    ''' shown.
+    ''' Routes the selected entry to the DV or DeckLink sink by m_nType. A failure in the DeckLink
+    ''' keying settings sets the key type back to off. Any other exception, including an empty
+    ''' selection, unchecks the output, which closes both sinks and hides the label, and is shown.
     ''' </summary>
     Private Sub UpdateOutputDevice()
         Try
@@ -374,7 +374,7 @@ Partial Public Class Form1
                     End If
                     Me.textBoxWMVFile.Text = Me.saveFileWMV.FileName
                 End If
-                sPublishProps.bsFileName = CType(Me.textBoxWMVFile.Text, String)
+                sPublishProps.bsFileName = Me.textBoxWMVFile.Text
                 sPublishProps.bHTTPStreaming = CShort(Fix(IIf(Me.checkBoxHTTP.Checked, 1, 0)))
                 sPublishProps.nHTTPPort = CType(Fix(Me.numericPort.Value), System.Int32)
                 sPublishProps.bPushStreaming = CShort(Fix(IIf(Me.checkBoxMMS.Checked, 1, 0)))

@@ -23,8 +23,7 @@ Partial Public Class Form1
     ' a signed Integer. A direct conversion would overflow whenever alpha is 128 or more. Example:
     ' opaque red (A=255, R=255) gives &HFF0000FF, returned as -16776961.
     Dim _rgba As UInteger = (CType(_col.A, UInteger) << 24) Or (CType(_col.B, UInteger) << 16) Or (CType(_col.G, UInteger) << 8) Or _col.R
-    Dim _rgbi As Integer = BitConverter.ToInt32(BitConverter.GetBytes(_rgba), 0)
-    Return _rgbi
+    Return BitConverter.ToInt32(BitConverter.GetBytes(_rgba), 0)
   End Function
 
   Public Shared Function RGB2Color(ByVal _rgba As Integer) As Color
@@ -34,8 +33,7 @@ Partial Public Class Form1
     ' red.
     Dim _col As UInteger = CType((&HFF000000L Or (_rgba And &HFF) << 16 Or (_rgba And &HFF00) Or (_rgba And &HFF0000) >> 16), UInteger)
     Dim _rgbx As Integer = BitConverter.ToInt32(BitConverter.GetBytes(_col), 0)
-    Dim _result As Color = Color.FromArgb(_rgbx)
-    Return _result
+    Return Color.FromArgb(_rgbx)
   End Function
 
 
@@ -233,9 +231,9 @@ SaveDone:
     Try
       Dim _Info As VelneLor.MGO_INFO
       m_objVideoMixer.GetInfo(_Info)
-      ' Output format and start-up run only while the mixer state is below 2. In any other state
-      ' nothing is reconfigured and the device list is just refreshed.
-      If CInt(_Info.eState) < 2 Then
+      ' Output format and start-up run only while the mixer state is below eMGSTATE_INIT. In any
+      ' other state nothing is reconfigured and the device list is just refreshed.
+      If _Info.eState < VelneLor.eMGState.eMGSTATE_INIT Then
 
         ' set output props
         Dim CurrentRes As CResInfo = CType(comboRes.SelectedItem, CResInfo)
@@ -243,7 +241,7 @@ SaveDone:
         Dim pProps As New VelneLor.VM_VIDEO_PROPS
         pProps.picProps.fccType = Fix(comboFCC.SelectedItem)
         pProps.picProps.nWidth = Convert.ToInt32(CurrentRes.m_nWidth)
-        pProps.picProps.nHeight = Fix(CurrentRes.m_nHeight)
+        pProps.picProps.nHeight = CurrentRes.m_nHeight
         pProps.nAspectX = CurrentRes.m_nAspectX
         pProps.nAspectY = CurrentRes.m_nAspectY
         pProps.dblStreamFPS = CurrentRes.m_dblFps
@@ -262,12 +260,11 @@ SaveDone:
 
         ' Start processing frames 
         m_dblRate = CType(IIf(CurrentRes.m_dblFps > 0R, CurrentRes.m_dblFps, 25R), Double)
-        m_pMLVideoMixer.SetBackground(CType(1, VelneLor.eVM_Background), 0, "")
+        m_pMLVideoMixer.SetBackground(VelneLor.eVM_Background.ePrimaryImage, 0, "")
 
-        Dim obj As Object = New Object
-        m_objVideoMixer.Init(obj, "C Sharp")
+        m_objVideoMixer.Init(New Object, "C Sharp")
 
-        m_objVideoMixer.SetPreviewDeinterlace(0, CType(3, VelneLor.eMGPreviewDeinterlace))
+        m_objVideoMixer.SetPreviewDeinterlace(0, VelneLor.eMGPreviewDeinterlace.eMGPD_SMART)
 
         m_objVideoMixer.Start(0)
 
@@ -323,7 +320,7 @@ SaveDone:
     ' still exists.
     Dim _nSelect As Integer = -1
     If listDevices.SelectedIndices.Count > 0 Then
-      _nSelect = CType(listDevices.SelectedIndices(0), Integer)
+      _nSelect = listDevices.SelectedIndices(0)
     End If
     listDevices.Items.Clear()
     comboBoxTransTo.Items.Clear()
@@ -348,17 +345,17 @@ SaveDone:
         Dim pProps As New VelneLor.VM_VIDEO_PROPS
         m_objVideoMixer.GetInputStreamProps(_i, pProps)
 
-        Dim _nDeviceResAsText As String = pProps.picProps.nWidth & "x" & pProps.picProps.nHeight
-        _nDeviceResAsText = _nDeviceResAsText & "@" & pProps.dblStreamFPS.ToString("N2")
-        If (pProps.eInterlace = CType(3, VelneLor.eVM_Interlace)) Then
-          _nDeviceResAsText = _nDeviceResAsText & "i (Bottom)"
-        ElseIf pProps.eInterlace = CType(2, VelneLor.eVM_Interlace) Then
-          _nDeviceResAsText = _nDeviceResAsText & "i (Top)"
+        Dim _sDeviceResAsText As String = pProps.picProps.nWidth & "x" & pProps.picProps.nHeight
+        _sDeviceResAsText = _sDeviceResAsText & "@" & pProps.dblStreamFPS.ToString("N2")
+        If (pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_BOTTOM_FIRST) Then
+          _sDeviceResAsText = _sDeviceResAsText & "i (Bottom)"
+        ElseIf pProps.eInterlace = VelneLor.eVM_Interlace.eVMI_TOP_FIRST Then
+          _sDeviceResAsText = _sDeviceResAsText & "i (Top)"
         Else
-          _nDeviceResAsText = _nDeviceResAsText & "p"
+          _sDeviceResAsText = _sDeviceResAsText & "p"
         End If
         If pProps.nAspectX > 0 AndAlso pProps.nAspectY > 0 Then
-          _nDeviceResAsText = _nDeviceResAsText & " " & pProps.nAspectX & ":" & pProps.nAspectY
+          _sDeviceResAsText = _sDeviceResAsText & " " & pProps.nAspectX & ":" & pProps.nAspectY
         End If
 
         Dim nEnabled As Integer = 0
@@ -391,7 +388,7 @@ SaveDone:
         _lvi.Tag = _i
         _lvi.SubItems.Add(_sName)
         _lvi.SubItems.Add(_sFilterName)
-        _lvi.SubItems.Add(_nDeviceResAsText)
+        _lvi.SubItems.Add(_sDeviceResAsText)
         _lvi.Checked = Not (nEnabled = 0)
 
       Next _i
@@ -484,7 +481,7 @@ SaveDone:
       Dim nDevicesCount As Integer
       Try
         nDevicesCount = 0
-        m_objVideoMixer.GetAvailableDeviceCount(0, nDevicesCount)
+        m_objVideoMixer.GetAvailableDeviceCount(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_VIDEO, nDevicesCount)
 
       Catch e As Exception
         MessageBox.Show(Me, "m_objVideoMixer.GetDeviceCount() FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
@@ -496,7 +493,7 @@ SaveDone:
         Dim _bDevNotInList As Boolean = True
         Dim _sDeviceName As String = ""
         Try
-          m_objVideoMixer.GetDeviceName(0, _i, _sDeviceName)
+          m_objVideoMixer.GetDeviceName(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_VIDEO, _i, _sDeviceName)
           ' "<None>" is never offered as a video input. Other names starting with "<" are never
           ' hidden as already in use.
           If _sDeviceName = "<None>" Then _bDevNotInList = False
@@ -514,7 +511,7 @@ SaveDone:
           Next
         End If
         If _bDevNotInList Then
-          Dim _nComboIndex As Integer = comboVidInputs.Items.Add(_sDeviceName)
+          comboVidInputs.Items.Add(_sDeviceName)
         End If
       Next
       If comboVidInputs.Items.Count > 0 Then
@@ -543,7 +540,7 @@ SaveDone:
       Dim nDevicesCount As Integer
       Try
         nDevicesCount = 0
-        m_objVideoMixer.GetAvailableDeviceCount(1, nDevicesCount)
+        m_objVideoMixer.GetAvailableDeviceCount(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_AUDIO, nDevicesCount)
 
       Catch e As Exception
         MessageBox.Show(Me, "m_objVideoMixer.GetDeviceCount() FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
@@ -555,7 +552,7 @@ SaveDone:
         Dim _bDevNotInList As Boolean = True
         Dim _sDeviceName As String = ""
         Try
-          m_objVideoMixer.GetDeviceName(1, _i, _sDeviceName)
+          m_objVideoMixer.GetDeviceName(VelneLor.eMGDeviceType.eMGDEVICE_TYPE_AUDIO, _i, _sDeviceName)
         Catch e As Exception
           MessageBox.Show(Me, " m_objVideoMixer.GetDeviceName(" & _i.ToString() & ") FAILED:" & ControlChars.Lf & e.ToString(), "AlnoDex Vision Mixer")
           Exit Sub
@@ -572,7 +569,7 @@ SaveDone:
           Next
         End If
         If _bDevNotInList Then
-          Dim _nComboIndex As Integer = comboAudInputs.Items.Add(_sDeviceName)
+          comboAudInputs.Items.Add(_sDeviceName)
         End If
       Next
       If comboAudInputs.Items.Count > 0 Then
