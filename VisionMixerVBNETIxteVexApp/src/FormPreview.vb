@@ -41,12 +41,12 @@ Public Partial Class FormPreview
         ' The whole seconds are taken at the nearest frame, so a fraction within half a frame of
         ' the next second carries into it: at 25 fps, 5.99 s gives 00:00:06:00 and not frame 25.
         Dim lSeconds As Long = CType(Fix(dblValue + dblFramesDuration / 2), Long)
-        Dim lHours As Long = lSeconds \ CType(3600, Long)
-        Dim lMinutes As Long = CType((lSeconds Mod 3600) \ 60, Long)
+        Dim lHours As Long = lSeconds \ 3600
+        Dim lMinutes As Long = (lSeconds Mod 3600) \ 60
         Dim lSeconds2 As Long = lSeconds Mod 60
         ' The fraction of a second becomes a frame number. At 25 fps, 3725.52 s gives 01:02:05:13,
         ' since 0.52 / 0.04 rounds to 13.
-        Dim lFrames As Long = CType(Fix(Math.Round((dblValue - lSeconds) / dblFramesDuration)), Long)
+        Dim lFrames As Long = CType(Math.Round((dblValue - lSeconds) / dblFramesDuration), Long)
 
         Return lHours.ToString("00") & ":" & lMinutes.ToString("00") & ":" & lSeconds2.ToString("00") & ":" & lFrames.ToString("00")
     End Function
@@ -101,7 +101,7 @@ Public Partial Class FormPreview
             If _lEventCode = 32769 Then
                 Dim dblTime As Double = 0
                 Dim nPresent As Integer = 0
-                m_objMGPreview.GetVideoOriginalTimes(CType(0, Integer), dblTime, nPresent)
+                m_objMGPreview.GetVideoOriginalTimes(0, dblTime, nPresent)
                 labelPosOrg.Text = "Original Pos: " & DBL2String(dblTime)
             End If
         End If
@@ -138,17 +138,17 @@ Public Partial Class FormPreview
             ' Setup only runs on a stopped object. Otherwise only the statistics timer is switched
             ' on.
             If oInfo.eState = MGCORELib.eMGState.eStop Then
-                m_objMGPreview.EnableVideo(CType(0, Integer), CType(1, Integer))
-                m_objMGPreview.EnableAudio(CType(0, Integer), CType(1, Integer))
+                m_objMGPreview.EnableVideo(0, 1)
+                m_objMGPreview.EnableAudio(0, 1)
 
                 ' The output window and both devices must be set before Init, which connects to
                 ' m_pMGSrcObject.
-                m_objMGPreview.SetOutputWindow(CType(0, Integer), panelPreview.Handle.ToInt32(), panelPreview.Handle.ToInt32())
+                m_objMGPreview.SetOutputWindow(0, panelPreview.Handle.ToInt32(), panelPreview.Handle.ToInt32())
 
                 m_objMGPreview.SetDevice(comboVidDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceVideoOutput)
                 m_objMGPreview.SetDevice(comboAudDevice.SelectedItem.ToString(), MGCORELib.eMGDeviceType.eDeviceAudioOutput)
 
-                m_objMGPreview.Init(CType(m_pMGSrcObject, Object), "MG Preview")
+                m_objMGPreview.Init(m_pMGSrcObject, "MG Preview")
 
                 Dim initialProps As MGCORELib.MG_VID_PROPS
                 ' This fills m_vidProps, whose rate DBL2String uses for the frame part of the
@@ -171,18 +171,18 @@ Public Partial Class FormPreview
 
     Private Sub UpdateProps()
         Try
-            m_objMGPreview.KeepAspect(CType(0, Integer), Bool2Int(checkKeepAspect.Checked))
+            m_objMGPreview.KeepAspect(0, Bool2Int(checkKeepAspect.Checked))
 
 
             'Audio
-            m_objMGPreview.EnableAudio(CType(0, Integer), Bool2Int(checkBoxAudio.Checked))
+            m_objMGPreview.EnableAudio(0, Bool2Int(checkBoxAudio.Checked))
             Dim k As Double
             ' VB "/" divides in floating point, so k runs from 0 to 1 and is not truncated.
-            k = CType(trackBarAudio.Value / trackBarAudio.Maximum, Double)
+            k = trackBarAudio.Value / trackBarAudio.Maximum
             ' Gain maps slider 0..100 onto 0.5..1.0, so 50 gives 0.75. Channels 0 and 1 always get
             ' the same value.
-            m_objMGPreview.SetAudioVolume(CType(0, Integer), CType(0, Integer), 0.5 + 0.5 * k)
-            m_objMGPreview.SetAudioVolume(CType(0, Integer), CType(1, Integer), 0.5 + 0.5 * k)
+            m_objMGPreview.SetAudioVolume(0, 0, 0.5 + 0.5 * k)
+            m_objMGPreview.SetAudioVolume(0, 1, 0.5 + 0.5 * k)
 
 
         Catch ex As System.Exception
@@ -195,7 +195,7 @@ Public Partial Class FormPreview
 
             ' Changing the master mode needs a full Close, Init and Start.
             m_objMGPreview.Close()
-            m_objMGPreview.Init(CType(m_pMGSrcObject, Object), "MG Preview")
+            m_objMGPreview.Init(m_pMGSrcObject, "MG Preview")
             ' Master starts with -1, as in InitPreview.
             m_objMGPreview.Start(-Bool2Int(checkBoxMaster.Checked))
         Catch ex As System.Exception
@@ -209,7 +209,7 @@ Public Partial Class FormPreview
 
     Private Sub buttonFullScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonFullScreen.Click
         Try
-            m_objMGPreview.FullScreen(CType(0, Integer), CType(1, Integer))
+            m_objMGPreview.FullScreen(0, 1)
         Catch ex As System.Exception
         End Try
     End Sub
@@ -221,9 +221,9 @@ Public Partial Class FormPreview
     Private Sub trackBarAudio_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackBarAudio.Scroll
         Try
             Dim k As Double
-            k = CType(trackBarAudio.Value / trackBarAudio.Maximum, Double)
-            m_objMGPreview.SetAudioVolume(CType(0, Integer), CType(0, Integer), 0.5 + 0.5 * k)
-            m_objMGPreview.SetAudioVolume(CType(0, Integer), CType(1, Integer), 0.5 + 0.5 * k)
+            k = trackBarAudio.Value / trackBarAudio.Maximum
+            m_objMGPreview.SetAudioVolume(0, 0, 0.5 + 0.5 * k)
+            m_objMGPreview.SetAudioVolume(0, 1, 0.5 + 0.5 * k)
             ' The label shows the slider position, not the gain: 50% here is a gain of 0.75.
             labelAudioVolume.Text = (k * 100).ToString("N0") & "%"
         Catch ex As System.Exception
@@ -319,7 +319,7 @@ Public Partial Class FormPreview
             panelPreview.Width = Me.Width - 25
             panelPreview.Height = Me.Height - 157
             ' The handle is passed again after every resize.
-            m_objMGPreview.SetOutputWindow(CType(0, Integer), panelPreview.Handle.ToInt32(), panelPreview.Handle.ToInt32())
+            m_objMGPreview.SetOutputWindow(0, panelPreview.Handle.ToInt32(), panelPreview.Handle.ToInt32())
         Catch ex As System.Exception
 
         End Try
@@ -330,7 +330,7 @@ Public Partial Class FormPreview
 
             ' Items in comboBoxDI must be eMGPreviewDeinterlace values. Otherwise the cast throws
             ' and the change is ignored.
-            m_objMGPreview.SetPreviewDeinterlace(CType(0, Integer), CType(comboBoxDI.SelectedItem, MGCORELib.eMGPreviewDeinterlace))
+            m_objMGPreview.SetPreviewDeinterlace(0, CType(comboBoxDI.SelectedItem, MGCORELib.eMGPreviewDeinterlace))
         Catch ex As System.Exception
         End Try
     End Sub
