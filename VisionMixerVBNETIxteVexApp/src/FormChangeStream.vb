@@ -48,7 +48,7 @@ Partial Public Class FormChangeStream
                If Not timerTest.Enabled Then
                    m_nCount = 0
                End If
-               timerTest.Enabled = IIf(timerTest.Enabled, False, True)
+               timerTest.Enabled = Not timerTest.Enabled
            End If
            labelCount.Text = "Count: " & m_nCount
        End Sub

@@ -13,7 +13,7 @@ Partial Public Class FormChromaKey
 #Region "constructor"
     Public Sub New()
         '
-        ' Erforderlich für die Windows Form-Designerunterst ützung
+        ' Erforderlich für die Windows Form-Designerunterstützung
         '
         InitializeComponent()
     End Sub
@@ -59,7 +59,7 @@ Partial Public Class FormChromaKey
     End Function
 
     ''' <summary>
-    ''' HLS uses H 0..360 and L, S 0..100. RGB and YUV use 0..255 for all three channels. Only only
+    ''' HLS uses H 0..360 and L, S 0..100. RGB and YUV use 0..255 for all three channels. Only the
     ''' colour key types enable the key, value and cancel panels, so None and Alpha grey them out.
     ''' </summary>
     Private Sub UpdateKeyType(_eType As VelneLor.eVM_ChromaKey)
@@ -470,7 +470,7 @@ Partial Public Class FormChromaKey
                 ' Dragging moves the origin opposite to the mouse, divided by the zoom. At zoom 2,
                 ' dragging 40 pixels right moves the origin 20 pixels left of where the drag
                 ' started.
-                Dim ptOrigin As Point = New Point(CInt(Fix(Math.Round(m_ptDragStartOrg.X - (e.X - m_ptDragStart.X) / dZoom))), CInt(Fix(Math.Round(m_ptDragStartOrg.Y - (e.Y - m_ptDragStart.Y) / dZoom))))
+                Dim ptOrigin As Point = New Point(CInt(Math.Round(m_ptDragStartOrg.X - (e.X - m_ptDragStart.X) / dZoom)), CInt(Math.Round(m_ptDragStartOrg.Y - (e.Y - m_ptDragStart.Y) / dZoom)))
                 m_pKeyAdjust.SetOrigin(ptOrigin.X, ptOrigin.Y)
             End If
         Else

@@ -22,7 +22,7 @@ Partial Public Class FormStart
 
 	Private Sub FormStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Location = ptLeftTop
-		If m_bAbout = True Then
+		If m_bAbout Then
 			' Hides Load and Exit, whose tops are at 184 and 216, leaving only buttonNew visible.
 			Height = 186
 			buttonNew.Text = "Close"
