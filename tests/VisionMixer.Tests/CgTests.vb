@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 Imports VisionMixerVBNET.IxteVexApp
 
 ''' <summary>
-''' Job 11, the character generator: the template folder and demo mode come from the registry (Form1.9.vb), which the
+''' The character generator: the template folder and demo mode come from the registry (Form1's UpdateDemoMode), which the
 ''' tests set for the test's folder and restore afterwards.
 ''' </summary>
 Public Class CgTests

@@ -104,7 +104,7 @@ Friend Module Desk
         Cursor.Position = list.PointToScreen(New Point(x, list.Height \ 2))
     End Sub
 
-    ''' <summary>Clicks the control and answers the message box or dialog it opens; returns the text it showed.</summary>
+    ''' <summary>Runs the action and answers the message box or dialog it opens; returns the text it showed.</summary>
     Public Function AnswerTo(ByVal action As Action, ByVal buttonText As String) As String
         Return Ui.WhileDialog(action, Sub(d) Ui.Answer(d, buttonText))
     End Function

@@ -1,11 +1,11 @@
 Imports VelneLor
 Imports VisionMixerVBNET.IxteVexApp
 
-''' <summary>The jobs of the vision mixer (PLAN, jobs 1-12), driven through Form1 as Sub Main creates it.</summary>
+''' <summary>What the vision mixer does, driven through Form1 as Sub Main creates it.</summary>
 Public Class Form1Tests
     Inherits DeskTests
 
-    ' --- 1. Start ---
+    ' --- Start ---
 
     <Fact>
     Public Sub NewProjectOpensTheInputsPanelWithTheDeviceLists()
@@ -74,7 +74,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 2. Inputs panel ---
+    ' --- Inputs panel ---
 
     <Fact>
     Public Sub AddDeviceAddsAStreamAndTakesTheDeviceOffTheList()
@@ -223,7 +223,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 3. Preview ---
+    ' --- Preview ---
 
     <Fact>
     Public Sub PreviewControlsSetTheMixersPreviews()
@@ -279,7 +279,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 4. Mixing rectangles ---
+    ' --- Mixing rectangles ---
 
     ''' <summary>Add, then the source drawn on stream 1's panel and the target on the mixed preview.</summary>
     Private Shared Sub DrawRect(ByVal form As Form1)
@@ -341,7 +341,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 5. Scenes ---
+    ' --- Scenes ---
 
     <Fact>
     Public Sub AddSceneStoresTheArrangementByNameAndDescriptionAndRemoveDropsIt()
@@ -409,7 +409,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 6. Background ---
+    ' --- Background ---
 
     <Fact>
     Public Sub BackgroundColourPictureAndNoneReachTheMixer()
@@ -446,7 +446,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 7. Chroma key ---
+    ' --- Chroma key ---
 
     <Fact>
     Public Sub ChromaKeyDialogKeysTheSelectedStream()
@@ -465,7 +465,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 8. Audio ---
+    ' --- Audio ---
 
     <Fact>
     Public Sub VolumeSliderAndAudioBoxSetTheOutputAudio()
@@ -534,7 +534,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 9. Files ---
+    ' --- Files ---
 
     <Fact>
     Public Sub PlayPauseRewindAndLoopDriveTheSelectedFile()
@@ -561,7 +561,7 @@ Public Class Form1Tests
 
                      Dim seeking As IMediaSeeking = Mixer(form)
                      Dim pos As Long = 200000000, stopPos As Long = 0
-                     seeking.SetPositions(pos, 1, stopPos, 0)
+                     seeking.SetPositions(pos, 1, stopPos, AM_SEEKING_SeekingFlags.AM_SEEKING_NoPositioning)
                      Click(form, "buttonRewind")
                      seeking.GetCurrentPosition(pos)
                      Assert.InRange(pos, 0L, 10000000L)
@@ -580,12 +580,12 @@ Public Class Form1Tests
                      Assert.Equal("00:00:30:00 / 00:01:00:00", C(Of Label)(form, "labelPosCur").Text)
                      Ui.Raise(bar, "OnMouseCaptureChanged", EventArgs.Empty)
                      Dim pos As Long
-                     CType(Mixer(form), IMediaSeeking).GetCurrentPosition(pos)
+                     Mixer(form).GetCurrentPosition(pos)
                      Assert.Equal(300000000L, pos)
                  End Sub)
     End Sub
 
-    ' --- 10. Outputs ---
+    ' --- Outputs ---
 
     <Fact>
     Public Sub OutputDeviceStartsOnDvOrOnTheChosenDeckLinkLineWithKeying()
@@ -690,7 +690,7 @@ Public Class Form1Tests
                  End Sub)
     End Sub
 
-    ' --- 12. Project ---
+    ' --- Project ---
 
     <Fact>
     Public Sub SaveNewAndOpenKeepTheProjectInAFile()

@@ -1,7 +1,7 @@
 Imports VelneLor
 Imports VisionMixerVBNET.IxteVexApp
 
-''' <summary>The rules, branches and error paths that the jobs rest on.</summary>
+''' <summary>The rules, branches and error paths that the vision mixer's features rest on.</summary>
 Public Class RulesTests
     Inherits DeskTests
 

@@ -121,7 +121,7 @@ Friend Module Ui
 
     ''' <summary>Clicks the dialog's default button (OK, Save, ...).</summary>
     Public Sub Accept(ByVal dialog As Form)
-        CType(dialog.AcceptButton, IButtonControl).PerformClick()
+        dialog.AcceptButton.PerformClick()
     End Sub
 
     ''' <summary>Clicks the button with the given text (such as a message box's "Yes", "No", "Cancel").</summary>
