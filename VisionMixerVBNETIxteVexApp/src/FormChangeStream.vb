@@ -66,7 +66,7 @@ Partial Public Class FormChangeStream
                        End If
                    End If
                    ' Checked preload uses mode 1, and the file plays when the current one reaches
-                   ' its end. Paths starting with "mms:" or "http:" always go through PreLoadFile
+                   ' its end. Otherwise paths starting with "mms:" or "http:" go through PreLoadFile
                    ' with mode 2. StartsWith is case-sensitive, and "https:" does not match
                    ' "http:".
                    If checkBoxPreLoad.Checked Then
