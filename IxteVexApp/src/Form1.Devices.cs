@@ -9,7 +9,7 @@ namespace IxteVexApp
 	public partial class Form1 : System.Windows.Forms.Form
 	{
 		[STAThread]
-			static void Main() 
+		static void Main() 
 		{
 			Application.EnableVisualStyles();
 			Application.DoEvents();
@@ -23,8 +23,7 @@ namespace IxteVexApp
 		/// </summary>
 		public static int Color2RGB(Color _col)
 		{
-			uint nColor = 0;
-			nColor = (uint)(_col.A<<24) | (uint)(_col.B << 16) | (uint)(_col.G<<8) | (uint)_col.R;
+			uint nColor = (uint)(_col.A<<24) | (uint)(_col.B << 16) | (uint)(_col.G<<8) | (uint)_col.R;
 
 			return (int)nColor;
 		}
@@ -250,10 +249,10 @@ namespace IxteVexApp
 					VelneLor.VM_VIDEO_PROPS outProps = new VelneLor.VM_VIDEO_PROPS();
 					outProps.picProps.fccType = (int)comboFCC.SelectedItem;
 					outProps.picProps.nWidth = (int)pResInfo.m_nWidth;
-					outProps.picProps.nHeight = (int)pResInfo.m_nHeight;
-					outProps.nAspectX = (int)pResInfo.m_nAspectX;
-					outProps.nAspectY = (int)pResInfo.m_nAspectY;
-					outProps.dblStreamFPS = (double)pResInfo.m_dblFps;
+					outProps.picProps.nHeight = pResInfo.m_nHeight;
+					outProps.nAspectX = pResInfo.m_nAspectX;
+					outProps.nAspectY = pResInfo.m_nAspectY;
+					outProps.dblStreamFPS = pResInfo.m_dblFps;
 					outProps.eInterlace = pResInfo.m_eInterlace;
 
 					// Output properties are set before Init, while the mixer is still
@@ -270,7 +269,7 @@ namespace IxteVexApp
 					m_objVideoMixer.UseStreamPreview( (checkBoxVideo.Checked ? 1 : 0) );
 
 					// Falls back to 25 fps when the chosen format reports no rate.
-					m_dblRate = (double)(pResInfo.m_dblFps > 0 ? pResInfo.m_dblFps : 25.0);
+					m_dblRate = pResInfo.m_dblFps > 0 ? pResInfo.m_dblFps : 25.0;
 
 					m_pMLVideoMixer.SetBackground(VelneLor.eVM_Background.ePrimaryImage, 0, "");
 
@@ -291,7 +290,7 @@ namespace IxteVexApp
 								// The CG filters are attached per stream before Init, so they are
 								// part of the graph when it starts.
 								m_objVideoMixer.SetTargetStream(i);
-								m_objVideoMixer.AddFilter(VelneLor.eMGFilterType.eMGFILTER_OUTPUT, (object)m_arrMLCharGenChannels[i], "AlnoDex CG Filter"); 
+								m_objVideoMixer.AddFilter(VelneLor.eMGFilterType.eMGFILTER_OUTPUT, m_arrMLCharGenChannels[i], "AlnoDex CG Filter"); 
 								comboBoxCG_Channel.Items.Add("Channel "+(i+1).ToString());
 							}
 							comboBoxCG_Channel.Enabled = true;
@@ -336,7 +335,7 @@ namespace IxteVexApp
 			{
 				VelneLor.VM_VIDEO_PROPS vmProps;
 				m_objVideoMixer.GetOutputProps(0, out vmProps);
-				m_dblRate = (double)vmProps.dblStreamFPS;
+				m_dblRate = vmProps.dblStreamFPS;
 			}
 			catch(Exception exp)
 			{
@@ -587,7 +586,7 @@ namespace IxteVexApp
 
 					if(bAdd)
 					{
-						int nIndex = comboVidInputs.Items.Add(sName);
+						comboVidInputs.Items.Add(sName);
 					}
 				}
                 if (comboVidInputs.Items.Count > 0)
@@ -649,7 +648,7 @@ namespace IxteVexApp
 
 					if(bAdd)
 					{
-						int nIndex = comboAudInputs.Items.Add(sName);
+						comboAudInputs.Items.Add(sName);
 					}
 				}
 				if(comboAudInputs.Items.Count > 0)
@@ -694,7 +693,6 @@ namespace IxteVexApp
                 // changes.
                 m_bCaptureInit = false;
 				panel3.Enabled = false;
-                // Same reset sequence as in buttonAdd_Click before an external source is attached.
                 m_objVideoMixer.Reset();
 				m_objVideoMixer.AddInputDevice(comboVidInputs.Text, comboAudInputs.Text, out nStream);
 				m_bDirty = true;
@@ -730,6 +728,7 @@ namespace IxteVexApp
 				}
 
 				int nStream = 0;
+                // Same reset sequence as in buttonAdd_Click before an external source is attached.
                 m_bCaptureInit = false;
 				panel3.Enabled = false;
                 m_objVideoMixer.Reset();
