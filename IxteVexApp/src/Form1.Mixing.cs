@@ -45,7 +45,7 @@ namespace IxteVexApp
 
                 // FromHbitmap copies the pixels into a managed Bitmap. The GDI handle still
                 // belongs to this code, so it is released with DeleteObject after saving.
-                Bitmap bmp = (Bitmap)Bitmap.FromHbitmap(new IntPtr(nHBmp));
+                Bitmap bmp = Bitmap.FromHbitmap(new IntPtr(nHBmp));
                 try
                 {
                     System.Windows.Forms.SaveFileDialog saveFileDialog = new System.Windows.Forms.SaveFileDialog();
@@ -308,7 +308,7 @@ namespace IxteVexApp
                         item.SubItems.Add((rcMix.dblAlpha * 100.0).ToString("N0") + "%");
                         // Packs the stream index into the high 16 bits and the rectangle index
                         // into the low 16 bits. For example, stream 2, rectangle 3 becomes 131075.
-                        // The select, remove and change handlers unpack it with >> 16 and &
+                        // The remove and change handlers unpack it with >> 16 and &
                         // 0xffff, so both indices must stay below 65536.
                         item.Tag = (i << 16) + j;
                     }
@@ -333,10 +333,6 @@ namespace IxteVexApp
             {
                 buttonRemoveRect.Enabled = true;
                 buttonChangeRect.Enabled = true;
-
-                int nIDs = (int)listRects.Items[listRects.SelectedIndices[0]].Tag;
-                int nStreamID = (nIDs >> 16);
-                int nRectID = (nIDs & 0x0000ffff);
             }
             else
             {
@@ -457,7 +453,6 @@ namespace IxteVexApp
         {
             if (m_bSourceRect && m_nStream != -1 && sender.Equals(m_panelCapture))
             {
-                Point ptTemp = new System.Drawing.Point(e.X, e.Y);
                 // Width and height come straight from the cursor offset, so they go negative when
                 // dragging up or to the left of the start point. The rectangle label cannot show a
                 // negative size.
@@ -470,7 +465,6 @@ namespace IxteVexApp
             {
                 if (labelDstRect.Parent == panelPreview)
                 {
-                    Point ptTemp = new System.Drawing.Point(e.X, e.Y);
                     m_rcTarget.Width = e.X - m_rcTarget.Left;
                     m_rcTarget.Height = e.Y - m_rcTarget.Top;
                     labelDstRect.Width = m_rcTarget.Width;
@@ -488,7 +482,6 @@ namespace IxteVexApp
             if (m_bSourceRect && m_nStream != -1)
             {
                 // fix source rectangle
-                Point ptRectPos = new System.Drawing.Point(e.X, e.Y);
                 m_rcSource.Width = e.X - m_rcSource.Left;
                 m_rcSource.Height = e.Y - m_rcSource.Top;
 
@@ -511,7 +504,6 @@ namespace IxteVexApp
             if (m_bTargetRect && labelDstRect.Parent == panelPreview)
             {
                 // fix target rectangle=end selection
-                Point ptRectPos = new System.Drawing.Point(e.X, e.Y);
                 m_rcTarget.Width = e.X - m_rcTarget.Left;
                 m_rcTarget.Height = e.Y - m_rcTarget.Top;
 
@@ -729,7 +721,7 @@ namespace IxteVexApp
             long lMinutes = (lSeconds % (60 * 60)) / 60;
             lDuration -= lSeconds * REFTIME;
             lSeconds = lSeconds % 60;
-            long lFrames = (long)((double)(lDuration * m_dblRate) / (double)REFTIME);
+            long lFrames = (long)(lDuration * m_dblRate / (double)REFTIME);
             return lHours.ToString("00") + ":" + lMinutes.ToString("00") + ":" + lSeconds.ToString("00") + ":" + lFrames.ToString("00");
         }
 
@@ -812,7 +804,7 @@ namespace IxteVexApp
                     int nLoop = 0;
                     int nDeleteOnEnd = 0;
                     m_objVideoMixer.IsStreamLooped(nStream, out nLoop, out nDeleteOnEnd);
-                    checkBoxLoop.Checked = (nLoop == 0) ? false : true;
+                    checkBoxLoop.Checked = nLoop != 0;
                     // set file name with valid selection interval
                     double dblValidFileStart = 0.0;
                     double dblValidFileEnd = 0.0;
@@ -925,7 +917,6 @@ namespace IxteVexApp
 
         private void buttonAddFile_Click(object sender, System.EventArgs e)
         {
-            // create video mixer demo
             try
             {
                 int nInputStreamCount = 0;
