@@ -95,7 +95,7 @@ namespace IxteVexApp
 					if (nSel >= 0)
 					{
 						m_objVideoMixer.SetSeekingFile(nSel);
-						VelneLor.IMediaSeeking objMediaSeeking = (VelneLor.IMediaSeeking) m_objVideoMixer;
+						VelneLor.IMediaSeeking objMediaSeeking = m_objVideoMixer;
 						long nCurrDurations = 0;
 						objMediaSeeking.GetDuration(out nCurrDurations);
 						long nCurrPos = 0;
@@ -328,84 +328,84 @@ namespace IxteVexApp
 		{
 			comboRes.Items.Clear();
 			comboRes.Items.Add(new CResInfo(720, 576, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 25, "720x576@25.0 PAL 4:3"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 25, "720x576@25.0 PAL 4:3"));
 			comboRes.Items.Add(new CResInfo(720, 480, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, (double) 29.97, "720x480@29.97 NTSC 4:3 (Digital)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, 29.97, "720x480@29.97 NTSC 4:3 (Digital)"));
 			comboRes.Items.Add(new CResInfo(720, 486, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, (double) 29.97, "720x486@29.97 NTSC 4:3 (Analog)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, 29.97, "720x486@29.97 NTSC 4:3 (Analog)"));
 			comboRes.Items.Add(new CResInfo(720, 576, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 25, "720x576@25.0 PAL 16:9"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 25, "720x576@25.0 PAL 16:9"));
 			comboRes.Items.Add(new CResInfo(720, 480, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, (double) 29.97, "720x480@29.97 NTSC 16:9 (Digital)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, 29.97, "720x480@29.97 NTSC 16:9 (Digital)"));
 			comboRes.Items.Add(new CResInfo(720, 486, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, (double) 29.97, "720x486@29.97 NTSC 16:9 (Analog)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE_UPPERFIELD, 29.97, "720x486@29.97 NTSC 16:9 (Analog)"));
 
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 23.976, "1280x720@23.98 HD720 23.98p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 23.976, "1280x720@23.98 HD720 23.98p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 24, "1280x720@24.0 HD720 24p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 24, "1280x720@24.0 HD720 24p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "1280x720@25.0 HD720 25p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "1280x720@25.0 HD720 25p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 29.97, "1280x720@29.97 HD720 29.97p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 29.97, "1280x720@29.97 HD720 29.97p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 50, "1280x720@50.0 HD720 50p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 50, "1280x720@50.0 HD720 50p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 59.94, "1280x720@59.94 HD720 59.94p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 59.94, "1280x720@59.94 HD720 59.94p"));
 			comboRes.Items.Add(new CResInfo(1280, 720, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 60, "1280x720@60 HD720 60p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 60, "1280x720@60 HD720 60p"));
 
 			comboRes.Items.Add(new CResInfo(1440, 1080, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 25, "1440x1080@25.0 HD1080 (HDV PAL)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 25, "1440x1080@25.0 HD1080 (HDV PAL)"));
 			comboRes.Items.Add(new CResInfo(1440, 1080, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 29.97, "1440x1080@29.97 HD1080 (HDV NTSC)"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 29.97, "1440x1080@29.97 HD1080 (HDV NTSC)"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9,
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 23.976, "1920x1080@23.98 HD1080 23.98p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 23.976, "1920x1080@23.98 HD1080 23.98p"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9,
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 24, "1920x1080@24.0 HD1080 24p"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 24, "1920x1080@24.0 HD1080 24p"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 25, "1920x1080@25.0 HD1080 50i"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 25, "1920x1080@25.0 HD1080 50i"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 29.97, "1920x1080@29.97 HD1080 59.94i"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 29.97, "1920x1080@29.97 HD1080 59.94i"));
 			comboRes.Items.Add(new CResInfo(1920, 1080, 16, 9, 
-				VelneLor.eVM_Interlace.VIDEO_INTERLACE, (double) 30, "1920x1080@30.0 HD1080 60i"));
+				VelneLor.eVM_Interlace.VIDEO_INTERLACE, 30, "1920x1080@30.0 HD1080 60i"));
 
 			comboRes.Items.Add(new CResInfo(1280, 1024, 5, 4, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "1280x1024@30.0 SXGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "1280x1024@30.0 SXGA"));
 			comboRes.Items.Add(new CResInfo(1280, 1024, 5, 4, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "1280x1024@25.0 SXGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "1280x1024@25.0 SXGA"));
 			comboRes.Items.Add(new CResInfo(1280, 1024, 5, 4, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "1280x1024@15.0 SXGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "1280x1024@15.0 SXGA"));
 			comboRes.Items.Add(new CResInfo(1024, 768, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "1024x768@30.0 XGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "1024x768@30.0 XGA"));
 			comboRes.Items.Add(new CResInfo(1024, 768, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "1024x768@25.0 XGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "1024x768@25.0 XGA"));
 			comboRes.Items.Add(new CResInfo(1024, 768, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "1024x768@15.0 XGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "1024x768@15.0 XGA"));
 			comboRes.Items.Add(new CResInfo(800, 600, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "800x600@30.0 SVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "800x600@30.0 SVGA"));
 			comboRes.Items.Add(new CResInfo(800, 600, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "800x600@25.0 SVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "800x600@25.0 SVGA"));
 			comboRes.Items.Add(new CResInfo(800, 600, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "800x600@15.0 SVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "800x600@15.0 SVGA"));
 			comboRes.Items.Add(new CResInfo(640, 480, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "640x480@30.0 VGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "640x480@30.0 VGA"));
 			comboRes.Items.Add(new CResInfo(640, 480, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "640x480@25.0 VGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "640x480@25.0 VGA"));
 			comboRes.Items.Add(new CResInfo(640, 480, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "640x480@15.0 VGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "640x480@15.0 VGA"));
 			comboRes.Items.Add(new CResInfo(352, 288, 11, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "352x288@30.0 QCIF"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "352x288@30.0 QCIF"));
 			comboRes.Items.Add(new CResInfo(352, 288, 11, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "352x288@25.0 QCIF"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "352x288@25.0 QCIF"));
 			comboRes.Items.Add(new CResInfo(352, 288, 11, 9, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "352x288@15.0 QCIF"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "352x288@15.0 QCIF"));
 			comboRes.Items.Add(new CResInfo(320, 240, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 30, "320x240@30.0 QVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 30, "320x240@30.0 QVGA"));
 			comboRes.Items.Add(new CResInfo(320, 240, 4, 3, 
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 25, "320x240@25.0 QVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 25, "320x240@25.0 QVGA"));
 			comboRes.Items.Add(new CResInfo(320, 240, 4, 3,  
-				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, (double) 15, "320x240@15.0 QVGA"));
+				VelneLor.eVM_Interlace.VIDEO_PROGRESSIVE, 15, "320x240@15.0 QVGA"));
 			// The first entry (PAL 4:3) is the default. The combo index order is what the user
 			// sees, so inserting entries changes that default position.
 			comboRes.SelectedIndex = 0;
