@@ -27,14 +27,14 @@ namespace IxteVexApp
 
 				// Maps a level in dB from -60..0 onto 0..560 pixels; for example, -15 dB gives
 				// 560*45/60 = 420. Anything outside is clamped on the next line.
-				int nHeight = (int)(560*(double)(60+dblMainL)/60);
+				int nHeight = (int)(560*(60+dblMainL)/60);
 				nHeight = nHeight>560 ? 560 : nHeight<0 ? 0 : nHeight;
 				labelMainLevelL.Height = nHeight;
 				// Top moves as height changes so the bar's bottom edge stays fixed at 568 and the
 				// bar grows upward.
 				labelMainLevelL.Top = 568 - nHeight;
 
-				nHeight = (int)(560*(double)(60+dblMainR)/60);
+				nHeight = (int)(560*(60+dblMainR)/60);
 				nHeight = nHeight>560 ? 560 : nHeight<0 ? 0 : nHeight;
 				labelMainLevelR.Height = nHeight;
 				labelMainLevelR.Top = 568 - nHeight;
@@ -104,12 +104,12 @@ namespace IxteVexApp
 
 					// Same dB mapping as the main meters, scaled to 124 pixels with the bottom
 					// edge at 130; for example, -30 dB gives 62 pixels.
-					int nHeight = (int)(124*(double)(60+dblL)/60);
+					int nHeight = (int)(124*(60+dblL)/60);
 					nHeight = nHeight>124 ? 124 : nHeight<0 ? 0 : nHeight;
 					Num2Level(i,0).Height = nHeight;
 					Num2Level(i,0).Top = 130 - nHeight;
 
-					nHeight = (int)(124*(double)(60+dblR)/60);
+					nHeight = (int)(124*(60+dblR)/60);
 					nHeight = nHeight>124 ? 124 : nHeight<0 ? 0 : nHeight;
 					Num2Level(i,1).Height = nHeight;
 					Num2Level(i,1).Top = 130 - nHeight;
@@ -251,27 +251,24 @@ namespace IxteVexApp
 					{
 						# region Change Order Shortcuts
 
-						// These flag combinations add up to the digit key codes: Space 0x20 +
-						// ShiftKey 0x10 + LButton 1 = 0x31, which is Ctrl+1. The next cases use
-						// RButton for 2, LButton|RButton for 3 and MButton for 4.
-						case  Keys.Control | Keys.Space | Keys.ShiftKey | Keys.LButton:
-							// Puts the currently selected stream at position 0; the position shown
-							// to the user is one-based.
+						case Keys.Control | Keys.D1:
+							// Puts stream 0 at the place of the selected row; the stream number
+							// shown to the user is one-based.
 							m_objVideoMixer.SetStreamOrder(0,m_nSelStreamOrder,checkBoxRearrangeScene.Checked ? 1 : 0, (int)numericSceneChnageTime.Value);
 							labelShortcut.Text = "Change Order: Stream "+(m_nSelStreamOrder+1).ToString()+" to 1";
 							bRetVal = true;
 							break;
-						case  Keys.Control | Keys.Space | Keys.ShiftKey | Keys.RButton:
+						case Keys.Control | Keys.D2:
 							m_objVideoMixer.SetStreamOrder(1,m_nSelStreamOrder,checkBoxRearrangeScene.Checked ? 1 : 0, (int)numericSceneChnageTime.Value);
 							labelShortcut.Text = "Change Order: Stream "+(m_nSelStreamOrder+1).ToString()+" to 2";
 							bRetVal = true;
 							break;
-						case  Keys.Control | Keys.LButton | Keys.Space | Keys.ShiftKey | Keys.RButton:
+						case Keys.Control | Keys.D3:
 							m_objVideoMixer.SetStreamOrder(2,m_nSelStreamOrder,checkBoxRearrangeScene.Checked ? 1 : 0, (int)numericSceneChnageTime.Value);
 							labelShortcut.Text = "Change Order: Stream "+(m_nSelStreamOrder+1).ToString()+" to 3";
 							bRetVal = true;
 							break;
-						case Keys.Control | Keys.ShiftKey | Keys.Space | Keys.MButton:
+						case Keys.Control | Keys.D4:
 							m_objVideoMixer.SetStreamOrder(3,m_nSelStreamOrder,checkBoxRearrangeScene.Checked ? 1 : 0, (int)numericSceneChnageTime.Value);
 							labelShortcut.Text = "Change Order: Stream "+(m_nSelStreamOrder+1).ToString()+" to 4";
 							bRetVal = true;
@@ -295,10 +292,10 @@ namespace IxteVexApp
 									m_objVideoMixer.SetSeekingFile(-1);
 									labelShortcut.Text = "All Streams: ";
 								}
-								VelneLor.IMediaSeeking sSeek = (VelneLor.IMediaSeeking)m_objVideoMixer;
+								VelneLor.IMediaSeeking sSeek = m_objVideoMixer;
 								// Seeking time is in 100 ns units, so 150000000 is 15 seconds. The
 								// sign selects backward (Ctrl+R) or forward (Ctrl+F).
-								long lLength = keyData == (Keys.Control|Keys.R) ? (long)-150000000 : (long)150000000; // negative for move positive
+								long lLength = keyData == (Keys.Control|Keys.R) ? -150000000 : 150000000;
 								// The same variable is passed as the stop position, but
 								// NoPositioning tells the seeker to leave the stop position
 								// unchanged.
@@ -313,25 +310,25 @@ namespace IxteVexApp
 					}
 
 					# region Selection Transition
-					// A second switch on the same key; its cases (Alt+1..Alt+4, built the same way
-					// as above) never match the Ctrl keys, so both switches can run without
+					// A second switch on the same key; its cases (Alt+1..Alt+4) never match the
+					// Ctrl keys, so both switches can run without
 					// conflict.
 					int nToStream=-1;
 					switch(keyData)
 					{
-						case Keys.Space | Keys.Alt | Keys.ShiftKey | Keys.LButton:
+						case Keys.Alt | Keys.D1:
 							m_objVideoMixer.GetStreamOrder(0, out nToStream);
 							bRetVal = true;
 							break;
-						case  Keys.ShiftKey | Keys.RButton | Keys.Alt | Keys.Space:
+						case Keys.Alt | Keys.D2:
 							m_objVideoMixer.GetStreamOrder(1, out nToStream);
 							bRetVal = true;
 							break;
-						case  Keys.LButton | Keys.RButton | Keys.Alt | Keys.Space | Keys.ShiftKey:
+						case Keys.Alt | Keys.D3:
 							m_objVideoMixer.GetStreamOrder(2, out nToStream);
 							bRetVal = true;
 							break;
-						case  Keys.Alt | Keys.Space | Keys.ShiftKey | Keys.MButton:
+						case Keys.Alt | Keys.D4:
 							m_objVideoMixer.GetStreamOrder(3, out nToStream);
 							bRetVal = true;
 							break;
@@ -524,7 +521,7 @@ namespace IxteVexApp
 			frStart.ptLeftTop = pt;
 			frStart.m_pMixerConfig = m_objVideoMixer;
 
-			DialogResult res = frStart.ShowDialog(this);
+			frStart.ShowDialog(this);
 			frStart.Dispose();
 		}
 		private void timerShortcut_Tick(object sender, System.EventArgs e)
