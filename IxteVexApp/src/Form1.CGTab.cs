@@ -9,11 +9,6 @@ namespace IxteVexApp
 {
     public partial class Form1 : Form
     {
-        #region Vars
-
-        #endregion Vars
-
-
         #region Graphics Tab Control Events
         private void buttonCGBrowseWeather_Click(object sender, EventArgs e)
         {

@@ -257,7 +257,7 @@ namespace IxteVexApp
 			//Check if MLCharGen installed in demo mode
 			// Without the key (MLCharGen never set up) GetValue gives null rather than the default.
 			int nDemo = (int)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoMode",0) ?? 0);
-			checkBoxCGDemo.Checked = ((nDemo > 0) ? true : false);
+			checkBoxCGDemo.Checked = nDemo > 0;
 			
 			string sDemoPath = (string)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoPath","") ?? "");
 			// When the stored path is empty, the file list is left untouched.
@@ -425,11 +425,11 @@ namespace IxteVexApp
 		{
 			try
 			{
-				double dTransition =   (double) ((double)numericEnterTime.Value);
-				if(checkBoxCGLogo.Checked == false)
+				double dTransition = (double)numericEnterTime.Value;
+				if(!checkBoxCGLogo.Checked)
 					dTransition *= -1;
 
-				m_objMLCharGen.CompositionsDisplay("logo","",dTransition,0,(double)((double)numericEnterTime.Value));					
+				m_objMLCharGen.CompositionsDisplay("logo","",dTransition,0,(double)numericEnterTime.Value);					
 			}
 			catch (Exception)
 			{
@@ -443,8 +443,8 @@ namespace IxteVexApp
 		{
 			try
 			{				
-				double dTransition =   (double) ((double)numericEnterTime.Value);
-				if(checkBoxCGTitle.Checked == false)
+				double dTransition = (double)numericEnterTime.Value;
+				if(!checkBoxCGTitle.Checked)
 					dTransition *= -1;
 
 
@@ -456,7 +456,7 @@ namespace IxteVexApp
 				
 				// The title is sent on every call, so calling this handler again updates the text
 				// without changing visibility.
-				m_objMLCharGen.CompositionsDisplay("title",sCGText, dTransition ,0,(double)((double)numericEnterTime.Value ));
+				m_objMLCharGen.CompositionsDisplay("title",sCGText, dTransition ,0,(double)numericEnterTime.Value);
 			}
 			catch (Exception)
 			{
@@ -468,11 +468,11 @@ namespace IxteVexApp
 		{
 			try
 			{				
-				double dTransition =   (double) ((double)numericEnterTime.Value);
-				if(checkBoxCGStocks.Checked == false)
+				double dTransition = (double)numericEnterTime.Value;
+				if(!checkBoxCGStocks.Checked)
 					dTransition *= -1;
 
-				m_objMLCharGen.CompositionsDisplay("stocks-n-weather","",dTransition,0,(double)((double)numericEnterTime.Value));
+				m_objMLCharGen.CompositionsDisplay("stocks-n-weather","",dTransition,0,(double)numericEnterTime.Value);
 			}
 			catch (Exception)
 			{
@@ -486,11 +486,11 @@ namespace IxteVexApp
 			try
 			{
 				
-				double dTransition =   (double) ((double)numericEnterTime.Value);
-				if(checkBoxCGNews.Checked == false)
+				double dTransition = (double)numericEnterTime.Value;
+				if(!checkBoxCGNews.Checked)
 					dTransition *= -1;
 
-				m_objMLCharGen.CompositionsDisplay("news","",dTransition,0,(double)((double)numericEnterTime.Value));
+				m_objMLCharGen.CompositionsDisplay("news","",dTransition,0,(double)numericEnterTime.Value);
 			}
 			catch (Exception)
 			{
@@ -516,7 +516,7 @@ namespace IxteVexApp
 				// The banner gets entry, show and exit times. It is always shown with a positive
 				// transition and has no hide path here, so its removal depends on the show time
 				// passed in.
-				m_objMLCharGen.CompositionsDisplay("banner",sCGText, (double) ((double)numericEnterTime.Value) , (double) ((double)numericShowTime.Value ) ,(double)((double)numericEnterTime.Value ));
+				m_objMLCharGen.CompositionsDisplay("banner",sCGText, (double)numericEnterTime.Value , (double)numericShowTime.Value ,(double)numericEnterTime.Value);
 			}
 			catch (Exception)
 			{
