@@ -10,10 +10,10 @@ using Xunit;
 
 namespace IxteVexApp.Tests
 {
-	/// <summary>The jobs of the C# vision mixer, driven through Form1 as Main creates it.</summary>
+	/// <summary>What the C# vision mixer does, driven through Form1 as Main creates it.</summary>
 	public class Form1Tests : MixerTest
 	{
-		// --- 1. Start ---
+		// --- Start ---
 
 		[Fact]
 		public void StartDialogOffersThreeChoicesNewProjectOpensTheInputsPanelAndExitQuits()
@@ -62,7 +62,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 2. Inputs ---
+		// --- Inputs ---
 
 		[Fact]
 		public void AddDeviceAddsAStreamAndTakesTheDeviceOffTheSelector()
@@ -238,7 +238,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 3. Preview ---
+		// --- Preview ---
 
 		[Fact]
 		public void PreviewControlsSetTheMixersPreview()
@@ -289,7 +289,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 4. Mixing rectangles ---
+		// --- Mixing rectangles ---
 
 		[Fact]
 		public void DrawingASourceAndATargetAddsAMixingRectangle()
@@ -420,7 +420,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 5. Scenes ---
+		// --- Scenes ---
 
 		[Fact]
 		public void AddSceneStoresTheArrangementUnderItsNameAndCancelAddsNothing()
@@ -500,7 +500,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 6. Background ---
+		// --- Background ---
 
 		[Fact]
 		public void BackgroundIsAColourAPictureOrNone()
@@ -540,7 +540,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 7. Chroma key ---
+		// --- Chroma key ---
 
 		[Fact]
 		public void ChromaKeyEditorKeysTheSelectedStream()
@@ -640,7 +640,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 8. Audio ---
+		// --- Audio ---
 
 		[Fact]
 		public void VolumeAndAudioSwitchSetTheOutputAudio()
@@ -730,7 +730,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 9. Files ---
+		// --- Files ---
 
 		[Fact]
 		public void FileControlsPauseSeekLoopAndRewindTheSelectedFile()
@@ -774,7 +774,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 10. Outputs ---
+		// --- Outputs ---
 
 		[Fact]
 		public void OutputDevicePlaysOutTheChosenLineAndShowsItsBuffers()
@@ -876,7 +876,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 11. Character generator ---
+		// --- Character generator ---
 
 		[Fact]
 		public void TemplateFolderListsTheTemplatesAndLoadEnablesTheirControls()
@@ -999,7 +999,7 @@ namespace IxteVexApp.Tests
 			});
 		}
 
-		// --- 12. Project ---
+		// --- Project ---
 
 		[Fact]
 		public void SaveWritesTheProjectNewClearsItAndOpenRestoresIt()

@@ -9,7 +9,7 @@ using Xunit;
 
 namespace IxteVexApp.Tests
 {
-	/// <summary>The rules, branches and error paths that the vision mixer's jobs rest on.</summary>
+	/// <summary>The rules, branches and error paths that the vision mixer's work rests on.</summary>
 	public class RuleTests : MixerTest
 	{
 		[Fact]
