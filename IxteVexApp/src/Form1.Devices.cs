@@ -1017,10 +1017,10 @@ namespace IxteVexApp
 		{
 			try
 			{
-				m_objVideoMixer.EnableStreamPreview(0, !(checkStream1.Checked && !_bDisableAll) ? 0 : 1);
-				m_objVideoMixer.EnableStreamPreview(1, !(checkStream2.Checked && !_bDisableAll) ? 0 : 1 );
-				m_objVideoMixer.EnableStreamPreview(2, !(checkStream3.Checked && !_bDisableAll) ? 0 : 1 );
-				m_objVideoMixer.EnableStreamPreview(3, !(checkStream4.Checked && !_bDisableAll) ? 0 : 1 );
+				m_objVideoMixer.EnableStreamPreview(0, (checkStream1.Checked && !_bDisableAll) ? 1 : 0);
+				m_objVideoMixer.EnableStreamPreview(1, (checkStream2.Checked && !_bDisableAll) ? 1 : 0 );
+				m_objVideoMixer.EnableStreamPreview(2, (checkStream3.Checked && !_bDisableAll) ? 1 : 0 );
+				m_objVideoMixer.EnableStreamPreview(3, (checkStream4.Checked && !_bDisableAll) ? 1 : 0 );
 			}
 			catch(Exception exp)
 			{

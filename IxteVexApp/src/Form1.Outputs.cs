@@ -178,7 +178,7 @@ namespace IxteVexApp
 		{
 			// Device enumeration runs only once. The flag stays false when no output devices are
 			// found, so the next call tries again.
-			if (m_bCaptureInit == false)
+			if (!m_bCaptureInit)
 			{
 				// Output is switched off first because the output list is about to be cleared and
 				// rebuilt.
