@@ -40,7 +40,7 @@ namespace IxteVexApp
                 }
                 else
                 {
-                    m_objVideoMixer.CaptureBitmap(out nHBmp, 0); // 0 - input 0
+                    m_objVideoMixer.CaptureBitmap(out nHBmp, 0); // 0: both fields, not only one
                 }
 
                 // FromHbitmap copies the pixels into a managed Bitmap. The GDI handle still
@@ -802,8 +802,8 @@ namespace IxteVexApp
                     timerPos_Tick(this, new System.EventArgs());
                     // get loop state
                     int nLoop = 0;
-                    int nDeleteOnEnd = 0;
-                    m_objVideoMixer.IsStreamLooped(nStream, out nLoop, out nDeleteOnEnd);
+                    int nStopAllForEOS = 0;
+                    m_objVideoMixer.IsStreamLooped(nStream, out nLoop, out nStopAllForEOS);
                     checkBoxLoop.Checked = nLoop != 0;
                     // set file name with valid selection interval
                     double dblValidFileStart = 0.0;
@@ -1042,8 +1042,8 @@ namespace IxteVexApp
             {
                 try
                 {
-                    // The third argument is passed as 0 every time, so the stream is never set to
-                    // be removed when it ends.
+                    // The third argument, the stop-all-at-end-of-stream flag, is passed as 0 every
+                    // time.
                     m_objVideoMixer.LoopStream(nStreamNumber, checkBoxLoop.Checked ? 1 : 0, 0);
                 }
                 catch (System.Exception)

@@ -60,9 +60,9 @@ namespace IxteVexApp
 					objMediaSeeking.GetDuration(out nDurations);
 					long nNewPos = trackBarFilePos.Value*nDurations/trackBarFilePos.Maximum;
 					// The same variable is passed as both the current and the stop position. Flag
-					// 1 applies to the current position only, and flag 0 leaves the stop position
-					// unchanged.
-					objMediaSeeking.SetPositions(ref nNewPos, 1, ref nNewPos, 0);
+					// 1 applies to the current position only, and NoPositioning leaves the stop
+					// position unchanged.
+					objMediaSeeking.SetPositions(ref nNewPos, 1, ref nNewPos, (uint)VelneLor.AM_SEEKING_SeekingFlags.AM_SEEKING_NoPositioning);
 				}
 				catch (System.Exception)
 				{
