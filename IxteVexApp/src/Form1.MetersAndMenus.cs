@@ -311,8 +311,7 @@ namespace IxteVexApp
 
 					# region Selection Transition
 					// A second switch on the same key; its cases (Alt+1..Alt+4) never match the
-					// Ctrl keys, so both switches can run without
-					// conflict.
+					// Ctrl keys, so both switches can run without conflict.
 					int nToStream=-1;
 					switch(keyData)
 					{
