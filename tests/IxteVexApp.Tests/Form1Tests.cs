@@ -27,7 +27,7 @@ namespace IxteVexApp.Tests
 					Click(d, "buttonNew");
 				});
 				Assert.Equal(new[] { "Exit", "Load Project", "New Project" }, arrButtons);
-				Assert.Equal(BorderStyle.FixedSingle, C<Panel>(form, "panelInputs").BorderStyle);
+				Assert.Equal(BorderStyle.FixedSingle, Field<Panel>(form, "panelInputs").BorderStyle);
 				// Load fills the selectors from the mixer; "<None>" is never offered.
 				Assert.Equal(new object[] { "Cam A", "Cam B", "<Screen Capture>" }, Items(Combo(form, "comboVidInputs")));
 				Assert.Equal(new object[] { "Mic A", "Mic B" }, Items(Combo(form, "comboAudInputs")));
@@ -35,7 +35,7 @@ namespace IxteVexApp.Tests
 				Assert.Equal("720x576@25.0 PAL 4:3", Combo(form, "comboRes").SelectedItem.ToString());
 				Assert.Equal(eMGFCC.MGFCC_UYVY, Combo(form, "comboFCC").SelectedItem);
 				Assert.Equal(0, Streams(form));
-				Assert.False(C<Button>(form, "buttonApply").Enabled);
+				Assert.False(Field<Button>(form, "buttonApply").Enabled);
 
 				// Exit closes the main window.
 				form = Start(d => Click(d, "buttonExit"));
@@ -50,7 +50,7 @@ namespace IxteVexApp.Tests
 			{
 				string sButton = null;
 				int nHeight = 0;
-				Ui.OnNextDialog(d => { sButton = C<Button>(d, "buttonNew").Text; nHeight = d.Height; Ui.Accept(d); });
+				Ui.OnNextDialog(d => { sButton = Field<Button>(d, "buttonNew").Text; nHeight = d.Height; Ui.Accept(d); });
 				Menu(form, "toolStripMenuItemAbout");
 				Assert.Equal("Close", sButton);
 				Assert.Equal(186, nHeight);
@@ -82,8 +82,8 @@ namespace IxteVexApp.Tests
 				Assert.Equal(new[] { "1", "Cam B", "Mic A" }, arrRow.Take(3));
 				Assert.StartsWith("720x576@25.00", arrRow[3]);
 				Assert.Equal(new object[] { "Cam A", "<Screen Capture>" }, Items(Combo(form, "comboVidInputs")));
-				Assert.True(C<Button>(form, "buttonApply").Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxUseAudio").Enabled);
+				Assert.True(Field<Button>(form, "buttonApply").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxUseAudio").Enabled);
 
 				// A source named <...> stays in the selector and can be added again.
 				Select(Combo(form, "comboVidInputs"), "<Screen Capture>");
@@ -102,7 +102,7 @@ namespace IxteVexApp.Tests
 				string sClip = Path.Combine(m_dir, "clip.avi");
 				Select(Combo(form, "comboBoxSinks"), "Studio A");
 				Click(form, "buttonAddSink");
-				C<TextBox>(form, "textBoxFile").Text = sClip;
+				Field<TextBox>(form, "textBoxFile").Text = sClip;
 				Click(form, "buttonAddFile");
 				Click(form, "buttonAddFake");
 
@@ -110,8 +110,8 @@ namespace IxteVexApp.Tests
 				// The list shows file names without their "file://".
 				Assert.Equal(new[] { "Studio A", sClip, "bars" },
 					List(form, "listDevices").Items.Cast<ListViewItem>().Select(i => i.SubItems[1].Text));
-				Assert.True(C<CheckBox>(form, "checkStream3").Enabled);
-				Assert.False(C<CheckBox>(form, "checkStream4").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkStream3").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkStream4").Enabled);
 			});
 		}
 
@@ -134,7 +134,7 @@ namespace IxteVexApp.Tests
 				Click(form, "buttonRemoveAll");
 				Assert.Equal(0, Streams(form));
 				Assert.Empty(List(form, "listDevices").Items);
-				Assert.False(C<Button>(form, "buttonApply").Enabled);
+				Assert.False(Field<Button>(form, "buttonApply").Enabled);
 			});
 		}
 
@@ -188,7 +188,7 @@ namespace IxteVexApp.Tests
 		{
 			Run(form =>
 			{
-				C<CheckBox>(form, "checkBoxUseAudio").Checked = false;
+				Field<CheckBox>(form, "checkBoxUseAudio").Checked = false;
 				Select(Combo(form, "comboRes"), "1280x720@50.0 HD720 50p");
 				Combo(form, "comboFCC").SelectedItem = eMGFCC.MGFCC_ARGB32;
 				AddBars(form, 1);
@@ -205,10 +205,10 @@ namespace IxteVexApp.Tests
 				MG_AUD_PROPS aud;
 				Mixer(form).GetOutputProps(out vid, out aud);
 				Assert.Equal(-1, aud.nChannels);
-				Assert.Equal(BorderStyle.None, C<Panel>(form, "panelInputs").BorderStyle);
+				Assert.Equal(BorderStyle.None, Field<Panel>(form, "panelInputs").BorderStyle);
 				// The output devices are listed once mixing runs.
 				Assert.Equal(new[] { "DV 1", "Card 1 [Out A]", "Card 1 [Out B]" }, Items(Combo(form, "comboOutput")).Select(o => o.ToString()));
-				Assert.True(C<CheckBox>(form, "checkOutput").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkOutput").Enabled);
 			});
 		}
 
@@ -220,7 +220,7 @@ namespace IxteVexApp.Tests
 				string sClip = Path.Combine(m_dir, "clip.avi");
 				AddBars(form, 1);
 				SelectStream(form, 0);
-				FormChangeStream dialog = C<FormChangeStream>(form, "m_formAddFile");
+				FormChangeStream dialog = Field<FormChangeStream>(form, "m_formAddFile");
 				PointAt(form, 0, false);
 				Ui.Raise(List(form, "listDevices"), "OnDoubleClick", EventArgs.Empty);
 				Assert.True(dialog.Visible);
@@ -230,7 +230,7 @@ namespace IxteVexApp.Tests
 
 				Click(form, "buttonChangeName");
 				Assert.True(dialog.Visible);
-				C<TextBox>(dialog, "textPath").Text = sClip;
+				Field<TextBox>(dialog, "textPath").Text = sClip;
 				Click(dialog, "bottonOk");
 				Assert.False(dialog.Visible);
 				Assert.Equal("file://" + sClip, StreamName(form, 0));
@@ -247,25 +247,25 @@ namespace IxteVexApp.Tests
 			{
 				CoIxteVexClass mixer = Mixer(form);
 				// Load gives the mixer the preview panels.
-				Assert.Equal(C<Panel>(form, "panelPreview").Handle.ToInt32(), Private<int>(mixer, "m_hWndPreview"));
-				Assert.Equal(C<Panel>(form, "panelStream2").Handle.ToInt32(), Private<System.Collections.Generic.Dictionary<int, int>>(mixer, "m_mapStreamWindow")[1]);
+				Assert.Equal(Field<Panel>(form, "panelPreview").Handle.ToInt32(), Private<int>(mixer, "m_hWndPreview"));
+				Assert.Equal(Field<Panel>(form, "panelStream2").Handle.ToInt32(), Private<System.Collections.Generic.Dictionary<int, int>>(mixer, "m_mapStreamWindow")[1]);
 
 				MG_VID_PROPS vid;
 				MG_AUD_PROPS aud;
-				C<CheckBox>(form, "checkKeepAspect").Checked = true;
-				C<CheckBox>(form, "checkKeepAspect").Checked = false;
+				Field<CheckBox>(form, "checkKeepAspect").Checked = true;
+				Field<CheckBox>(form, "checkKeepAspect").Checked = false;
 				mixer.GetOutputProps(out vid, out aud);
 				Assert.Equal(eMGKeepAspect.eMGKA_NONE, vid.eKeepAspect);
-				C<CheckBox>(form, "checkBoxVideo").Checked = false;
+				Field<CheckBox>(form, "checkBoxVideo").Checked = false;
 				Assert.Equal(0, Private<int>(mixer, "m_bVideoEnabled"));
-				C<CheckBox>(form, "checkStream2").Checked = false;
+				Field<CheckBox>(form, "checkStream2").Checked = false;
 				Assert.Equal(0, Private<System.Collections.Generic.Dictionary<int, int>>(mixer, "m_mapStreamPreview")[1]);
 				Assert.Equal(1, Private<System.Collections.Generic.Dictionary<int, int>>(mixer, "m_mapStreamPreview")[0]);
 
 				Click(form, "buttonFullScreen");
 				Assert.Equal(1, Private<int>(mixer, "m_bFullScreen"));
 				// A click on the preview leaves full screen.
-				Ui.Raise(C<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
+				Ui.Raise(Field<Panel>(form, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
 				Assert.Equal(0, Private<int>(mixer, "m_bFullScreen"));
 			});
 		}
@@ -281,7 +281,7 @@ namespace IxteVexApp.Tests
 				FormPreview preview = Application.OpenForms.OfType<FormPreview>().Single();
 				Assert.True(preview.Visible);
 				Assert.Same(Mixer(form), preview.m_pMGSrcObject);
-				MGCORELib.CoMGPreviewClass objPreview = C<MGCORELib.CoMGPreviewClass>(preview, "m_objMGPreview");
+				MGCORELib.CoMGPreviewClass objPreview = Field<MGCORELib.CoMGPreviewClass>(preview, "m_objMGPreview");
 				MGCORELib.MGO_INFO info;
 				objPreview.GetInfo(out info);
 				Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, info.eState);
@@ -299,15 +299,15 @@ namespace IxteVexApp.Tests
 				AddBars(form, 1);
 				SelectStream(form, 0);
 				Click(form, "buttonAddRect");
-				Assert.True(C<Label>(form, "labelHelp").Visible);
+				Assert.True(Field<Label>(form, "labelHelp").Visible);
 
-				Panel source = C<Panel>(form, "panelStream1");
+				Panel source = Field<Panel>(form, "panelStream1");
 				Ui.Raise(source, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
 				Ui.Raise(source, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, 50, 40, 0));
 				Ui.Raise(source, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, 50, 40, 0));
-				Assert.Contains("Mixed Preview", C<Label>(form, "labelHelp").Text);
+				Assert.Contains("Mixed Preview", Field<Label>(form, "labelHelp").Text);
 
-				Panel target = C<Panel>(form, "panelPreview");
+				Panel target = Field<Panel>(form, "panelPreview");
 				Ui.Raise(target, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0));
 				Ui.Raise(target, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, target.Width / 2, target.Height / 2, 0));
 				Ui.Raise(target, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, target.Width / 2, target.Height / 2, 0));
@@ -325,7 +325,7 @@ namespace IxteVexApp.Tests
 				Assert.InRange(rect.rcTarget.bottom, 286, 288);
 				Assert.Equal(1.0, rect.dblAlpha);
 				Assert.Equal(2, List(form, "listRects").Items.Count);
-				Assert.False(C<Label>(form, "labelHelp").Visible);
+				Assert.False(Field<Label>(form, "labelHelp").Visible);
 			});
 		}
 
@@ -340,11 +340,11 @@ namespace IxteVexApp.Tests
 				Assert.Equal(new[] { "[0, 0] - [720, 576]", "[0, 0] - [720, 576]", "100%" }, Row(rects, 0).Skip(1));
 				rects.Items[0].Selected = true;
 				Click(form, "buttonChangeRect");
-				FormMixRect editor = C<FormMixRect>(form, "m_formMixRect");
+				FormMixRect editor = Field<FormMixRect>(form, "m_formMixRect");
 				Assert.True(editor.Visible);
-				Assert.Equal(100, C<NumericUpDown>(editor, "numericAlpha").Value);
-				C<NumericUpDown>(editor, "numericAlpha").Value = 40;
-				C<NumericUpDown>(editor, "numericDstW").Value = 360;
+				Assert.Equal(100, Field<NumericUpDown>(editor, "numericAlpha").Value);
+				Field<NumericUpDown>(editor, "numericAlpha").Value = 40;
+				Field<NumericUpDown>(editor, "numericDstW").Value = 360;
 
 				VM_MIXING_RECT rect;
 				Video(form).GetInputRect(0, 0, out rect);
@@ -387,17 +387,17 @@ namespace IxteVexApp.Tests
 				ListView rects = List(form, "listRects");
 				rects.Items[0].Selected = true;
 				Click(form, "buttonChangeRect");
-				FormMixRect editor = C<FormMixRect>(form, "m_formMixRect");
-				Assert.Equal(120, C<NumericUpDown>(editor, "numericHorzAngle").Value);
-				Assert.Equal(-150, C<NumericUpDown>(editor, "numericVertAngle").Value);
-				Assert.Equal(1.5m, C<NumericUpDown>(editor, "numericHorzOffset").Value);
-				Assert.Equal(-2.25m, C<NumericUpDown>(editor, "numericVertOffset").Value);
+				FormMixRect editor = Field<FormMixRect>(form, "m_formMixRect");
+				Assert.Equal(120, Field<NumericUpDown>(editor, "numericHorzAngle").Value);
+				Assert.Equal(-150, Field<NumericUpDown>(editor, "numericVertAngle").Value);
+				Assert.Equal(1.5m, Field<NumericUpDown>(editor, "numericHorzOffset").Value);
+				Assert.Equal(-2.25m, Field<NumericUpDown>(editor, "numericVertOffset").Value);
 
 				// Dragging a tilt bar past 90 degrees sends what the bars show.
-				TrackBar bar = C<TrackBar>(editor, "trackBarVertAngle");
+				TrackBar bar = Field<TrackBar>(editor, "trackBarVertAngle");
 				bar.Value = 100;
 				Ui.Raise(bar, "OnScroll", EventArgs.Empty);
-				Assert.Equal(100, C<NumericUpDown>(editor, "numericVertAngle").Value);
+				Assert.Equal(100, Field<NumericUpDown>(editor, "numericVertAngle").Value);
 				Video(form).GetInputRect(0, 0, out rect);
 				Assert.Equal(100, rect.dblVertAngle);
 				Assert.Equal(120, rect.dblHorzAngle);
@@ -415,8 +415,8 @@ namespace IxteVexApp.Tests
 				Click(form, "buttonChangeRect");
 				Video(form).GetRectMask(0, 1, out sMask);
 				Assert.Equal(sMaskB, sMask);
-				Assert.True(C<RadioButton>(editor, "radioMaskCustom").Checked);
-				Assert.Equal(sMaskB, C<TextBox>(editor, "textBoxMask").Text);
+				Assert.True(Field<RadioButton>(editor, "radioMaskCustom").Checked);
+				Assert.Equal(sMaskB, Field<TextBox>(editor, "textBoxMask").Text);
 			});
 		}
 
@@ -488,15 +488,15 @@ namespace IxteVexApp.Tests
 		{
 			Run(form =>
 			{
-				C<NumericUpDown>(form, "numericSceneChnageTime").Value = 500;
+				Field<NumericUpDown>(form, "numericSceneChnageTime").Value = 500;
 				Click(form, "buttonDemo");
-				Timer timer = C<Timer>(form, "timerDemo");
+				Timer timer = Field<Timer>(form, "timerDemo");
 				Assert.True(timer.Enabled);
 				Assert.Equal(5500, timer.Interval);
-				Assert.Equal("Stop Demo", C<Button>(form, "buttonDemo").Text);
+				Assert.Equal("Stop Demo", Field<Button>(form, "buttonDemo").Text);
 				Click(form, "buttonDemo");
 				Assert.False(timer.Enabled);
-				Assert.Equal("Start Demo", C<Button>(form, "buttonDemo").Text);
+				Assert.Equal("Start Demo", Field<Button>(form, "buttonDemo").Text);
 			});
 		}
 
@@ -514,8 +514,8 @@ namespace IxteVexApp.Tests
 				int nColor;
 				string sFile;
 
-				C<Label>(form, "labelBackgroundColor").BackColor = Color.FromArgb(10, 20, 30);
-				RadioButton color = C<RadioButton>(form, "radioBGColor");
+				Field<Label>(form, "labelBackgroundColor").BackColor = Color.FromArgb(10, 20, 30);
+				RadioButton color = Field<RadioButton>(form, "radioBGColor");
 				color.Focus();
 				color.Checked = true;
 				Video(form).GetBackground(out eType, out nColor, out sFile);
@@ -524,14 +524,14 @@ namespace IxteVexApp.Tests
 
 				// Picture with no file yet asks for one.
 				OnNextFileDialog(sPicture, 2);
-				RadioButton picture = C<RadioButton>(form, "radioBGPicture");
+				RadioButton picture = Field<RadioButton>(form, "radioBGPicture");
 				picture.Focus();
 				picture.Checked = true;
 				Video(form).GetBackground(out eType, out nColor, out sFile);
 				Assert.Equal(eVM_Background.VM_BACKGROUND_PICTURE, eType);
 				Assert.Equal(sPicture, sFile);
 
-				RadioButton none = C<RadioButton>(form, "radioBGNone");
+				RadioButton none = Field<RadioButton>(form, "radioBGNone");
 				none.Focus();
 				none.Checked = true;
 				Video(form).GetBackground(out eType, out nColor, out sFile);
@@ -550,10 +550,10 @@ namespace IxteVexApp.Tests
 				AddBars(form, 2);
 				SelectStream(form, 1);
 				Click(form, "buttonChroma");
-				FormChromaKey editor = C<FormChromaKey>(form, "m_formChroma");
+				FormChromaKey editor = Field<FormChromaKey>(form, "m_formChroma");
 				Assert.True(editor.Visible);
 				Assert.Equal("Chroma-Key [bars]", editor.Text);
-				RadioButton rgb = C<RadioButton>(editor, "radioButtonRGB");
+				RadioButton rgb = Field<RadioButton>(editor, "radioButtonRGB");
 				rgb.Focus();
 				rgb.Checked = true;
 				Click(editor, "buttonOK");
@@ -607,10 +607,10 @@ namespace IxteVexApp.Tests
 				// An alpha key leaves the colour-cancel panel off; OK keeps the inverse.
 				SelectStream(form, 0);
 				Click(form, "buttonChroma");
-				FormChromaKey editor = C<FormChromaKey>(form, "m_formChroma");
-				Assert.True(C<CheckBox>(editor, "checkAntiSpill").Checked);
-				Assert.False(C<Panel>(editor, "panelCancel").Enabled);
-				Assert.True(C<CheckBox>(editor, "checkBoxInverse").Checked);
+				FormChromaKey editor = Field<FormChromaKey>(form, "m_formChroma");
+				Assert.True(Field<CheckBox>(editor, "checkAntiSpill").Checked);
+				Assert.False(Field<Panel>(editor, "panelCancel").Enabled);
+				Assert.True(Field<CheckBox>(editor, "checkBoxInverse").Checked);
 				Click(editor, "buttonOK");
 				VM_CHROMA_KEY3 key;
 				KeyAdjust(form, 0).GetChromaKey(out key);
@@ -619,11 +619,11 @@ namespace IxteVexApp.Tests
 				// Key 2 sampled (the stand-in reads key green) and the inverse turned off after opening; then Reset Key on key 1.
 				SelectStream(form, 1);
 				Click(form, "buttonChroma");
-				Assert.True(C<Panel>(editor, "panelCancel").Enabled);
-				ComboBox keys = C<ComboBox>(editor, "comboKeys");
+				Assert.True(Field<Panel>(editor, "panelCancel").Enabled);
+				ComboBox keys = Field<ComboBox>(editor, "comboKeys");
 				keys.SelectedIndex = 1;
-				Ui.Raise(C<Panel>(editor, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
-				CheckBox inverse = C<CheckBox>(editor, "checkBoxInverse");
+				Ui.Raise(Field<Panel>(editor, "panelPreview"), "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0));
+				CheckBox inverse = Field<CheckBox>(editor, "checkBoxInverse");
 				inverse.Focus();
 				inverse.Checked = false;
 				keys.SelectedIndex = 0;
@@ -635,7 +635,7 @@ namespace IxteVexApp.Tests
 				Assert.Equal(0x00FF00, key.arrKeys[1].nValue);
 				Assert.Equal(0, key.nInverseKey);
 				Assert.Equal(eVM_ChromaKey.vm_Chroma_RGB, key.eType);
-				Assert.False(C<CheckBox>(editor, "checkEnabled").Checked);
+				Assert.False(Field<CheckBox>(editor, "checkEnabled").Checked);
 				Click(editor, "buttonCancel");
 			});
 		}
@@ -647,7 +647,7 @@ namespace IxteVexApp.Tests
 		{
 			Run(form =>
 			{
-				TrackBar volume = C<TrackBar>(form, "trackBarAudio");
+				TrackBar volume = Field<TrackBar>(form, "trackBarAudio");
 				volume.Value = 30;
 				Ui.Raise(volume, "OnScroll", EventArgs.Empty);
 				double dblLeft, dblRight;
@@ -655,9 +655,9 @@ namespace IxteVexApp.Tests
 				Mixer(form).GetAudioVolume(0, 1, out dblRight);
 				Assert.Equal(0.3, dblLeft, 6);
 				Assert.Equal(0.3, dblRight, 6);
-				Assert.Equal("30%", C<Label>(form, "labelAudioVolume").Text);
+				Assert.Equal("30%", Field<Label>(form, "labelAudioVolume").Text);
 
-				C<CheckBox>(form, "checkBoxAudio").Checked = false;
+				Field<CheckBox>(form, "checkBoxAudio").Checked = false;
 				int bEnabled;
 				Mixer(form).IsAudioEnabled(0, out bEnabled);
 				Assert.Equal(0, bEnabled);
@@ -673,11 +673,11 @@ namespace IxteVexApp.Tests
 				Click(form, "buttonApply");
 				Ui.Wait(400);
 				// -20 dB of 60 dB.
-				Assert.Equal(373, C<Label>(form, "labelMainLevelL").Height);
-				Assert.Equal(568 - 373, C<Label>(form, "labelMainLevelL").Top);
-				Assert.Equal(82, C<Label>(form, "labelLevelR1").Height);
-				Assert.Equal("0/0/2 - 0040", C<Label>(form, "labelStreamBuf1").Text);
-				Assert.Matches(@"^00:00:0\d:\d\d$", C<Label>(form, "labelStreamPos1").Text);
+				Assert.Equal(373, Field<Label>(form, "labelMainLevelL").Height);
+				Assert.Equal(568 - 373, Field<Label>(form, "labelMainLevelL").Top);
+				Assert.Equal(82, Field<Label>(form, "labelLevelR1").Height);
+				Assert.Equal("0/0/2 - 0040", Field<Label>(form, "labelStreamBuf1").Text);
+				Assert.Matches(@"^00:00:0\d:\d\d$", Field<Label>(form, "labelStreamPos1").Text);
 			});
 		}
 
@@ -688,7 +688,7 @@ namespace IxteVexApp.Tests
 			{
 				AddBars(form, 2);
 				Click(form, "buttonApply");
-				Ui.Raise(C<Label>(form, "labelStreamBuf1"), "OnDoubleClick", EventArgs.Empty);
+				Ui.Raise(Field<Label>(form, "labelStreamBuf1"), "OnDoubleClick", EventArgs.Empty);
 				Click(form, "buttonSkipFrames2");
 
 				MGVM_BUFFER_STAT stat;
@@ -697,8 +697,8 @@ namespace IxteVexApp.Tests
 				Mixer(form).GetBufferingStat(1, out stat);
 				Assert.Equal(1, stat.nFramesDropped);
 				Ui.Wait(300);
-				Assert.Equal("0/2/2 - 0040", C<Label>(form, "labelStreamBuf1").Text);
-				Assert.Equal("1/0/2 - 0040", C<Label>(form, "labelStreamBuf2").Text);
+				Assert.Equal("0/2/2 - 0040", Field<Label>(form, "labelStreamBuf1").Text);
+				Assert.Equal("1/0/2 - 0040", Field<Label>(form, "labelStreamBuf2").Text);
 			});
 		}
 
@@ -709,19 +709,19 @@ namespace IxteVexApp.Tests
 			{
 				AddBars(form, 1);
 				Click(form, "buttonAudioMixer");
-				FormAudMixer mixerForm = C<FormAudMixer>(form, "m_formAudMixer");
+				FormAudMixer mixerForm = Field<FormAudMixer>(form, "m_formAudMixer");
 				Assert.True(mixerForm.Visible);
-				Assert.True(C<GroupBox>(mixerForm, "groupBox1").Enabled);
-				Assert.False(C<GroupBox>(mixerForm, "groupBox2").Enabled);
+				Assert.True(Field<GroupBox>(mixerForm, "groupBox1").Enabled);
+				Assert.False(Field<GroupBox>(mixerForm, "groupBox2").Enabled);
 
-				TrackBar left = C<TrackBar>(mixerForm, "trackBarL1");
+				TrackBar left = Field<TrackBar>(mixerForm, "trackBarL1");
 				left.Value = -10;
 				Ui.Raise(left, "OnScroll", EventArgs.Empty);
 				double dblGain;
 				Mixer(form).GetAudioGain(0, 0, out dblGain);
 				Assert.Equal(-10.0, dblGain);
 
-				CheckBox mute = C<CheckBox>(mixerForm, "checkBox1");
+				CheckBox mute = Field<CheckBox>(mixerForm, "checkBox1");
 				mute.Focus();
 				mute.Checked = true;
 				int bMute;
@@ -738,20 +738,20 @@ namespace IxteVexApp.Tests
 			Run(form =>
 			{
 				string sClip = Path.Combine(m_dir, "clip.avi");
-				C<TextBox>(form, "textBoxFile").Text = sClip;
+				Field<TextBox>(form, "textBoxFile").Text = sClip;
 				Click(form, "buttonAddFile");
 				Click(form, "buttonApply");
 				SelectStream(form, 0);
-				Assert.True(C<Panel>(form, "panelFiles").Enabled);
-				Assert.Equal(sClip, C<Label>(form, "labelFileName").Text);
+				Assert.True(Field<Panel>(form, "panelFiles").Enabled);
+				Assert.Equal(sClip, Field<Label>(form, "labelFileName").Text);
 
 				Click(form, "buttonPlayPause");
 				int bPaused;
 				Mixer(form).IsSoftPause(0, out bPaused);
 				Assert.Equal(1, bPaused);
-				Assert.Equal("Play", C<Button>(form, "buttonPlayPause").Text);
+				Assert.Equal("Play", Field<Button>(form, "buttonPlayPause").Text);
 
-				TrackBar seek = C<TrackBar>(form, "trackBarFilePos");
+				TrackBar seek = Field<TrackBar>(form, "trackBarFilePos");
 				seek.Value = 500;
 				Ui.Raise(seek, "OnMouseCaptureChanged", EventArgs.Empty);
 				long nPos;
@@ -759,9 +759,9 @@ namespace IxteVexApp.Tests
 				((IMediaSeeking)Mixer(form)).GetCurrentPosition(out nPos);
 				Assert.Equal(300000000L, nPos);
 				Ui.Wait(400);
-				Assert.Equal("00:00:30:00 / 00:01:00:00", C<Label>(form, "labelPosCur").Text);
+				Assert.Equal("00:00:30:00 / 00:01:00:00", Field<Label>(form, "labelPosCur").Text);
 
-				C<CheckBox>(form, "checkBoxLoop").Checked = true;
+				Field<CheckBox>(form, "checkBoxLoop").Checked = true;
 				int bLoop, bStopAll;
 				Mixer(form).IsStreamLooped(0, out bLoop, out bStopAll);
 				Assert.Equal(1, bLoop);
@@ -784,24 +784,24 @@ namespace IxteVexApp.Tests
 				AddBars(form, 1);
 				Click(form, "buttonApply");
 				Combo(form, "comboOutput").SelectedIndex = 2;
-				C<CheckBox>(form, "checkOutput").Checked = true;
-				MGDECKLINKLib.CoDeckLinkSinkClass deckLink = C<MGDECKLINKLib.CoDeckLinkSinkClass>(form, "m_objDLCapture");
+				Field<CheckBox>(form, "checkOutput").Checked = true;
+				MGDECKLINKLib.CoDeckLinkSinkClass deckLink = Field<MGDECKLINKLib.CoDeckLinkSinkClass>(form, "m_objDLCapture");
 				Assert.Equal("Card 1", Private<string>(deckLink, "m_strDevice"));
 				Assert.Equal(1, Private<int>(deckLink, "m_nLine"));
-				Assert.True(C<Label>(form, "labelOutput").Visible);
-				Assert.Equal("Out: Card 1 [Out B]", C<Label>(form, "labelOutput").Text);
+				Assert.True(Field<Label>(form, "labelOutput").Visible);
+				Assert.Equal("Out: Card 1 [Out B]", Field<Label>(form, "labelOutput").Text);
 				Ui.Wait(700);
-				Assert.Equal("V: 2/8/2\r\nA: 2/8/2\r\n", C<Label>(form, "labelOutBuffers").Text);
+				Assert.Equal("V: 2/8/2\r\nA: 2/8/2\r\n", Field<Label>(form, "labelOutBuffers").Text);
 
 				Combo(form, "comboOutput").SelectedIndex = 0;
-				Assert.Equal("Out: DV 1", C<Label>(form, "labelOutput").Text);
-				Assert.True(Private<bool>(C<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
+				Assert.Equal("Out: DV 1", Field<Label>(form, "labelOutput").Text);
+				Assert.True(Private<bool>(Field<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
 				Assert.False(Private<bool>(deckLink, "m_bRunning"));
 
-				C<CheckBox>(form, "checkOutput").Checked = false;
-				Assert.False(C<Label>(form, "labelOutput").Visible);
+				Field<CheckBox>(form, "checkOutput").Checked = false;
+				Assert.False(Field<Label>(form, "labelOutput").Visible);
 				Assert.False(Private<bool>(deckLink, "m_bRunning"));
-				Assert.False(Private<bool>(C<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
+				Assert.False(Private<bool>(Field<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
 			});
 		}
 
@@ -815,29 +815,29 @@ namespace IxteVexApp.Tests
 				File.WriteAllText(sProfile, "");
 				AddBars(form, 1);
 				Click(form, "buttonApply");
-				C<TextBox>(form, "textBoxWMVFile").Text = sFile;
-				C<NumericUpDown>(form, "numericBitrate").Value = 300;
-				C<CheckBox>(form, "checkBoxWMVFile").Checked = true;
+				Field<TextBox>(form, "textBoxWMVFile").Text = sFile;
+				Field<NumericUpDown>(form, "numericBitrate").Value = 300;
+				Field<CheckBox>(form, "checkBoxWMVFile").Checked = true;
 
-				MLCAPTUREASFLib.CoMLCaptureASFClass asf = C<MLCAPTUREASFLib.CoMLCaptureASFClass>(form, "m_objASFCapture");
+				MLCAPTUREASFLib.CoMLCaptureASFClass asf = Field<MLCAPTUREASFLib.CoMLCaptureASFClass>(form, "m_objASFCapture");
 				MLCAPTUREASFLib.ASF_PROPS props;
 				asf.GetASFProps(out props);
 				Assert.Equal(300 * 1024, props.nBitrate);
 				Assert.True(File.Exists(sFile));
-				Assert.True(C<Label>(form, "labelOutputWMV").Visible);
+				Assert.True(Field<Label>(form, "labelOutputWMV").Visible);
 				Ui.Wait(300);
-				Assert.Matches(@"^Out \[\d\d:\d\d:\d\d:\d\d\]: Windows Media File$", C<Label>(form, "labelOutputWMV").Text);
+				Assert.Matches(@"^Out \[\d\d:\d\d:\d\d:\d\d\]: Windows Media File$", Field<Label>(form, "labelOutputWMV").Text);
 
 				// A profile replaces the bitrate when the output restarts.
 				OnNextFileDialog(sProfile);
-				C<CheckBox>(form, "checkBoxProfile").Checked = true;
-				Assert.Equal("hq.prx", C<TextBox>(form, "textBoxProfile").Text);
-				Assert.False(C<NumericUpDown>(form, "numericBitrate").Enabled);
-				C<CheckBox>(form, "checkBoxHTTP").Checked = true;
+				Field<CheckBox>(form, "checkBoxProfile").Checked = true;
+				Assert.Equal("hq.prx", Field<TextBox>(form, "textBoxProfile").Text);
+				Assert.False(Field<NumericUpDown>(form, "numericBitrate").Enabled);
+				Field<CheckBox>(form, "checkBoxHTTP").Checked = true;
 				asf.GetASFProps(out props);
 				Assert.Equal(sProfile, props.bsASFProfile);
 				Ui.Wait(300);
-				Assert.EndsWith("Windows Media HTTP File", C<Label>(form, "labelOutputWMV").Text);
+				Assert.EndsWith("Windows Media HTTP File", Field<Label>(form, "labelOutputWMV").Text);
 			});
 		}
 
@@ -851,27 +851,27 @@ namespace IxteVexApp.Tests
 				AddBars(form, 1);
 				Click(form, "buttonApply");
 
-				C<TextBox>(form, "textBoxDV").Text = sDV;
-				C<CheckBox>(form, "checkBoxDV").Checked = true;
+				Field<TextBox>(form, "textBoxDV").Text = sDV;
+				Field<CheckBox>(form, "checkBoxDV").Checked = true;
 				Assert.True(File.Exists(sDV));
-				Assert.True(C<Label>(form, "labelOutputDV").Visible);
+				Assert.True(Field<Label>(form, "labelOutputDV").Visible);
 
-				C<TextBox>(form, "textBoxMJPEG").Text = sMJPEG;
-				C<CheckBox>(form, "checkBoxAVIMJPEG").Checked = true;
+				Field<TextBox>(form, "textBoxMJPEG").Text = sMJPEG;
+				Field<CheckBox>(form, "checkBoxAVIMJPEG").Checked = true;
 				Assert.True(File.Exists(sMJPEG));
-				Assert.True(C<Label>(form, "labelOutputMJPEG").Visible);
+				Assert.True(Field<Label>(form, "labelOutputMJPEG").Visible);
 
-				C<TextBox>(form, "textBoxRTMPLink").Text = "rtmp://media.example/live";
-				C<CheckBox>(form, "checkBoxRTMP").Checked = true;
-				Assert.True(C<Label>(form, "labelOutRTMP").Visible);
-				RTMPCAPTURELib.CoRTMPCaptureClass rtmp = C<RTMPCAPTURELib.CoRTMPCaptureClass>(form, "m_objRTMPCapture");
+				Field<TextBox>(form, "textBoxRTMPLink").Text = "rtmp://media.example/live";
+				Field<CheckBox>(form, "checkBoxRTMP").Checked = true;
+				Assert.True(Field<Label>(form, "labelOutRTMP").Visible);
+				RTMPCAPTURELib.CoRTMPCaptureClass rtmp = Field<RTMPCAPTURELib.CoRTMPCaptureClass>(form, "m_objRTMPCapture");
 				Assert.True(Private<bool>(rtmp, "m_bRunning"));
 
 				Ui.Wait(300);
-				Assert.Matches(@"^Out \[\d\d:\d\d:\d\d:\d\d\]: AVI DV File$", C<Label>(form, "labelOutputDV").Text);
+				Assert.Matches(@"^Out \[\d\d:\d\d:\d\d:\d\d\]: AVI DV File$", Field<Label>(form, "labelOutputDV").Text);
 
-				C<CheckBox>(form, "checkBoxRTMP").Checked = false;
-				Assert.False(C<Label>(form, "labelOutRTMP").Visible);
+				Field<CheckBox>(form, "checkBoxRTMP").Checked = false;
+				Assert.False(Field<Label>(form, "labelOutRTMP").Visible);
 				Assert.False(Private<bool>(rtmp, "m_bRunning"));
 			});
 		}
@@ -886,17 +886,17 @@ namespace IxteVexApp.Tests
 				ComboBox templates = Combo(form, "comboBoxCGDemoFile");
 				Assert.Equal(new[] { "<Browse>", "bad.ml-cgc", "full.ml-cgc", "lower.ml-cgc" }, Items(templates).Select(o => o.ToString()).OrderBy(s => s, StringComparer.Ordinal));
 				Assert.Equal("<Browse>", templates.Items[templates.Items.Count - 1]);
-				Assert.True(C<Panel>(form, "panelTemplate").Enabled);
+				Assert.True(Field<Panel>(form, "panelTemplate").Enabled);
 				// Nothing is loaded yet, so Load's first show fails and disables the boxes.
-				Assert.False(C<CheckBox>(form, "checkBoxCGLogo").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxCGLogo").Enabled);
 
 				Select(templates, "lower.ml-cgc");
 				Click(form, "buttonCGLoad");
-				Assert.True(C<CheckBox>(form, "checkBoxCGTitle").Enabled);
-				Assert.True(C<Button>(form, "buttonCGShowBanner").Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxCGLogo").Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxCGNews").Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxCGStocks").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkBoxCGTitle").Enabled);
+				Assert.True(Field<Button>(form, "buttonCGShowBanner").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxCGLogo").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxCGNews").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxCGStocks").Enabled);
 			});
 		}
 
@@ -909,13 +909,13 @@ namespace IxteVexApp.Tests
 				File.WriteAllText(sNews, "Headline");
 				Select(Combo(form, "comboBoxCGDemoFile"), "full.ml-cgc");
 				Click(form, "buttonCGLoad");
-				C<CheckBox>(form, "checkBoxCGLogo").Checked = true;
-				C<TextBox>(form, "textBoxTitle").Text = "Hello";
-				C<CheckBox>(form, "checkBoxCGTitle").Checked = true;
-				C<TextBox>(form, "textBoxTitle").Text = "World";
+				Field<CheckBox>(form, "checkBoxCGLogo").Checked = true;
+				Field<TextBox>(form, "textBoxTitle").Text = "Hello";
+				Field<CheckBox>(form, "checkBoxCGTitle").Checked = true;
+				Field<TextBox>(form, "textBoxTitle").Text = "World";
 				Click(form, "buttonCGChangeTitle");
-				C<TextBox>(form, "textBoxBannerTitle").Text = "Flash";
-				C<TextBox>(form, "textBoxBannerContent").Text = "a\r\nb";
+				Field<TextBox>(form, "textBoxBannerTitle").Text = "Flash";
+				Field<TextBox>(form, "textBoxBannerContent").Text = "a\r\nb";
 				Click(form, "buttonCGShowBanner");
 				OnNextFileDialog(sNews);
 				Click(form, "buttonCGBrowseNews");
@@ -936,16 +936,16 @@ namespace IxteVexApp.Tests
 		{
 			Run(form =>
 			{
-				C<CheckBox>(form, "checkBoxUseCG").Checked = true;
+				Field<CheckBox>(form, "checkBoxUseCG").Checked = true;
 				AddBars(form, 2);
 				Click(form, "buttonApply");
 				ComboBox channels = Combo(form, "comboBoxCG_Channel");
 				Assert.Equal(new object[] { "Output Channel", "Channel 1", "Channel 2" }, Items(channels));
 				Assert.True(channels.Enabled);
-				Assert.False(C<CheckBox>(form, "checkBoxUseCG").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxUseCG").Enabled);
 
-				MLCHARGENLib.CoMLCharGenClass[] arrChannels = C<MLCHARGENLib.CoMLCharGenClass[]>(form, "m_arrMLCharGenChannels");
-				MLCHARGENLib.CoMLCharGenClass output = C<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen");
+				MLCHARGENLib.CoMLCharGenClass[] arrChannels = Field<MLCHARGENLib.CoMLCharGenClass[]>(form, "m_arrMLCharGenChannels");
+				MLCHARGENLib.CoMLCharGenClass output = Field<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen");
 				var filters = Private<IList>(Mixer(form), "m_listFilters").Cast<object>()
 					.Select(f => new { Stream = Private<int>(f, "m_nStream"), Filter = Private<object>(f, "m_pFilter") }).ToList();
 				// One generator per stream; the output one ("Output Channel") is not attached, as in the VB program.
@@ -953,7 +953,7 @@ namespace IxteVexApp.Tests
 				Assert.Contains(filters, f => f.Stream == 0 && f.Filter == arrChannels[0]);
 				Assert.Contains(filters, f => f.Stream == 1 && f.Filter == arrChannels[1]);
 
-				FormCG window = C<FormCG>(form, "m_formCG");
+				FormCG window = Field<FormCG>(form, "m_formCG");
 				channels.SelectedIndex = 2;
 				Click(form, "buttonCGConfig");
 				Assert.True(window.Visible);
@@ -974,9 +974,9 @@ namespace IxteVexApp.Tests
 				Select(Combo(form, "comboBoxCGDemoFile"), "lower.ml-cgc");
 				Click(form, "buttonCGLoad");
 				Click(form, "buttonCGConfig");
-				FormCG window = C<FormCG>(form, "m_formCG");
-				Assert.Equal(new[] { "full.ml-cgc", "lower.ml-cgc" }, C<ListBox>(window, "listBoxFiles").Items.Cast<string>().OrderBy(s => s));
-				ListView compositions = C<ListView>(window, "listViewCompositions");
+				FormCG window = Field<FormCG>(form, "m_formCG");
+				Assert.Equal(new[] { "full.ml-cgc", "lower.ml-cgc" }, Field<ListBox>(window, "listBoxFiles").Items.Cast<string>().OrderBy(s => s));
+				ListView compositions = Field<ListView>(window, "listViewCompositions");
 				Assert.Equal(2, compositions.Items.Count);
 				Assert.Equal(new[] { "title", "title-1" }, Row(compositions, 0));
 				Assert.Equal(new[] { "banner", "banner-1" }, Row(compositions, 1));
@@ -988,14 +988,14 @@ namespace IxteVexApp.Tests
 		{
 			Run(form =>
 			{
-				Panel template = C<Panel>(form, "panelTemplate");
-				Panel preview = C<Panel>(form, "panelPreview");
+				Panel template = Field<Panel>(form, "panelTemplate");
+				Panel preview = Field<Panel>(form, "panelPreview");
 				Click(form, "buttonCG");
 				Assert.Equal(template.Right + 10, form.Width);
-				Assert.Equal("CG <<", C<Button>(form, "buttonCG").Text);
+				Assert.Equal("CG <<", Field<Button>(form, "buttonCG").Text);
 				Click(form, "buttonCG");
 				Assert.Equal(preview.Right + 10, form.Width);
-				Assert.Equal("CG >>", C<Button>(form, "buttonCG").Text);
+				Assert.Equal("CG >>", Field<Button>(form, "buttonCG").Text);
 			});
 		}
 
@@ -1013,12 +1013,12 @@ namespace IxteVexApp.Tests
 				OnNextFileDialog(sProject);
 				Menu(form, "saveToolStripMenuSave");
 				Assert.Equal("mixer-stand-in 1", File.ReadLines(sProject).First());
-				Assert.False(C<bool>(form, "m_bDirty"));
+				Assert.False(Field<bool>(form, "m_bDirty"));
 
 				Menu(form, "newToolStripMenuNew");
 				Assert.Equal(0, Streams(form));
 				Assert.Empty(List(form, "listDevices").Items);
-				Assert.Equal(BorderStyle.FixedSingle, C<Panel>(form, "panelInputs").BorderStyle);
+				Assert.Equal(BorderStyle.FixedSingle, Field<Panel>(form, "panelInputs").BorderStyle);
 				AddScene(form, "Other", "");
 				Assert.Equal(new[] { "Other" }, List(form, "listScene").Items.Cast<ListViewItem>().Select(i => i.Text));
 
@@ -1028,7 +1028,7 @@ namespace IxteVexApp.Tests
 				Assert.Equal(2, List(form, "listDevices").Items.Count);
 				Assert.Equal(new[] { "S1" }, List(form, "listScene").Items.Cast<ListViewItem>().Select(i => i.Text));
 				Assert.Equal(eMGState.eMGRunning, State(form));
-				Assert.Equal(BorderStyle.None, C<Panel>(form, "panelInputs").BorderStyle);
+				Assert.Equal(BorderStyle.None, Field<Panel>(form, "panelInputs").BorderStyle);
 			});
 		}
 
@@ -1051,12 +1051,12 @@ namespace IxteVexApp.Tests
 				});
 				try
 				{
-					Assert.Equal(sProject, C<string>(form, "m_sFileName"));
+					Assert.Equal(sProject, Field<string>(form, "m_sFileName"));
 					Assert.Equal(eMGState.eMGRunning, State(form));
 					Assert.Equal("bars", Row(List(form, "listDevices"), 0)[1]);
 					Assert.Equal(new[] { "Opening", "Alt+A", "first" }, Row(List(form, "listScene"), 0));
 					Assert.Equal(3, Combo(form, "comboOutput").Items.Count);
-					Assert.Equal(BorderStyle.None, C<Panel>(form, "panelInputs").BorderStyle);
+					Assert.Equal(BorderStyle.None, Field<Panel>(form, "panelInputs").BorderStyle);
 				}
 				finally { Shut(form); }
 			});

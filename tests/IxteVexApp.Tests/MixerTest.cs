@@ -123,13 +123,13 @@ namespace IxteVexApp.Tests
 			}
 		}
 
-		protected static T C<T>(object form, string name) { return Ui.Field<T>(form, name); }
-		protected static void Click(object form, string button) { C<Button>(form, button).PerformClick(); }
-		protected static void Menu(Form1 form, string item) { C<ToolStripMenuItem>(form, item).PerformClick(); }
+		protected static T Field<T>(object form, string name) { return Ui.Field<T>(form, name); }
+		protected static void Click(object form, string button) { Field<Button>(form, button).PerformClick(); }
+		protected static void Menu(Form1 form, string item) { Field<ToolStripMenuItem>(form, item).PerformClick(); }
 
-		protected static CoIxteVexClass Mixer(Form1 form) { return C<CoIxteVexClass>(form, "m_objVideoMixer"); }
-		protected static IMLVideoMixer Video(Form1 form) { return C<IMLVideoMixer>(form, "m_pMLVideoMixer"); }
-		protected static IMLVideoMixerScene Scenes(Form1 form) { return C<IMLVideoMixerScene>(form, "m_pMLVideoMixerScene"); }
+		protected static CoIxteVexClass Mixer(Form1 form) { return Field<CoIxteVexClass>(form, "m_objVideoMixer"); }
+		protected static IMLVideoMixer Video(Form1 form) { return Field<IMLVideoMixer>(form, "m_pMLVideoMixer"); }
+		protected static IMLVideoMixerScene Scenes(Form1 form) { return Field<IMLVideoMixerScene>(form, "m_pMLVideoMixerScene"); }
 
 		/// <summary>A private member of the program or of a stand-in that no interface reads back.</summary>
 		protected static T Private<T>(object obj, string name)
@@ -164,8 +164,8 @@ namespace IxteVexApp.Tests
 			return (bool)method.Invoke(form, new object[] { new Message(), keys });
 		}
 
-		protected static ComboBox Combo(Form1 form, string name) { return C<ComboBox>(form, name); }
-		protected static ListView List(Form1 form, string name) { return C<ListView>(form, name); }
+		protected static ComboBox Combo(Form1 form, string name) { return Field<ComboBox>(form, name); }
+		protected static ListView List(Form1 form, string name) { return Field<ListView>(form, name); }
 		protected static object[] Items(ComboBox combo) { return combo.Items.Cast<object>().ToArray(); }
 
 		protected static void Select(ComboBox combo, string text)
@@ -238,8 +238,8 @@ namespace IxteVexApp.Tests
 		{
 			Ui.OnNextDialog(d =>
 			{
-				C<TextBox>(d, "textBoxName").Text = sName;
-				C<TextBox>(d, "textBoxDesc").Text = sDesc;
+				Field<TextBox>(d, "textBoxName").Text = sName;
+				Field<TextBox>(d, "textBoxDesc").Text = sDesc;
 				Ui.Accept(d);
 			});
 			Click(form, "buttonAddScene");

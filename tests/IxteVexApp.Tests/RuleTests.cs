@@ -101,8 +101,8 @@ namespace IxteVexApp.Tests
 
 				Assert.True(Key(form, Keys.Alt | Keys.Z));
 				Assert.False(Enabled(form, 1));
-				Assert.Equal("Select Scene: s26", C<Label>(form, "labelShortcut").Text);
-				Assert.True(C<Label>(form, "labelShortcut").Visible);
+				Assert.Equal("Select Scene: s26", Field<Label>(form, "labelShortcut").Text);
+				Assert.True(Field<Label>(form, "labelShortcut").Visible);
 				Assert.True(Key(form, Keys.Alt | Keys.B));
 				Assert.True(Enabled(form, 1));
 			});
@@ -115,7 +115,7 @@ namespace IxteVexApp.Tests
 			{
 				AddBars(form, 3);
 				SelectStream(form, 2);
-				Label shortcut = C<Label>(form, "labelShortcut");
+				Label shortcut = Field<Label>(form, "labelShortcut");
 
 				// Ctrl+1 puts stream 1 at the selected place.
 				Assert.True(Key(form, Keys.Control | Keys.D1));
@@ -201,8 +201,8 @@ namespace IxteVexApp.Tests
 				{
 					Assert.StartsWith("Error load from '" + sBad + "' file:", sText);
 					Assert.True(bStillOpen);
-					Assert.Null(C<string>(form, "m_sFileName"));
-					Assert.Equal(BorderStyle.FixedSingle, C<Panel>(form, "panelInputs").BorderStyle);
+					Assert.Null(Field<string>(form, "m_sFileName"));
+					Assert.Equal(BorderStyle.FixedSingle, Field<Panel>(form, "panelInputs").BorderStyle);
 
 					// File > Open: the error is shown, the streams stay and mixing starts again.
 					AddBars(form, 1);
@@ -227,12 +227,12 @@ namespace IxteVexApp.Tests
 				// With the output off, keying changes start no output device.
 				Combo(form, "comboBoxKeyType").SelectedIndex = 1;
 				Combo(form, "comboBoxKeyType").SelectedIndex = 0;
-				Assert.False(C<Label>(form, "labelOutput").Visible);
-				Assert.False(Private<bool>(C<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
+				Assert.False(Field<Label>(form, "labelOutput").Visible);
+				Assert.False(Private<bool>(Field<DVCAPTURELib.CoDVTapeCaptureClass>(form, "m_objDVCapture"), "m_bRunning"));
 
 				Combo(form, "comboOutput").SelectedIndex = 1;
-				C<CheckBox>(form, "checkOutput").Checked = true;
-				MGDECKLINKLib.CoDeckLinkSinkClass deckLink = C<MGDECKLINKLib.CoDeckLinkSinkClass>(form, "m_objDLCapture");
+				Field<CheckBox>(form, "checkOutput").Checked = true;
+				MGDECKLINKLib.CoDeckLinkSinkClass deckLink = Field<MGDECKLINKLib.CoDeckLinkSinkClass>(form, "m_objDLCapture");
 				Combo(form, "comboBoxKeyInput").SelectedItem = MGDECKLINKLib.eMGDeckLinkVidInput.HDMI;
 				Assert.False(Private<bool>(deckLink, "m_bAlphaBlend"));
 
@@ -261,20 +261,20 @@ namespace IxteVexApp.Tests
 
 				// A cancelled save dialog drops the file output.
 				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
-				C<CheckBox>(form, "checkBoxWMVFile").Checked = true;
-				Assert.False(C<CheckBox>(form, "checkBoxWMVFile").Checked);
-				Assert.False(C<Label>(form, "labelOutputWMV").Visible);
+				Field<CheckBox>(form, "checkBoxWMVFile").Checked = true;
+				Assert.False(Field<CheckBox>(form, "checkBoxWMVFile").Checked);
+				Assert.False(Field<Label>(form, "labelOutputWMV").Visible);
 
 				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
-				C<CheckBox>(form, "checkBoxDV").Checked = true;
-				Assert.False(C<CheckBox>(form, "checkBoxDV").Checked);
-				Assert.False(C<Label>(form, "labelOutputDV").Visible);
+				Field<CheckBox>(form, "checkBoxDV").Checked = true;
+				Assert.False(Field<CheckBox>(form, "checkBoxDV").Checked);
+				Assert.False(Field<Label>(form, "labelOutputDV").Visible);
 
 				// RTMP with no address stays checked and sends nothing.
-				C<CheckBox>(form, "checkBoxRTMP").Checked = true;
-				Assert.True(C<CheckBox>(form, "checkBoxRTMP").Checked);
-				Assert.False(C<Label>(form, "labelOutRTMP").Visible);
-				Assert.False(Private<bool>(C<RTMPCAPTURELib.CoRTMPCaptureClass>(form, "m_objRTMPCapture"), "m_bRunning"));
+				Field<CheckBox>(form, "checkBoxRTMP").Checked = true;
+				Assert.True(Field<CheckBox>(form, "checkBoxRTMP").Checked);
+				Assert.False(Field<Label>(form, "labelOutRTMP").Visible);
+				Assert.False(Private<bool>(Field<RTMPCAPTURELib.CoRTMPCaptureClass>(form, "m_objRTMPCapture"), "m_bRunning"));
 			});
 		}
 
@@ -285,14 +285,14 @@ namespace IxteVexApp.Tests
 			{
 				AddBars(form, 1);
 				Click(form, "buttonApply");
-				C<CheckBox>(form, "checkBoxHTTP").Checked = true;
+				Field<CheckBox>(form, "checkBoxHTTP").Checked = true;
 				Ui.OnNextDialog(d => ((IButtonControl)d.CancelButton).PerformClick());
-				C<CheckBox>(form, "checkBoxWMVFile").Checked = true;
+				Field<CheckBox>(form, "checkBoxWMVFile").Checked = true;
 
-				Assert.False(C<CheckBox>(form, "checkBoxWMVFile").Checked);
-				Assert.True(C<CheckBox>(form, "checkBoxHTTP").Checked);
-				Assert.True(C<Label>(form, "labelOutputWMV").Visible);
-				MLCAPTUREASFLib.CoMLCaptureASFClass asf = C<MLCAPTUREASFLib.CoMLCaptureASFClass>(form, "m_objASFCapture");
+				Assert.False(Field<CheckBox>(form, "checkBoxWMVFile").Checked);
+				Assert.True(Field<CheckBox>(form, "checkBoxHTTP").Checked);
+				Assert.True(Field<Label>(form, "labelOutputWMV").Visible);
+				MLCAPTUREASFLib.CoMLCaptureASFClass asf = Field<MLCAPTUREASFLib.CoMLCaptureASFClass>(form, "m_objASFCapture");
 				Assert.True(Private<bool>(asf, "m_bRunning"));
 				MLCAPTUREASFLib.PUBLISH_PROPS props = Private<MLCAPTUREASFLib.PUBLISH_PROPS>(asf, "m_publishProps");
 				Assert.Equal(1, props.bHTTPStreaming);
@@ -308,10 +308,10 @@ namespace IxteVexApp.Tests
 				string sPicture = Path.Combine(m_dir, "gone.dat");
 				File.WriteAllText(sPicture, "");
 				OnNextFileDialog(sPicture, 2);
-				RadioButton picture = C<RadioButton>(form, "radioBGPicture");
+				RadioButton picture = Field<RadioButton>(form, "radioBGPicture");
 				picture.Focus();
 				picture.Checked = true;
-				RadioButton none = C<RadioButton>(form, "radioBGNone");
+				RadioButton none = Field<RadioButton>(form, "radioBGNone");
 				none.Focus();
 				none.Checked = true;
 
@@ -365,9 +365,9 @@ namespace IxteVexApp.Tests
 				Click(form, "buttonAdd");
 				SelectStream(form, 0);
 				Click(form, "buttonChangeName");
-				FormChangeStream dialog = C<FormChangeStream>(form, "m_formAddFile");
-				Assert.Empty(C<ComboBox>(dialog, "comboAudDevice").Items);
-				Select(C<ComboBox>(dialog, "comboVidDevice"), "Cam B");
+				FormChangeStream dialog = Field<FormChangeStream>(form, "m_formAddFile");
+				Assert.Empty(Field<ComboBox>(dialog, "comboAudDevice").Items);
+				Select(Field<ComboBox>(dialog, "comboVidDevice"), "Cam B");
 				Click(dialog, "bottonOk");
 				Assert.False(dialog.Visible);
 				Assert.Equal("Cam B", StreamName(form, 0));
@@ -418,20 +418,20 @@ namespace IxteVexApp.Tests
 				Click(form, "buttonCGLoad");
 				Assert.StartsWith("Error load configuration file:", sText);
 				int nCount;
-				C<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen").CompositionsGetCount(out nCount);
+				Field<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen").CompositionsGetCount(out nCount);
 				Assert.Equal(5, nCount);
-				Assert.True(C<CheckBox>(form, "checkBoxCGLogo").Enabled);
-				Assert.True(C<CheckBox>(form, "checkBoxCGStocks").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkBoxCGLogo").Enabled);
+				Assert.True(Field<CheckBox>(form, "checkBoxCGStocks").Enabled);
 
 				// Another template is loaded into the same generator behind the main window; its boxes stay until used.
-				C<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen").CompositionsLoadAll(Path.Combine(m_cgDir, "lower.ml-cgc"), 0);
-				C<CheckBox>(form, "checkBoxCGLogo").Checked = true;
-				Assert.False(C<CheckBox>(form, "checkBoxCGLogo").Enabled);
+				Field<MLCHARGENLib.CoMLCharGenClass>(form, "m_objMLCharGen").CompositionsLoadAll(Path.Combine(m_cgDir, "lower.ml-cgc"), 0);
+				Field<CheckBox>(form, "checkBoxCGLogo").Checked = true;
+				Assert.False(Field<CheckBox>(form, "checkBoxCGLogo").Enabled);
 				OnNextFileDialog(sStocks);
 				Click(form, "buttonCGBrowseStocks");
-				Assert.False(C<CheckBox>(form, "checkBoxCGStocks").Enabled);
-				C<CheckBox>(form, "checkBoxCGTitle").Checked = true;
-				Assert.True(C<CheckBox>(form, "checkBoxCGTitle").Enabled);
+				Assert.False(Field<CheckBox>(form, "checkBoxCGStocks").Enabled);
+				Field<CheckBox>(form, "checkBoxCGTitle").Checked = true;
+				Assert.True(Field<CheckBox>(form, "checkBoxCGTitle").Enabled);
 			});
 		}
 
@@ -441,11 +441,11 @@ namespace IxteVexApp.Tests
 			SetDemoMode(1);
 			Run(form =>
 			{
-				CheckBox demo = C<CheckBox>(form, "checkBoxCGDemo");
+				CheckBox demo = Field<CheckBox>(form, "checkBoxCGDemo");
 				Assert.True(demo.Checked);
-				Assert.False(C<Panel>(form, "panelTemplate").Enabled);
-				Assert.False(C<Button>(form, "buttonCGConfig").Enabled);
-				Assert.False(C<Button>(form, "buttonCGShowPP").Enabled);
+				Assert.False(Field<Panel>(form, "panelTemplate").Enabled);
+				Assert.False(Field<Button>(form, "buttonCGConfig").Enabled);
+				Assert.False(Field<Button>(form, "buttonCGShowPP").Enabled);
 
 				string sText = null;
 				OnNextMessage("OK", t => sText = t);
@@ -453,8 +453,8 @@ namespace IxteVexApp.Tests
 				demo.Checked = false;
 				Assert.Equal("You need restart sample for changes to have effects", sText);
 				Assert.Equal(0, Microsoft.Win32.Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen", "DemoMode", -1));
-				Assert.True(C<Panel>(form, "panelTemplate").Enabled);
-				Assert.True(C<Button>(form, "buttonCGConfig").Enabled);
+				Assert.True(Field<Panel>(form, "panelTemplate").Enabled);
+				Assert.True(Field<Button>(form, "buttonCGConfig").Enabled);
 			});
 		}
 	}

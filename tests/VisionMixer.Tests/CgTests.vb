@@ -18,7 +18,7 @@ Public Class CgTests
     End Sub
 
     Private Shared Function Generator(ByVal form As Form1) As MLCHARGENLib.CoMLCharGenClass
-        Return C(Of MLCHARGENLib.CoMLCharGenClass)(form, "m_objMLCharGen")
+        Return Ui.Field(Of MLCHARGENLib.CoMLCharGenClass)(form, "m_objMLCharGen")
     End Function
 
     ''' <summary>The stand-in's record of one composition: shown, and the properties text it was last given.</summary>
@@ -28,7 +28,7 @@ Public Class CgTests
     End Function
 
     Private Shared Sub LoadTemplate(ByVal form As Form1, ByVal name As String)
-        Dim combo As ComboBox = C(Of ComboBox)(form, "comboBoxCGDemoFile")
+        Dim combo As ComboBox = Ui.Field(Of ComboBox)(form, "comboBoxCGDemoFile")
         combo.SelectedIndex = combo.Items.IndexOf(name)
         Click(form, "buttonCGLoad")
     End Sub
@@ -38,28 +38,28 @@ Public Class CgTests
         NewFile("show.ml-cgc", FullTemplate)
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     Assert.Equal({"show.ml-cgc", "<Browse>"}, C(Of ComboBox)(form, "comboBoxCGDemoFile").Items.Cast(Of String)())
-                     Assert.True(C(Of Panel)(form, "panelTemplate").Enabled)
-                     Assert.False(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                     Assert.Equal({"show.ml-cgc", "<Browse>"}, Ui.Field(Of ComboBox)(form, "comboBoxCGDemoFile").Items.Cast(Of String)())
+                     Assert.True(Ui.Field(Of Panel)(form, "panelTemplate").Enabled)
+                     Assert.False(Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
                      LoadTemplate(form, "show.ml-cgc")
                      For Each box As String In {"checkBoxCGLogo", "checkBoxCGTitle", "checkBoxCGNews", "checkBoxCGStocks"}
-                         Assert.True(C(Of CheckBox)(form, box).Enabled, box)
+                         Assert.True(Ui.Field(Of CheckBox)(form, box).Enabled, box)
                      Next
-                     Assert.True(C(Of Button)(form, "buttonCGShowBanner").Enabled)
+                     Assert.True(Ui.Field(Of Button)(form, "buttonCGShowBanner").Enabled)
 
-                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
                      Assert.Equal(Tuple.Create(True, ""), Shown(form, "logo"))
-                     C(Of TextBox)(form, "textBoxTitle").Text = "Hello"
-                     C(Of CheckBox)(form, "checkBoxCGTitle").Checked = True
+                     Ui.Field(Of TextBox)(form, "textBoxTitle").Text = "Hello"
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGTitle").Checked = True
                      Assert.Equal(Tuple.Create(True, "title::text='Hello'"), Shown(form, "title"))
-                     C(Of TextBox)(form, "textBoxTitle").Text = "Bye"
+                     Ui.Field(Of TextBox)(form, "textBoxTitle").Text = "Bye"
                      Click(form, "buttonCGChangeTitle")
                      Assert.Equal(Tuple.Create(True, "title::text='Bye'"), Shown(form, "title"))
-                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = False
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Checked = False
                      Assert.False(Shown(form, "logo").Item1)
 
-                     C(Of TextBox)(form, "textBoxBannerTitle").Text = "Flash"
-                     C(Of TextBox)(form, "textBoxBannerContent").Text = "one" & vbCrLf & "two" & vbTab & "three"
+                     Ui.Field(Of TextBox)(form, "textBoxBannerTitle").Text = "Flash"
+                     Ui.Field(Of TextBox)(form, "textBoxBannerContent").Text = "one" & vbCrLf & "two" & vbTab & "three"
                      Click(form, "buttonCGShowBanner")
                      Assert.Equal(Tuple.Create(True, "banner-title::text='Flash' banner-content::text='one<br/>two<tab/>three'"), Shown(form, "banner"))
                  End Sub)
@@ -71,8 +71,8 @@ Public Class CgTests
         RunMixer(Sub(form)
                      Mix(form, 1)
                      LoadTemplate(form, "nologo.ml-cgc")
-                     Assert.False(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
-                     Assert.True(C(Of CheckBox)(form, "checkBoxCGTitle").Enabled)
+                     Assert.False(Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                     Assert.True(Ui.Field(Of CheckBox)(form, "checkBoxCGTitle").Enabled)
                  End Sub)
     End Sub
 
@@ -85,12 +85,12 @@ Public Class CgTests
         RunMixer(Sub(form)
                      Mix(form, 1)
                      LoadTemplate(form, "show.ml-cgc")
-                     C(Of CheckBox)(form, "checkBoxCGNews").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGNews").Checked = True
                      Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseNews"), Sub(d) Ui.ChooseFile(d, news))
                      Assert.Equal(Tuple.Create(True, "news::content='" & news & "'"), Shown(form, "news"))
                      Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseStocks"), Sub(d) Ui.ChooseFile(d, stocks))
                      Assert.Equal(Tuple.Create(False, "stocks::content='" & stocks & "'"), Shown(form, "stocks-n-weather"))
-                     C(Of CheckBox)(form, "checkBoxCGStocks").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGStocks").Checked = True
                      Ui.WhileDialog(Sub() Click(form, "buttonCGBrowseWeather"), Sub(d) Ui.ChooseFile(d, weather))
                      Assert.Equal(Tuple.Create(True, "weather::content='" & weather & "'"), Shown(form, "stocks-n-weather"))
                  End Sub)
@@ -104,12 +104,12 @@ Public Class CgTests
                      Mix(form, 1)
                      LoadTemplate(form, "show.ml-cgc")
                      Click(form, "buttonCGConfig")
-                     Dim window As FormCG = C(Of FormCG)(form, "m_formCG")
+                     Dim window As FormCG = Ui.Field(Of FormCG)(form, "m_formCG")
                      Assert.True(window.Visible)
-                     Assert.Equal({"other.ml-cgc", "show.ml-cgc"}, C(Of ListBox)(window, "listBoxFiles").Items.Cast(Of String)().OrderBy(Function(n) n))
+                     Assert.Equal({"other.ml-cgc", "show.ml-cgc"}, Ui.Field(Of ListBox)(window, "listBoxFiles").Items.Cast(Of String)().OrderBy(Function(n) n))
                      Assert.Equal({"logo|logo-1", "title|title-1", "news|news-1", "stocks-n-weather|sw-1", "banner|banner-1"},
-                                  Rows(C(Of ListView)(window, "listViewCompositions")))
-                     C(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
+                                  Rows(Ui.Field(Of ListView)(window, "listViewCompositions")))
+                     Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Checked = True
                      Dim page As String = Ui.WhileDialog(Sub() Click(form, "buttonCGShowPP"), Sub(d) Ui.Accept(d))
                      Assert.Contains("Template: " & m_dir, page)
                      Assert.Contains("logo [logo-1] - Logo", page)
@@ -124,10 +124,10 @@ Public Class CgTests
             key.SetValue("DemoMode", 1)
         End Using
         RunMixer(Sub(form)
-                     Assert.True(C(Of CheckBox)(form, "checkBoxCGDemo").Checked)
-                     Assert.False(C(Of Panel)(form, "panelTemplate").Enabled)
-                     Assert.False(C(Of Button)(form, "buttonCGConfig").Enabled)
-                     Assert.False(C(Of Button)(form, "buttonCGShowPP").Enabled)
+                     Assert.True(Ui.Field(Of CheckBox)(form, "checkBoxCGDemo").Checked)
+                     Assert.False(Ui.Field(Of Panel)(form, "panelTemplate").Enabled)
+                     Assert.False(Ui.Field(Of Button)(form, "buttonCGConfig").Enabled)
+                     Assert.False(Ui.Field(Of Button)(form, "buttonCGShowPP").Enabled)
                  End Sub)
     End Sub
 
@@ -143,7 +143,7 @@ Public Class CgTests
                      Dim count As Integer
                      Generator(form).CompositionsGetCount(count)
                      Assert.Equal(5, count)
-                     Assert.True(C(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
+                     Assert.True(Ui.Field(Of CheckBox)(form, "checkBoxCGLogo").Enabled)
                  End Sub)
     End Sub
 End Class

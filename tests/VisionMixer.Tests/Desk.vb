@@ -4,20 +4,16 @@ Imports VisionMixerVBNET.IxteVexApp
 ''' <summary>Form1 as Sub Main creates it, and what the tests read back from it and from the mixer stand-in.</summary>
 Friend Module Desk
 
-    Public Function C(Of T)(ByVal form As Form, ByVal name As String) As T
-        Return Ui.Field(Of T)(form, name)
-    End Function
-
     Public Function Mixer(ByVal form As Form1) As CoIxteVexClass
-        Return C(Of CoIxteVexClass)(form, "m_objVideoMixer")
+        Return Ui.Field(Of CoIxteVexClass)(form, "m_objVideoMixer")
     End Function
 
     Public Sub Click(ByVal form As Form, ByVal button As String)
-        C(Of Button)(form, button).PerformClick()
+        Ui.Field(Of Button)(form, button).PerformClick()
     End Sub
 
     Public Sub Menu(ByVal form As Form, ByVal item As String)
-        C(Of ToolStripMenuItem)(form, item).PerformClick()
+        Ui.Field(Of ToolStripMenuItem)(form, item).PerformClick()
     End Sub
 
     ''' <summary>Form1 shown as Main shows it; its start dialog is answered by handle (New Project when Nothing).</summary>
@@ -61,7 +57,7 @@ Friend Module Desk
     End Sub
 
     Public Sub SelectRow(ByVal form As Form1, ByVal list As String, ByVal row As Integer)
-        C(Of ListView)(form, list).Items(row).Selected = True
+        Ui.Field(Of ListView)(form, list).Items(row).Selected = True
     End Sub
 
     ''' <summary>Each row's texts joined with "|".</summary>
@@ -112,8 +108,8 @@ Friend Module Desk
     Public Sub AddScene(ByVal form As Form1, ByVal name As String, ByVal desc As String)
         Ui.WhileDialog(Sub() Click(form, "buttonAddScene"),
                        Sub(d)
-                           C(Of TextBox)(d, "textBoxName").Text = name
-                           C(Of TextBox)(d, "textBoxDesc").Text = desc
+                           Ui.Field(Of TextBox)(d, "textBoxName").Text = name
+                           Ui.Field(Of TextBox)(d, "textBoxDesc").Text = desc
                            Ui.Accept(d)
                        End Sub)
     End Sub

@@ -10,13 +10,13 @@ Public Class Form1Tests
     <Fact>
     Public Sub NewProjectOpensTheInputsPanelWithTheDeviceLists()
         RunMixer(Sub(form)
-                     Assert.Equal(BorderStyle.FixedSingle, C(Of Panel)(form, "panelInputs").BorderStyle)
-                     Assert.Equal(C(Of Button)(form, "buttonAddFake").Right + 4, C(Of Panel)(form, "panelInputs").Width)
-                     Assert.Equal({"Camera A", "Camera B", "Virtual Cam"}, C(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
-                     Assert.Equal({"Mic A", "Mic B"}, C(Of ComboBox)(form, "comboAudInputs").Items.Cast(Of String)())
-                     Assert.Equal({"Studio A", "Studio B"}, C(Of ComboBox)(form, "comboBoxSinks").Items.Cast(Of String)())
-                     Assert.Equal("Studio A", C(Of ComboBox)(form, "comboBoxSinks").Text)
-                     Assert.Empty(C(Of ListView)(form, "listDevices").Items)
+                     Assert.Equal(BorderStyle.FixedSingle, Ui.Field(Of Panel)(form, "panelInputs").BorderStyle)
+                     Assert.Equal(Ui.Field(Of Button)(form, "buttonAddFake").Right + 4, Ui.Field(Of Panel)(form, "panelInputs").Width)
+                     Assert.Equal({"Camera A", "Camera B", "Virtual Cam"}, Ui.Field(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
+                     Assert.Equal({"Mic A", "Mic B"}, Ui.Field(Of ComboBox)(form, "comboAudInputs").Items.Cast(Of String)())
+                     Assert.Equal({"Studio A", "Studio B"}, Ui.Field(Of ComboBox)(form, "comboBoxSinks").Items.Cast(Of String)())
+                     Assert.Equal("Studio A", Ui.Field(Of ComboBox)(form, "comboBoxSinks").Text)
+                     Assert.Empty(Ui.Field(Of ListView)(form, "listDevices").Items)
                      Assert.True(form.Visible)
                  End Sub)
     End Sub
@@ -24,7 +24,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ExitInTheStartDialogClosesTheMainWindow()
         Ui.Run(Sub()
-                   Dim form As Form1 = Start(Sub(d) C(Of Button)(d, "buttonExit").PerformClick())
+                   Dim form As Form1 = Start(Sub(d) Ui.Field(Of Button)(d, "buttonExit").PerformClick())
                    Assert.True(form.IsDisposed)
                End Sub)
     End Sub
@@ -40,15 +40,15 @@ Public Class Form1Tests
         Ui.Run(Sub()
                    Dim form As Form1 = Start(Sub(d)
                                                  Ui.OnNextDialog(Sub(fd) Ui.ChooseFile(fd, project))
-                                                 C(Of Button)(d, "buttonOpen").PerformClick()
+                                                 Ui.Field(Of Button)(d, "buttonOpen").PerformClick()
                                              End Sub)
                    Try
-                       Assert.Equal(project, C(Of String)(form, "m_sFileName"))
+                       Assert.Equal(project, Ui.Field(Of String)(form, "m_sFileName"))
                        Assert.Equal(eMGState.eMGRunning, State(form))
-                       Assert.Equal("bars", C(Of ListView)(form, "listDevices").Items(0).SubItems(1).Text)
-                       Assert.Equal({"Opening|Alt+A|bars only"}, Rows(C(Of ListView)(form, "listScene")))
-                       Assert.Equal(BorderStyle.None, C(Of Panel)(form, "panelInputs").BorderStyle)
-                       Assert.True(C(Of Panel)(form, "panel3").Enabled)
+                       Assert.Equal("bars", Ui.Field(Of ListView)(form, "listDevices").Items(0).SubItems(1).Text)
+                       Assert.Equal({"Opening|Alt+A|bars only"}, Rows(Ui.Field(Of ListView)(form, "listScene")))
+                       Assert.Equal(BorderStyle.None, Ui.Field(Of Panel)(form, "panelInputs").BorderStyle)
+                       Assert.True(Ui.Field(Of Panel)(form, "panel3").Enabled)
                    Finally
                        Mixer(form).Close()
                    End Try
@@ -64,7 +64,7 @@ Public Class Form1Tests
                      Dim height As Integer = 0
                      Ui.WhileDialog(Sub() Menu(form, "toolStripMenuItemAbout"),
                                     Sub(d)
-                                        closeText = C(Of Button)(d, "buttonNew").Text
+                                        closeText = Ui.Field(Of Button)(d, "buttonNew").Text
                                         height = d.Height
                                         Ui.Accept(d)
                                     End Sub)
@@ -79,15 +79,15 @@ Public Class Form1Tests
     <Fact>
     Public Sub AddDeviceAddsAStreamAndTakesTheDeviceOffTheList()
         RunMixer(Sub(form)
-                     C(Of ComboBox)(form, "comboAudInputs").SelectedIndex = 1
+                     Ui.Field(Of ComboBox)(form, "comboAudInputs").SelectedIndex = 1
                      Click(form, "buttonAdd")
-                     Assert.Equal("1|Camera A|Mic B|720x576@25.00i (Top) 4:3", Rows(C(Of ListView)(form, "listDevices")).Single())
-                     Assert.Equal({"Camera B", "Virtual Cam"}, C(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
-                     Assert.Equal("Camera B", C(Of ComboBox)(form, "comboVidInputs").Text)
-                     Assert.False(C(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
-                     Assert.True(C(Of Button)(form, "buttonApply").Enabled)
-                     Assert.True(C(Of Panel)(form, "panelStream1").Enabled)
-                     Assert.False(C(Of Panel)(form, "panelStream2").Enabled)
+                     Assert.Equal("1|Camera A|Mic B|720x576@25.00i (Top) 4:3", Rows(Ui.Field(Of ListView)(form, "listDevices")).Single())
+                     Assert.Equal({"Camera B", "Virtual Cam"}, Ui.Field(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
+                     Assert.Equal("Camera B", Ui.Field(Of ComboBox)(form, "comboVidInputs").Text)
+                     Assert.False(Ui.Field(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
+                     Assert.True(Ui.Field(Of Button)(form, "buttonApply").Enabled)
+                     Assert.True(Ui.Field(Of Panel)(form, "panelStream1").Enabled)
+                     Assert.False(Ui.Field(Of Panel)(form, "panelStream2").Enabled)
                  End Sub)
     End Sub
 
@@ -95,12 +95,12 @@ Public Class Form1Tests
     Public Sub AddSinkFileAndTestBarsAddTheirStreams()
         Dim clip As String = NewFile("clip.avi")
         RunMixer(Sub(form)
-                     C(Of ComboBox)(form, "comboBoxSinks").SelectedIndex = 1
+                     Ui.Field(Of ComboBox)(form, "comboBoxSinks").SelectedIndex = 1
                      Click(form, "buttonAddSink")
-                     C(Of TextBox)(form, "textBoxFile").Text = clip
+                     Ui.Field(Of TextBox)(form, "textBoxFile").Text = clip
                      Click(form, "buttonAddFile")
                      Click(form, "buttonAddFake")
-                     Dim list As ListView = C(Of ListView)(form, "listDevices")
+                     Dim list As ListView = Ui.Field(Of ListView)(form, "listDevices")
                      Assert.Equal({"Studio B", clip, "bars"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
                      Assert.Equal({"device", ".avi", "wmp"}, list.Items.Cast(Of ListViewItem)().Select(Function(i) i.ImageKey))
                      Dim name As String = Nothing, audio As String = Nothing, obj As Object = Nothing
@@ -118,8 +118,8 @@ Public Class Form1Tests
                      AddBars(form, 1)
                      SelectRow(form, "listDevices", 0)
                      Click(form, "buttonRemove")
-                     Assert.Equal({"bars"}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
-                     Assert.Contains("Camera A", C(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
+                     Assert.Equal({"bars"}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+                     Assert.Contains("Camera A", Ui.Field(Of ComboBox)(form, "comboVidInputs").Items.Cast(Of String)())
                      Dim count As Integer
                      Mixer(form).GetInputStreamCount(count)
                      Assert.Equal(1, count)
@@ -128,9 +128,9 @@ Public Class Form1Tests
                      Click(form, "buttonRemoveAll")
                      Mixer(form).GetInputStreamCount(count)
                      Assert.Equal(0, count)
-                     Assert.Empty(C(Of ListView)(form, "listDevices").Items)
-                     Assert.True(C(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
-                     Assert.Equal(3, C(Of ComboBox)(form, "comboVidInputs").Items.Count)
+                     Assert.Empty(Ui.Field(Of ListView)(form, "listDevices").Items)
+                     Assert.True(Ui.Field(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
+                     Assert.Equal(3, Ui.Field(Of ComboBox)(form, "comboVidInputs").Items.Count)
                  End Sub)
     End Sub
 
@@ -143,10 +143,10 @@ Public Class Form1Tests
                      Click(form, "buttonStreamUp")
                      Assert.Equal(0, Order(form, 1))
                      Assert.Equal(1, Order(form, 0))
-                     Assert.Equal({"Camera B", "Camera A"}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+                     Assert.Equal({"Camera B", "Camera A"}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
                      Click(form, "buttonStreamDown")
                      Assert.Equal(1, Order(form, 1))
-                     Assert.Equal({"Camera A", "Camera B"}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+                     Assert.Equal({"Camera A", "Camera B"}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
                  End Sub)
     End Sub
 
@@ -154,7 +154,7 @@ Public Class Form1Tests
     Public Sub UncheckingAStreamDisablesAndMutesIt()
         RunMixer(Sub(form)
                      AddBars(form, 2)
-                     Dim list As ListView = C(Of ListView)(form, "listDevices")
+                     Dim list As ListView = Ui.Field(Of ListView)(form, "listDevices")
                      PointAt(list, 5)
                      list.Items(1).Checked = False
                      Dim enabled, mute As Integer
@@ -173,10 +173,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub ApplyStartsMixingInTheChosenOutputFormat()
         RunMixer(Sub(form)
-                     C(Of CheckBox)(form, "checkBoxUseAudio").Checked = False
+                     Ui.Field(Of CheckBox)(form, "checkBoxUseAudio").Checked = False
                      AddBars(form, 1)
-                     C(Of ComboBox)(form, "comboRes").SelectedIndex = 8
-                     C(Of ComboBox)(form, "comboFCC").SelectedIndex = 3
+                     Ui.Field(Of ComboBox)(form, "comboRes").SelectedIndex = 8
+                     Ui.Field(Of ComboBox)(form, "comboFCC").SelectedIndex = 3
                      Click(form, "buttonApply")
 
                      Dim info As MGO_INFO
@@ -187,9 +187,9 @@ Public Class Form1Tests
                      Assert.Equal(25.0, info.dblFPS)
                      Assert.Equal(eMGFCC.eMG_FCC_YUY2, info.fccType)
                      Assert.Equal(-1, info.nChannels)
-                     Assert.Equal(BorderStyle.None, C(Of Panel)(form, "panelInputs").BorderStyle)
-                     Assert.True(C(Of Panel)(form, "panel3").Enabled)
-                     Assert.True(C(Of System.Windows.Forms.Timer)(form, "timerAudioLevel_n_BuffStat").Enabled)
+                     Assert.Equal(BorderStyle.None, Ui.Field(Of Panel)(form, "panelInputs").BorderStyle)
+                     Assert.True(Ui.Field(Of Panel)(form, "panel3").Enabled)
+                     Assert.True(Ui.Field(Of System.Windows.Forms.Timer)(form, "timerAudioLevel_n_BuffStat").Enabled)
                  End Sub)
     End Sub
 
@@ -198,18 +198,18 @@ Public Class Form1Tests
         Dim clip As String = NewFile("clip.mpg")
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     Dim list As ListView = C(Of ListView)(form, "listDevices")
+                     Dim list As ListView = Ui.Field(Of ListView)(form, "listDevices")
                      SelectRow(form, "listDevices", 0)
                      PointAt(list, list.Columns(0).Width + 20)
                      Ui.Raise(list, "OnDoubleClick", EventArgs.Empty)
 
-                     Dim dialog As Form = C(Of Form)(form, "m_formAddFile")
+                     Dim dialog As Form = Ui.Field(Of Form)(form, "m_formAddFile")
                      Assert.True(dialog.Visible)
                      Assert.Equal("Change Stream: [bars]", dialog.Text)
-                     C(Of TextBox)(dialog, "textPath").Text = clip
-                     C(Of CheckBox)(dialog, "checkBoxInOut").Checked = True
-                     C(Of NumericUpDown)(dialog, "numericIn").Value = 1.5D
-                     C(Of NumericUpDown)(dialog, "numericOut").Value = 5D
+                     Ui.Field(Of TextBox)(dialog, "textPath").Text = clip
+                     Ui.Field(Of CheckBox)(dialog, "checkBoxInOut").Checked = True
+                     Ui.Field(Of NumericUpDown)(dialog, "numericIn").Value = 1.5D
+                     Ui.Field(Of NumericUpDown)(dialog, "numericOut").Value = 5D
                      Click(dialog, "bottonOk")
 
                      Assert.False(dialog.Visible)
@@ -219,7 +219,7 @@ Public Class Form1Tests
                      Assert.Equal(1.5, dIn)
                      Assert.Equal(5.0, dOut)
                      Assert.Equal(clip, list.Items(0).SubItems(1).Text)
-                     Assert.Equal(clip & " [ 00:00:01:12 - 00:00:05:00 ]", C(Of Label)(form, "labelFileName").Text)
+                     Assert.Equal(clip & " [ 00:00:01:12 - 00:00:05:00 ]", Ui.Field(Of Label)(form, "labelFileName").Text)
                  End Sub)
     End Sub
 
@@ -230,17 +230,17 @@ Public Class Form1Tests
         RunMixer(Sub(form)
                      Mix(form, 1)
                      Dim m As CoIxteVexClass = Mixer(form)
-                     Assert.Equal(C(Of Panel)(form, "panelPreview").Handle.ToInt32(), Ui.Field(Of Integer)(m, "m_hWndPreview"))
-                     C(Of CheckBox)(form, "checkStream1").Checked = False
+                     Assert.Equal(Ui.Field(Of Panel)(form, "panelPreview").Handle.ToInt32(), Ui.Field(Of Integer)(m, "m_hWndPreview"))
+                     Ui.Field(Of CheckBox)(form, "checkStream1").Checked = False
                      Assert.Equal(0, Ui.Field(Of Dictionary(Of Integer, Integer))(m, "m_mapStreamPreview")(0))
                      Assert.Equal(1, Ui.Field(Of Dictionary(Of Integer, Integer))(m, "m_mapStreamPreview")(1))
-                     C(Of CheckBox)(form, "checkKeepAspect").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkKeepAspect").Checked = True
                      Assert.Equal(1, Ui.Field(Of Integer)(m, "m_bKeepAspect"))
-                     C(Of CheckBox)(form, "checkBoxVideo").Checked = False
+                     Ui.Field(Of CheckBox)(form, "checkBoxVideo").Checked = False
                      Assert.Equal(0, Ui.Field(Of Integer)(m, "m_bVideoEnabled"))
                      Click(form, "buttonFullScreen")
                      Assert.Equal(1, Ui.Field(Of Integer)(m, "m_bFullScreen"))
-                     Ui.Mouse(C(Of Panel)(form, "panelPreview"), "OnMouseDown", 10, 10)
+                     Ui.Mouse(Ui.Field(Of Panel)(form, "panelPreview"), "OnMouseDown", 10, 10)
                      Assert.Equal(0, Ui.Field(Of Integer)(m, "m_bFullScreen"))
                  End Sub)
     End Sub
@@ -254,7 +254,7 @@ Public Class Form1Tests
                      Click(form, "buttonPreview")
                      Application.DoEvents()
                      Dim preview As FormPreview = Application.OpenForms.OfType(Of FormPreview)().Single()
-                     Dim obj As MGCORELib.CoMGPreviewClass = C(Of MGCORELib.CoMGPreviewClass)(preview, "m_objMGPreview")
+                     Dim obj As MGCORELib.CoMGPreviewClass = Ui.Field(Of MGCORELib.CoMGPreviewClass)(preview, "m_objMGPreview")
                      Dim info As MGCORELib.MGO_INFO
                      obj.GetInfo(info)
                      Assert.Equal(MGCORELib.eMGState.STATE_RUNNING, info.eState)
@@ -274,7 +274,7 @@ Public Class Form1Tests
                      Assert.StartsWith("Error init or connect MG Preview object:", shown)
                      Dim preview As FormPreview = Application.OpenForms.OfType(Of FormPreview)().Single()
                      Assert.True(preview.Visible)
-                     Assert.Empty(C(Of ComboBox)(preview, "comboVidDevice").Items)
+                     Assert.Empty(Ui.Field(Of ComboBox)(preview, "comboVidDevice").Items)
                      preview.Close()
                  End Sub)
     End Sub
@@ -284,11 +284,11 @@ Public Class Form1Tests
     ''' <summary>Add, then the source drawn on stream 1's panel and the target on the mixed preview.</summary>
     Private Shared Sub DrawRect(ByVal form As Form1)
         Click(form, "buttonAddRect")
-        Dim source As Panel = C(Of Panel)(form, "panelStream1")
+        Dim source As Panel = Ui.Field(Of Panel)(form, "panelStream1")
         Ui.Mouse(source, "OnMouseDown", 16, 12)
         Ui.Mouse(source, "OnMouseMove", 96, 72)
         Ui.Mouse(source, "OnMouseUp", 96, 72)
-        Dim target As Panel = C(Of Panel)(form, "panelPreview")
+        Dim target As Panel = Ui.Field(Of Panel)(form, "panelPreview")
         Ui.Mouse(target, "OnMouseDown", 64, 48)
         Ui.Mouse(target, "OnMouseMove", 320, 240)
         Ui.Mouse(target, "OnMouseUp", 320, 240)
@@ -306,14 +306,14 @@ Public Class Form1Tests
                      Assert.Equal({90, 72, 450, 360}, {r.rcTarget.left, r.rcTarget.top, r.rcTarget.right, r.rcTarget.bottom})
                      Assert.Equal(1.0, r.dblAlpha)
                      Assert.Equal(2, r.nBorderWidth)
-                     Assert.Equal("file://bars|[72, 57] - [432, 345]|[90, 72] - [450, 360]|100%", Rows(C(Of ListView)(form, "listRects"))(1))
-                     Assert.False(C(Of Label)(form, "labelHelp").Visible)
+                     Assert.Equal("file://bars|[72, 57] - [432, 345]|[90, 72] - [450, 360]|100%", Rows(Ui.Field(Of ListView)(form, "listRects"))(1))
+                     Assert.False(Ui.Field(Of Label)(form, "labelHelp").Visible)
 
                      SelectRow(form, "listRects", 0)
                      Click(form, "buttonRemoveRect")
                      Assert.Equal(1, RectCount(form, 0))
                      Assert.Equal(90, Rect(form, 0, 0).rcTarget.left)
-                     Assert.Single(C(Of ListView)(form, "listRects").Items)
+                     Assert.Single(Ui.Field(Of ListView)(form, "listRects").Items)
                  End Sub)
     End Sub
 
@@ -323,13 +323,13 @@ Public Class Form1Tests
                      Mix(form, 1)
                      SelectRow(form, "listRects", 0)
                      Click(form, "buttonChangeRect")
-                     Dim editor As Form = C(Of Form)(form, "m_formMixRect")
+                     Dim editor As Form = Ui.Field(Of Form)(form, "m_formMixRect")
                      Assert.True(editor.Visible)
-                     Assert.Equal(720D, C(Of NumericUpDown)(editor, "numericDstW").Value)
-                     C(Of NumericUpDown)(editor, "numericAlpha").Value = 40
-                     C(Of NumericUpDown)(editor, "numericDstW").Value = 360
-                     C(Of CheckBox)(editor, "checkBoxFlipHorz").Checked = True
-                     C(Of RadioButton)(editor, "radioMaskCircle").Checked = True
+                     Assert.Equal(720D, Ui.Field(Of NumericUpDown)(editor, "numericDstW").Value)
+                     Ui.Field(Of NumericUpDown)(editor, "numericAlpha").Value = 40
+                     Ui.Field(Of NumericUpDown)(editor, "numericDstW").Value = 360
+                     Ui.Field(Of CheckBox)(editor, "checkBoxFlipHorz").Checked = True
+                     Ui.Field(Of RadioButton)(editor, "radioMaskCircle").Checked = True
 
                      Dim r As VM_MIXING_RECT = Rect(form, 0, 0)
                      Assert.Equal(0.4, r.dblAlpha, 6)
@@ -348,16 +348,16 @@ Public Class Form1Tests
         RunMixer(Sub(form)
                      Mix(form, 2)
                      AddScene(form, "Wide", "Both streams")
-                     Assert.Equal({"Wide|Alt+A|Both streams"}, Rows(C(Of ListView)(form, "listScene")))
+                     Assert.Equal({"Wide|Alt+A|Both streams"}, Rows(Ui.Field(Of ListView)(form, "listScene")))
                      Dim name As String = Nothing, desc As String = Nothing
                      Mixer(form).GetSceneInfo(0, name, desc)
                      Assert.Equal({"Wide", "Both streams"}, {name, desc})
-                     Assert.True(C(Of Boolean)(form, "m_bDirty"))
+                     Assert.True(Ui.Field(Of Boolean)(form, "m_bDirty"))
 
                      AddScene(form, "Tight", "")
                      SelectRow(form, "listScene", 0)
                      Click(form, "buttonRemoveScene")
-                     Assert.Equal({"Tight|Alt+A|"}, Rows(C(Of ListView)(form, "listScene")))
+                     Assert.Equal({"Tight|Alt+A|"}, Rows(Ui.Field(Of ListView)(form, "listScene")))
                      Dim count As Integer
                      Mixer(form).GetSceneCount(count)
                      Assert.Equal(1, count)
@@ -384,8 +384,8 @@ Public Class Form1Tests
         RunMixer(Sub(form)
                      Mix(form, 3)
                      SelectRow(form, "listDevices", 0)
-                     C(Of ComboBox)(form, "comboBoxTransTo").SelectedIndex = 2
-                     C(Of ComboBox)(form, "comboTrans").SelectedIndex = 3
+                     Ui.Field(Of ComboBox)(form, "comboBoxTransTo").SelectedIndex = 2
+                     Ui.Field(Of ComboBox)(form, "comboTrans").SelectedIndex = 3
                      Click(form, "buttonMakeTrans")
                      Assert.Equal(2, Order(form, 0))
                      Assert.Equal(0, Order(form, 2))
@@ -397,15 +397,15 @@ Public Class Form1Tests
     Public Sub DemoButtonStartsAndStopsTheCycling()
         RunMixer(Sub(form)
                      Mix(form, 2)
-                     Dim timer As System.Windows.Forms.Timer = C(Of System.Windows.Forms.Timer)(form, "timerDemo")
-                     C(Of NumericUpDown)(form, "numericSceneChnageTime").Value = 200
+                     Dim timer As System.Windows.Forms.Timer = Ui.Field(Of System.Windows.Forms.Timer)(form, "timerDemo")
+                     Ui.Field(Of NumericUpDown)(form, "numericSceneChnageTime").Value = 200
                      Click(form, "buttonDemo")
                      Assert.True(timer.Enabled)
                      Assert.Equal(5200, timer.Interval)
-                     Assert.Equal("Stop Demo", C(Of Button)(form, "buttonDemo").Text)
+                     Assert.Equal("Stop Demo", Ui.Field(Of Button)(form, "buttonDemo").Text)
                      Click(form, "buttonDemo")
                      Assert.False(timer.Enabled)
-                     Assert.Equal("Start Demo", C(Of Button)(form, "buttonDemo").Text)
+                     Assert.Equal("Start Demo", Ui.Field(Of Button)(form, "buttonDemo").Text)
                  End Sub)
     End Sub
 
@@ -421,15 +421,15 @@ Public Class Form1Tests
                      Mix(form, 1)
                      form.Activate()
                      Dim type As eVM_Background, rgb As Integer, file As String = Nothing
-                     C(Of Label)(form, "labelBackgroundColor").BackColor = Color.FromArgb(255, 0, 0)
-                     Dim radio As RadioButton = C(Of RadioButton)(form, "radioBGColor")
+                     Ui.Field(Of Label)(form, "labelBackgroundColor").BackColor = Color.FromArgb(255, 0, 0)
+                     Dim radio As RadioButton = Ui.Field(Of RadioButton)(form, "radioBGColor")
                      radio.Focus()
                      radio.Checked = True
                      Mixer(form).GetBackground(type, rgb, file)
                      Assert.Equal(eVM_Background.VM_BACKGROUND_COLOR, type)
                      Assert.Equal(&HFF, rgb And &HFFFFFF)
 
-                     radio = C(Of RadioButton)(form, "radioBGPicture")
+                     radio = Ui.Field(Of RadioButton)(form, "radioBGPicture")
                      radio.Focus()
                      Ui.OnNextDialog(Sub(d) Ui.ChooseFile(d, picture))
                      radio.Checked = True
@@ -437,7 +437,7 @@ Public Class Form1Tests
                      Assert.Equal(eVM_Background.VM_BACKGROUND_PICTURE, type)
                      Assert.Equal(picture, file)
 
-                     radio = C(Of RadioButton)(form, "radioBGNone")
+                     radio = Ui.Field(Of RadioButton)(form, "radioBGNone")
                      radio.Focus()
                      radio.Checked = True
                      Mixer(form).GetBackground(type, rgb, file)
@@ -454,10 +454,10 @@ Public Class Form1Tests
                      Mix(form, 2)
                      SelectRow(form, "listDevices", 1)
                      Click(form, "buttonChroma")
-                     Dim dialog As Form = C(Of Form)(form, "m_formChroma")
+                     Dim dialog As Form = Ui.Field(Of Form)(form, "m_formChroma")
                      Assert.True(dialog.Visible)
                      Assert.Equal("Chroma-Key [bars]", dialog.Text)
-                     C(Of RadioButton)(dialog, "radioButtonRGB").Checked = True
+                     Ui.Field(Of RadioButton)(dialog, "radioButtonRGB").Checked = True
                      Click(dialog, "buttonOK")
                      Assert.False(dialog.Visible)
                      Assert.Equal(eVM_ChromaKey.vmCKTYPE_RGB, StreamField(Of VM_CHROMA_KEY3)(form, 1, "m_vmKey").eType)
@@ -471,15 +471,15 @@ Public Class Form1Tests
     Public Sub VolumeSliderAndAudioBoxSetTheOutputAudio()
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     Dim slider As TrackBar = C(Of TrackBar)(form, "trackBarAudio")
+                     Dim slider As TrackBar = Ui.Field(Of TrackBar)(form, "trackBarAudio")
                      slider.Value = 40
                      Ui.Raise(slider, "OnScroll", EventArgs.Empty)
                      Dim left, right As Double
                      Mixer(form).GetAudioVolume(0, 0, left)
                      Mixer(form).GetAudioVolume(0, 1, right)
                      Assert.Equal({0.4, 0.4}, {left, right})
-                     Assert.Equal("40%", C(Of Label)(form, "labelAudioVolume").Text)
-                     C(Of CheckBox)(form, "checkBoxAudio").Checked = False
+                     Assert.Equal("40%", Ui.Field(Of Label)(form, "labelAudioVolume").Text)
+                     Ui.Field(Of CheckBox)(form, "checkBoxAudio").Checked = False
                      Dim enabled As Integer
                      Mixer(form).IsAudioEnabled(0, enabled)
                      Assert.Equal(0, enabled)
@@ -491,12 +491,12 @@ Public Class Form1Tests
         RunMixer(Sub(form)
                      Mix(form, 2)
                      Click(form, "buttonAudioMixer")
-                     Dim dialog As Form = C(Of Form)(form, "m_formAudMixer")
+                     Dim dialog As Form = Ui.Field(Of Form)(form, "m_formAudMixer")
                      Assert.True(dialog.Visible)
-                     Dim slider As TrackBar = C(Of TrackBar)(dialog, "trackBarL2")
+                     Dim slider As TrackBar = Ui.Field(Of TrackBar)(dialog, "trackBarL2")
                      slider.Value = -12
                      Ui.Raise(slider, "OnScroll", EventArgs.Empty)
-                     slider = C(Of TrackBar)(dialog, "trackBarR0")
+                     slider = Ui.Field(Of TrackBar)(dialog, "trackBarR0")
                      slider.Value = 6
                      Ui.Raise(slider, "OnScroll", EventArgs.Empty)
                      Dim gain As Double
@@ -504,9 +504,9 @@ Public Class Form1Tests
                      Assert.Equal(-12.0, gain)
                      Mixer(form).GetAudioGain(-1, 1, gain)
                      Assert.Equal(6.0, gain)
-                     Assert.Equal("-12.0", C(Of Label)(dialog, "labelL2").Text)
+                     Assert.Equal("-12.0", Ui.Field(Of Label)(dialog, "labelL2").Text)
 
-                     Dim box As CheckBox = C(Of CheckBox)(dialog, "checkBox2")
+                     Dim box As CheckBox = Ui.Field(Of CheckBox)(dialog, "checkBox2")
                      box.Focus()
                      box.Checked = True
                      Dim mute As Integer
@@ -521,16 +521,16 @@ Public Class Form1Tests
                      Mix(form, 2)
                      Ui.Wait(300)
                      ' A sounding stream is at -20 dB: 124 * 40 / 60 = 82 px on a stream meter, 560 * 40 / 60 = 373 on the main one.
-                     Assert.Equal(82, C(Of Label)(form, "labelLevelL2").Height)
-                     Assert.Equal(130 - 82, C(Of Label)(form, "labelLevelL2").Top)
-                     Assert.Equal(373, C(Of Label)(form, "labelMainLevelR").Height)
-                     Assert.Equal(568 - 373, C(Of Label)(form, "labelMainLevelR").Top)
-                     Assert.Equal("0/0/2 - 0040", C(Of Label)(form, "labelStreamBuf2").Text)
+                     Assert.Equal(82, Ui.Field(Of Label)(form, "labelLevelL2").Height)
+                     Assert.Equal(130 - 82, Ui.Field(Of Label)(form, "labelLevelL2").Top)
+                     Assert.Equal(373, Ui.Field(Of Label)(form, "labelMainLevelR").Height)
+                     Assert.Equal(568 - 373, Ui.Field(Of Label)(form, "labelMainLevelR").Top)
+                     Assert.Equal("0/0/2 - 0040", Ui.Field(Of Label)(form, "labelStreamBuf2").Text)
 
-                     Ui.Raise(C(Of Label)(form, "labelStreamBuf2"), "OnDoubleClick", EventArgs.Empty)
+                     Ui.Raise(Ui.Field(Of Label)(form, "labelStreamBuf2"), "OnDoubleClick", EventArgs.Empty)
                      Ui.Wait(300)
-                     Assert.Equal("0/2/2 - 0040", C(Of Label)(form, "labelStreamBuf2").Text)
-                     Assert.Equal("0/0/2 - 0040", C(Of Label)(form, "labelStreamBuf1").Text)
+                     Assert.Equal("0/2/2 - 0040", Ui.Field(Of Label)(form, "labelStreamBuf2").Text)
+                     Assert.Equal("0/0/2 - 0040", Ui.Field(Of Label)(form, "labelStreamBuf1").Text)
                  End Sub)
     End Sub
 
@@ -541,20 +541,20 @@ Public Class Form1Tests
         RunMixer(Sub(form)
                      Mix(form, 2)
                      SelectRow(form, "listDevices", 1)
-                     Assert.True(C(Of Panel)(form, "panelFiles").Enabled)
+                     Assert.True(Ui.Field(Of Panel)(form, "panelFiles").Enabled)
                      Dim paused As Integer
                      Click(form, "buttonPlayPause")
                      Mixer(form).IsSoftPause(1, paused)
                      Assert.Equal(1, paused)
-                     Assert.Equal("Play", C(Of Button)(form, "buttonPlayPause").Text)
+                     Assert.Equal("Play", Ui.Field(Of Button)(form, "buttonPlayPause").Text)
                      Mixer(form).IsSoftPause(0, paused)
                      Assert.Equal(0, paused)
                      Click(form, "buttonPlayPause")
                      Mixer(form).IsSoftPause(1, paused)
                      Assert.Equal(0, paused)
-                     Assert.Equal("Pause", C(Of Button)(form, "buttonPlayPause").Text)
+                     Assert.Equal("Pause", Ui.Field(Of Button)(form, "buttonPlayPause").Text)
 
-                     C(Of CheckBox)(form, "checkBoxLoop").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkBoxLoop").Checked = True
                      Dim looped, stopAll As Integer
                      Mixer(form).IsStreamLooped(1, looped, stopAll)
                      Assert.Equal(1, looped)
@@ -574,10 +574,10 @@ Public Class Form1Tests
                      Mix(form, 1)
                      SelectRow(form, "listDevices", 0)
                      Click(form, "buttonPlayPause")
-                     Dim bar As TrackBar = C(Of TrackBar)(form, "trackBarFilePos")
+                     Dim bar As TrackBar = Ui.Field(Of TrackBar)(form, "trackBarFilePos")
                      bar.Value = 500
                      Ui.Raise(bar, "OnScroll", EventArgs.Empty)
-                     Assert.Equal("00:00:30:00 / 00:01:00:00", C(Of Label)(form, "labelPosCur").Text)
+                     Assert.Equal("00:00:30:00 / 00:01:00:00", Ui.Field(Of Label)(form, "labelPosCur").Text)
                      Ui.Raise(bar, "OnMouseCaptureChanged", EventArgs.Empty)
                      Dim pos As Long
                      Mixer(form).GetCurrentPosition(pos)
@@ -591,24 +591,24 @@ Public Class Form1Tests
     Public Sub OutputDeviceStartsOnDvOrOnTheChosenDeckLinkLineWithKeying()
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     Dim combo As ComboBox = C(Of ComboBox)(form, "comboOutput")
+                     Dim combo As ComboBox = Ui.Field(Of ComboBox)(form, "comboOutput")
                      Assert.Equal({"DV 1", "Card 1 [Out A]", "Card 1 [Out B]"}, combo.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
-                     C(Of CheckBox)(form, "checkOutput").Checked = True
-                     Dim dv As DVCAPTURELib.CoDVTapeCaptureClass = C(Of DVCAPTURELib.CoDVTapeCaptureClass)(form, "m_objDVCapture")
+                     Ui.Field(Of CheckBox)(form, "checkOutput").Checked = True
+                     Dim dv As DVCAPTURELib.CoDVTapeCaptureClass = Ui.Field(Of DVCAPTURELib.CoDVTapeCaptureClass)(form, "m_objDVCapture")
                      Assert.True(Ui.Field(Of Boolean)(dv, "m_bRunning"))
                      Assert.Equal("DV 1", Ui.Field(Of String)(dv, "m_strDevice"))
-                     Assert.Equal("Out: DV 1", C(Of Label)(form, "labelOutput").Text)
-                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     Assert.Equal("Out: DV 1", Ui.Field(Of Label)(form, "labelOutput").Text)
+                     Ui.Field(Of CheckBox)(form, "checkOutput").Checked = False
                      Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
 
-                     C(Of ComboBox)(form, "comboBoxKeyInput").SelectedIndex = 1
+                     Ui.Field(Of ComboBox)(form, "comboBoxKeyInput").SelectedIndex = 1
                      Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
-                     Assert.False(C(Of Label)(form, "labelOutput").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutput").Visible)
                      combo.SelectedIndex = 2
-                     C(Of CheckBox)(form, "checkOutput").Checked = True
-                     C(Of ComboBox)(form, "comboBoxKeyType").SelectedIndex = 2
+                     Ui.Field(Of CheckBox)(form, "checkOutput").Checked = True
+                     Ui.Field(Of ComboBox)(form, "comboBoxKeyType").SelectedIndex = 2
 
-                     Dim sink As MGDECKLINKLib.CoDeckLinkSinkClass = C(Of MGDECKLINKLib.CoDeckLinkSinkClass)(form, "m_objDLCapture")
+                     Dim sink As MGDECKLINKLib.CoDeckLinkSinkClass = Ui.Field(Of MGDECKLINKLib.CoDeckLinkSinkClass)(form, "m_objDLCapture")
                      Assert.True(Ui.Field(Of Boolean)(sink, "m_bRunning"))
                      Assert.Equal("Card 1", Ui.Field(Of String)(sink, "m_strDevice"))
                      Assert.Equal(1, Ui.Field(Of Integer)(sink, "m_nLine"))
@@ -616,19 +616,19 @@ Public Class Form1Tests
                      Assert.True(Ui.Field(Of Boolean)(sink, "m_bAlphaBlend"))
                      Assert.Equal(1, sink.AlphaBlendModeOn)
                      Assert.Equal(MGDECKLINKLib.eMGDeckLinkVidInput.HDMI, sink.VideoInput)
-                     Assert.Equal("Out: Card 1 [Out B]", C(Of Label)(form, "labelOutput").Text)
-                     Assert.True(C(Of Label)(form, "labelOutput").Visible)
+                     Assert.Equal("Out: Card 1 [Out B]", Ui.Field(Of Label)(form, "labelOutput").Text)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutput").Visible)
                      Ui.Wait(700)
-                     Assert.StartsWith("V: 2/8/2", C(Of Label)(form, "labelOutBuffers").Text)
+                     Assert.StartsWith("V: 2/8/2", Ui.Field(Of Label)(form, "labelOutBuffers").Text)
 
                      combo.SelectedIndex = 0
                      Assert.False(Ui.Field(Of Boolean)(sink, "m_bRunning"))
                      Assert.True(Ui.Field(Of Boolean)(dv, "m_bRunning"))
-                     Assert.Equal("Out: DV 1", C(Of Label)(form, "labelOutput").Text)
+                     Assert.Equal("Out: DV 1", Ui.Field(Of Label)(form, "labelOutput").Text)
 
-                     C(Of CheckBox)(form, "checkOutput").Checked = False
+                     Ui.Field(Of CheckBox)(form, "checkOutput").Checked = False
                      Assert.False(Ui.Field(Of Boolean)(dv, "m_bRunning"))
-                     Assert.False(C(Of Label)(form, "labelOutput").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutput").Visible)
                  End Sub)
     End Sub
 
@@ -637,13 +637,13 @@ Public Class Form1Tests
         Dim target As String = Path.Combine(m_dir, "out.wmv")
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     C(Of NumericUpDown)(form, "numericBitrate").Value = 300
-                     C(Of NumericUpDown)(form, "numericPort").Value = 8080
-                     C(Of CheckBox)(form, "checkBoxHTTP").Checked = True
+                     Ui.Field(Of NumericUpDown)(form, "numericBitrate").Value = 300
+                     Ui.Field(Of NumericUpDown)(form, "numericPort").Value = 8080
+                     Ui.Field(Of CheckBox)(form, "checkBoxHTTP").Checked = True
                      Ui.OnNextDialog(Sub(d) Ui.ChooseFile(d, target))
-                     C(Of CheckBox)(form, "checkBoxWMVFile").Checked = True
+                     Ui.Field(Of CheckBox)(form, "checkBoxWMVFile").Checked = True
 
-                     Dim asf As MLCAPTUREASFLib.CoMLCaptureASFClass = C(Of MLCAPTUREASFLib.CoMLCaptureASFClass)(form, "m_objASFCapture")
+                     Dim asf As MLCAPTUREASFLib.CoMLCaptureASFClass = Ui.Field(Of MLCAPTUREASFLib.CoMLCaptureASFClass)(form, "m_objASFCapture")
                      Dim publish As MLCAPTUREASFLib.PUBLISH_PROPS = Ui.Field(Of MLCAPTUREASFLib.PUBLISH_PROPS)(asf, "m_publishProps")
                      Assert.Equal(1S, publish.bFileCapture)
                      Assert.Equal(1S, publish.bHTTPStreaming)
@@ -655,8 +655,8 @@ Public Class Form1Tests
                      Assert.Equal(300 * 1024, props.nBitrate)
                      Assert.True(File.Exists(target))
                      Ui.Wait(1200)
-                     Assert.Matches("^Out \[00:00:0[1-9]:\d\d\]: Windows Media HTTP File$", C(Of Label)(form, "labelOutputWMV").Text)
-                     Assert.True(C(Of Label)(form, "labelOutputWMV").Visible)
+                     Assert.Matches("^Out \[00:00:0[1-9]:\d\d\]: Windows Media HTTP File$", Ui.Field(Of Label)(form, "labelOutputWMV").Text)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutputWMV").Visible)
                  End Sub)
     End Sub
 
@@ -666,27 +666,27 @@ Public Class Form1Tests
         Dim mjpegFile As String = Path.Combine(m_dir, "mjpeg.avi")
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     C(Of TextBox)(form, "textBoxDV").Text = dvFile
-                     C(Of CheckBox)(form, "checkBoxDV").Checked = True
-                     C(Of TextBox)(form, "textBoxMJPEG").Text = mjpegFile
-                     C(Of CheckBox)(form, "checkBoxAVIMJPEG").Checked = True
-                     C(Of TextBox)(form, "textBoxRTMPLink").Text = "rtmp://stream.invalid/live/key"
-                     C(Of CheckBox)(form, "checkBoxRTMP").Checked = True
+                     Ui.Field(Of TextBox)(form, "textBoxDV").Text = dvFile
+                     Ui.Field(Of CheckBox)(form, "checkBoxDV").Checked = True
+                     Ui.Field(Of TextBox)(form, "textBoxMJPEG").Text = mjpegFile
+                     Ui.Field(Of CheckBox)(form, "checkBoxAVIMJPEG").Checked = True
+                     Ui.Field(Of TextBox)(form, "textBoxRTMPLink").Text = "rtmp://stream.invalid/live/key"
+                     Ui.Field(Of CheckBox)(form, "checkBoxRTMP").Checked = True
 
                      Assert.True(File.Exists(dvFile))
                      Assert.True(File.Exists(mjpegFile))
-                     Dim rtmp As RTMPCAPTURELib.CoRTMPCaptureClass = C(Of RTMPCAPTURELib.CoRTMPCaptureClass)(form, "m_objRTMPCapture")
+                     Dim rtmp As RTMPCAPTURELib.CoRTMPCaptureClass = Ui.Field(Of RTMPCAPTURELib.CoRTMPCaptureClass)(form, "m_objRTMPCapture")
                      Assert.Equal("rtmp://stream.invalid/live/key", Ui.Field(Of String)(rtmp, "m_strURL"))
                      Assert.True(Ui.Field(Of Boolean)(rtmp, "m_bRunning"))
-                     Assert.True(C(Of Label)(form, "labelOutputDV").Visible)
-                     Assert.True(C(Of Label)(form, "labelOutputMJPEG").Visible)
-                     Assert.True(C(Of Label)(form, "labelOutRTMP").Visible)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutputDV").Visible)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutputMJPEG").Visible)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutRTMP").Visible)
                      Ui.Wait(1200)
-                     Assert.Matches("^Out \[00:00:0[1-9]:\d\d\]: AVI DV File$", C(Of Label)(form, "labelOutputDV").Text)
+                     Assert.Matches("^Out \[00:00:0[1-9]:\d\d\]: AVI DV File$", Ui.Field(Of Label)(form, "labelOutputDV").Text)
 
-                     C(Of CheckBox)(form, "checkBoxRTMP").Checked = False
+                     Ui.Field(Of CheckBox)(form, "checkBoxRTMP").Checked = False
                      Assert.False(Ui.Field(Of Boolean)(rtmp, "m_bRunning"))
-                     Assert.False(C(Of Label)(form, "labelOutRTMP").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutRTMP").Visible)
                  End Sub)
     End Sub
 
@@ -700,17 +700,17 @@ Public Class Form1Tests
                      AddScene(form, "Both", "")
                      Ui.WhileDialog(Sub() Menu(form, "saveToolStripMenuSave"), Sub(d) Ui.ChooseFile(d, project))
                      Assert.True(File.Exists(project))
-                     Assert.False(C(Of Boolean)(form, "m_bDirty"))
+                     Assert.False(Ui.Field(Of Boolean)(form, "m_bDirty"))
 
                      Menu(form, "newToolStripMenuNew")
-                     Assert.Empty(C(Of ListView)(form, "listDevices").Items)
-                     Assert.Equal(BorderStyle.FixedSingle, C(Of Panel)(form, "panelInputs").BorderStyle)
+                     Assert.Empty(Ui.Field(Of ListView)(form, "listDevices").Items)
+                     Assert.Equal(BorderStyle.FixedSingle, Ui.Field(Of Panel)(form, "panelInputs").BorderStyle)
 
                      Ui.WhileDialog(Sub() Menu(form, "openToolStripMenuOpen"), Sub(d) Ui.ChooseFile(d, project))
-                     Assert.Equal(2, C(Of ListView)(form, "listDevices").Items.Count)
-                     Assert.Equal({"Both|Alt+A|"}, Rows(C(Of ListView)(form, "listScene")))
+                     Assert.Equal(2, Ui.Field(Of ListView)(form, "listDevices").Items.Count)
+                     Assert.Equal({"Both|Alt+A|"}, Rows(Ui.Field(Of ListView)(form, "listScene")))
                      Assert.Equal(eMGState.eMGRunning, State(form))
-                     Assert.Equal(BorderStyle.None, C(Of Panel)(form, "panelInputs").BorderStyle)
+                     Assert.Equal(BorderStyle.None, Ui.Field(Of Panel)(form, "panelInputs").BorderStyle)
                  End Sub)
     End Sub
 

@@ -36,7 +36,7 @@ Public Class RulesTests
         Dim clip As String = NewFile("clip.avi")
         RunMixer(Sub(form)
                      AddBars(form, 4)
-                     C(Of TextBox)(form, "textBoxFile").Text = clip
+                     Ui.Field(Of TextBox)(form, "textBoxFile").Text = clip
                      For Each button As String In {"buttonAdd", "buttonAddSink", "buttonAddFile", "buttonAddFake"}
                          Dim shown As String = AnswerTo(Sub() Click(form, button), "OK")
                          Assert.StartsWith("The Vision Mixer Sample supports 4 input streams.", shown)
@@ -50,12 +50,12 @@ Public Class RulesTests
     <Fact>
     Public Sub VirtualDevicesStayOfferedAfterAdding()
         RunMixer(Sub(form)
-                     Dim combo As ComboBox = C(Of ComboBox)(form, "comboVidInputs")
+                     Dim combo As ComboBox = Ui.Field(Of ComboBox)(form, "comboVidInputs")
                      combo.SelectedIndex = 2
                      Click(form, "buttonAdd")
                      Click(form, "buttonAdd")
                      Assert.Equal({"Camera A", "Camera B", "Virtual Cam"}, combo.Items.Cast(Of String)())
-                     Assert.Equal({"Virtual Cam", "Virtual Cam"}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+                     Assert.Equal({"Virtual Cam", "Virtual Cam"}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
                  End Sub)
     End Sub
 
@@ -63,8 +63,8 @@ Public Class RulesTests
     Public Sub AddFileWithoutANameAsksForOneAndAddsNothingWhenCancelled()
         RunMixer(Sub(form)
                      Ui.WhileDialog(Sub() Click(form, "buttonAddFile"), Sub(d) d.Close())
-                     Assert.Empty(C(Of ListView)(form, "listDevices").Items)
-                     Assert.True(C(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
+                     Assert.Empty(Ui.Field(Of ListView)(form, "listDevices").Items)
+                     Assert.True(Ui.Field(Of CheckBox)(form, "checkBoxUseAudio").Enabled)
                  End Sub)
     End Sub
 
@@ -76,7 +76,7 @@ Public Class RulesTests
                          Mixer(form).AddCurrentScene("S" & i, "")
                      Next
                      AddScene(form, "S27", "last")
-                     Dim scenes As String() = Rows(C(Of ListView)(form, "listScene"))
+                     Dim scenes As String() = Rows(Ui.Field(Of ListView)(form, "listScene"))
                      Assert.Equal(27, scenes.Length)
                      Assert.Equal("S1|Alt+A|", scenes(0))
                      Assert.Equal("S26|Alt+Z|", scenes(25))
@@ -91,9 +91,9 @@ Public Class RulesTests
                      Assert.Equal(0, Order(form, 1))
                      Assert.True(Ui.Key(form, Keys.Alt Or Keys.A))
                      Assert.Equal(1, Order(form, 1))
-                     Assert.Equal("Select Scene: Start", C(Of Label)(form, "labelShortcut").Text)
-                     Assert.Equal({"bars", "bars"}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
-                     Assert.Equal({0, 1}, C(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) CInt(i.Tag)))
+                     Assert.Equal("Select Scene: Start", Ui.Field(Of Label)(form, "labelShortcut").Text)
+                     Assert.Equal({"bars", "bars"}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
+                     Assert.Equal({0, 1}, Ui.Field(Of ListView)(form, "listDevices").Items.Cast(Of ListViewItem)().Select(Function(i) CInt(i.Tag)))
                  End Sub)
     End Sub
 
@@ -104,12 +104,12 @@ Public Class RulesTests
                      SelectRow(form, "listDevices", 2)
                      Assert.True(Ui.Key(form, Keys.Control Or Keys.D1))
                      Assert.Equal({2, 0, 1}, {Order(form, 0), Order(form, 1), Order(form, 2)})
-                     Assert.Equal("Change Order: Stream 3 to 1", C(Of Label)(form, "labelShortcut").Text)
-                     Assert.True(C(Of Label)(form, "labelShortcut").Visible)
+                     Assert.Equal("Change Order: Stream 3 to 1", Ui.Field(Of Label)(form, "labelShortcut").Text)
+                     Assert.True(Ui.Field(Of Label)(form, "labelShortcut").Visible)
 
                      Assert.True(Ui.Key(form, Keys.Alt Or Keys.D2))
                      Assert.Equal({0, 2, 1}, {Order(form, 0), Order(form, 1), Order(form, 2)})
-                     Assert.Equal("Transition: Stream 3 to 1", C(Of Label)(form, "labelShortcut").Text)
+                     Assert.Equal("Transition: Stream 3 to 1", Ui.Field(Of Label)(form, "labelShortcut").Text)
                      Assert.False(Ui.Key(form, Keys.Control Or Keys.D5))
                  End Sub)
         RunMixer(Sub(form)
@@ -122,11 +122,11 @@ Public Class RulesTests
                      Assert.True(Ui.Key(form, Keys.Control Or Keys.F))
                      seeking.GetCurrentPosition(pos)
                      Assert.Equal(15.0, (pos - start) / 10000000.0, 5)
-                     Assert.Equal("Stream 1: Forward 15 seconds", C(Of Label)(form, "labelShortcut").Text)
+                     Assert.Equal("Stream 1: Forward 15 seconds", Ui.Field(Of Label)(form, "labelShortcut").Text)
                      Assert.True(Ui.Key(form, Keys.Control Or Keys.R))
                      seeking.GetCurrentPosition(pos)
                      Assert.Equal(0.0, (pos - start) / 10000000.0, 5)
-                     Assert.Equal("Stream 1: Back 15 second", C(Of Label)(form, "labelShortcut").Text)
+                     Assert.Equal("Stream 1: Back 15 second", Ui.Field(Of Label)(form, "labelShortcut").Text)
                  End Sub)
     End Sub
 
@@ -134,10 +134,10 @@ Public Class RulesTests
     Public Sub DeckLinkKeyTypeTurnsKeyingOffOrOnInModeZeroOrOne()
         RunMixer(Sub(form)
                      Mix(form, 1)
-                     C(Of ComboBox)(form, "comboOutput").SelectedIndex = 1
-                     C(Of CheckBox)(form, "checkOutput").Checked = True
-                     Dim sink As MGDECKLINKLib.CoDeckLinkSinkClass = C(Of MGDECKLINKLib.CoDeckLinkSinkClass)(form, "m_objDLCapture")
-                     Dim keyType As ComboBox = C(Of ComboBox)(form, "comboBoxKeyType")
+                     Ui.Field(Of ComboBox)(form, "comboOutput").SelectedIndex = 1
+                     Ui.Field(Of CheckBox)(form, "checkOutput").Checked = True
+                     Dim sink As MGDECKLINKLib.CoDeckLinkSinkClass = Ui.Field(Of MGDECKLINKLib.CoDeckLinkSinkClass)(form, "m_objDLCapture")
+                     Dim keyType As ComboBox = Ui.Field(Of ComboBox)(form, "comboBoxKeyType")
                      keyType.SelectedIndex = 1
                      Assert.True(Ui.Field(Of Boolean)(sink, "m_bAlphaBlend"))
                      Assert.Equal(0, sink.AlphaBlendModeOn)
@@ -154,23 +154,23 @@ Public Class RulesTests
         RunMixer(Sub(form)
                      Mix(form, 1)
                      For Each box As String In {"checkBoxWMVFile", "checkBoxDV", "checkBoxAVIMJPEG"}
-                         Ui.WhileDialog(Sub() C(Of CheckBox)(form, box).Checked = True, Sub(d) d.Close())
-                         Assert.False(C(Of CheckBox)(form, box).Checked)
+                         Ui.WhileDialog(Sub() Ui.Field(Of CheckBox)(form, box).Checked = True, Sub(d) d.Close())
+                         Assert.False(Ui.Field(Of CheckBox)(form, box).Checked)
                      Next
-                     Assert.False(C(Of Label)(form, "labelOutputWMV").Visible)
-                     Assert.False(C(Of Label)(form, "labelOutputDV").Visible)
-                     Assert.False(C(Of Label)(form, "labelOutputMJPEG").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutputWMV").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutputDV").Visible)
+                     Assert.False(Ui.Field(Of Label)(form, "labelOutputMJPEG").Visible)
                      Assert.Empty(Directory.GetFiles(m_dir))
 
                      ' With HTTP streaming on, the capture goes on streaming alone.
-                     C(Of CheckBox)(form, "checkBoxHTTP").Checked = True
-                     Ui.WhileDialog(Sub() C(Of CheckBox)(form, "checkBoxWMVFile").Checked = True, Sub(d) d.Close())
-                     Dim asf As MLCAPTUREASFLib.CoMLCaptureASFClass = C(Of MLCAPTUREASFLib.CoMLCaptureASFClass)(form, "m_objASFCapture")
+                     Ui.Field(Of CheckBox)(form, "checkBoxHTTP").Checked = True
+                     Ui.WhileDialog(Sub() Ui.Field(Of CheckBox)(form, "checkBoxWMVFile").Checked = True, Sub(d) d.Close())
+                     Dim asf As MLCAPTUREASFLib.CoMLCaptureASFClass = Ui.Field(Of MLCAPTUREASFLib.CoMLCaptureASFClass)(form, "m_objASFCapture")
                      Dim publish As MLCAPTUREASFLib.PUBLISH_PROPS = Ui.Field(Of MLCAPTUREASFLib.PUBLISH_PROPS)(asf, "m_publishProps")
                      Assert.Equal(0S, publish.bFileCapture)
                      Assert.Equal(1S, publish.bHTTPStreaming)
                      Assert.True(Ui.Field(Of Boolean)(asf, "m_bRunning"))
-                     Assert.True(C(Of Label)(form, "labelOutputWMV").Visible)
+                     Assert.True(Ui.Field(Of Label)(form, "labelOutputWMV").Visible)
                  End Sub)
     End Sub
 
@@ -216,9 +216,9 @@ Public Class RulesTests
                                                                                      End Sub)
                                                                      Ui.ChooseFile(fd, bad)
                                                                  End Sub)
-                                                 C(Of Button)(d, "buttonOpen").PerformClick()
-                                                 stillOpen = d.Visible AndAlso C(Of String)(d, "m_sFileName") Is Nothing
-                                                 C(Of Button)(d, "buttonExit").PerformClick()
+                                                 Ui.Field(Of Button)(d, "buttonOpen").PerformClick()
+                                                 stillOpen = d.Visible AndAlso Ui.Field(Of String)(d, "m_sFileName") Is Nothing
+                                                 Ui.Field(Of Button)(d, "buttonExit").PerformClick()
                                              End Sub)
                    Assert.True(form.IsDisposed)
                End Sub)
