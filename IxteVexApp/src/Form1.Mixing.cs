@@ -540,14 +540,14 @@ namespace IxteVexApp
                         rect.nBorderColor = -1;
                         // The rectangles are not normalised, so a drag up or to the left gives
                         // right < left or bottom < top.
-                        rect.rcSource.left = (int)((double)m_rcSource.Left * dblSrcKoefH);
-                        rect.rcSource.right = (int)((double)m_rcSource.Right * dblSrcKoefH);
-                        rect.rcSource.top = (int)((double)m_rcSource.Top * dblSrcKoefV);
-                        rect.rcSource.bottom = (int)((double)m_rcSource.Bottom * dblSrcKoefV);
-                        rect.rcTarget.left = (int)((double)m_rcTarget.Left * dblDstKoefH);
-                        rect.rcTarget.right = (int)((double)m_rcTarget.Right * dblDstKoefH);
-                        rect.rcTarget.top = (int)((double)m_rcTarget.Top * dblDstKoefV);
-                        rect.rcTarget.bottom = (int)((double)m_rcTarget.Bottom * dblDstKoefV);
+                        rect.rcSource.left = (int)(m_rcSource.Left * dblSrcKoefH);
+                        rect.rcSource.right = (int)(m_rcSource.Right * dblSrcKoefH);
+                        rect.rcSource.top = (int)(m_rcSource.Top * dblSrcKoefV);
+                        rect.rcSource.bottom = (int)(m_rcSource.Bottom * dblSrcKoefV);
+                        rect.rcTarget.left = (int)(m_rcTarget.Left * dblDstKoefH);
+                        rect.rcTarget.right = (int)(m_rcTarget.Right * dblDstKoefH);
+                        rect.rcTarget.top = (int)(m_rcTarget.Top * dblDstKoefV);
+                        rect.rcTarget.bottom = (int)(m_rcTarget.Bottom * dblDstKoefV);
 
                         // Passing -1 as the rectangle number appears to request a new rectangle
                         // rather than replacing one. The stream is enabled afterwards so the new

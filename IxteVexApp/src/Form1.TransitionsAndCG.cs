@@ -257,7 +257,7 @@ namespace IxteVexApp
 			//Check if MLCharGen installed in demo mode
 			// Without the key (MLCharGen never set up) GetValue gives null rather than the default.
 			int nDemo = (int)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoMode",0) ?? 0);
-			checkBoxCGDemo.Checked = nDemo > 0;
+			checkBoxCGDemo.Checked = ((nDemo > 0) ? true : false);
 			
 			string sDemoPath = (string)(Registry.GetValue(@"HKEY_CURRENT_USER\Software\AlnoDex\MLCharGen","DemoPath","") ?? "");
 			// When the stored path is empty, the file list is left untouched.

@@ -374,7 +374,7 @@ Partial Public Class Form1
             ' The sign of the time carries show or hide: with an enter time of 0.5, checked passes
             ' 0.5 and unchecked passes -0.5. The last argument always gets the positive value.
             Dim _val As Double = CDbl(numericEnterTime.Value)
-            If checkBoxCGLogo.Checked = False Then
+            If Not checkBoxCGLogo.Checked Then
                 _val *= -1
             End If
             m_objMLCharGen.CompositionsDisplay("logo", "", _val, 0, CDbl(numericEnterTime.Value))
@@ -410,7 +410,7 @@ Partial Public Class Form1
     Private Sub DisplayCGComposition(ByVal sComposition As String, ByVal sProps As String, ByVal checkBoxComp As CheckBox)
         Try
             Dim _val As Double = CDbl(numericEnterTime.Value)
-            If checkBoxComp.Checked = False Then
+            If Not checkBoxComp.Checked Then
                 _val *= -1
             End If
             m_objMLCharGen.CompositionsDisplay(sComposition, sProps, _val, 0, CDbl(numericEnterTime.Value))
